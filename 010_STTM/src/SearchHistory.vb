@@ -1,0 +1,16 @@
+''' <summary>
+''' SQL data-access contract; TableName defaults to "TBL".
+''' </summary>
+Interface IDataAccess
+	Function GetDataSet(ByVal Sql As String, Optional ByVal TableName As String = "TBL") As DataSet
+	Function ExecuteScalar(ByVal Sql As String) As String
+	Function ExecuteNonQuery(ByVal Sql As String) As Integer
+End Interface
+
+''' <summary>
+''' AttributeTargets.All lets this marker attach to any element.
+''' </summary>
+<AttributeUsage(AttributeTargets.All)> _
+Class InfoAttribute : Inherits Attribute
+    Private Source As String
+End Class

@@ -1,0 +1,20 @@
+Module StartupModule
+    Public SearchEngine As STTMSearchEngine
+    Public Sub Main()
+        Try
+            Dim f As New frmMain
+            f.ShowDialog()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Function InsertSeparators(ByVal Gurmukhi As String, ByVal Bisrams As String) As String
+        If Bisrams <> "" And Bisrams <> "0" Then
+            Dim s() As String = Split(Bisrams, ",")
+            For i As Integer = 0 To UBound(s)
+                Gurmukhi = Left(Gurmukhi, CInt(s(i) - 1)) & "," & Mid(Gurmukhi, CInt(s(i)))
+            Next
+        End If
+        Return Gurmukhi
+    End Function
+End Module

@@ -1,0 +1,254 @@
+Imports System.Collections
+Imports infragistics.win
+Imports infragistics.win.Misc
+Imports infragistics.win.ultrawingrid
+Imports infragistics.win.ultrawindock
+
+Public Class frmAkhand
+
+    ''' <summary>
+    ''' The dataset passed to AkhandPaat is kept here and read by the scroll.
+    ''' </summary>
+    Dim ds As DataSet
+    Dim gurmukhiTextBoxes As System.Collections.ArrayList
+    Dim englishTextBoxes As System.Collections.ArrayList
+    Dim Delay As System.Collections.ArrayList
+    Dim lineCurrent As Integer
+
+    'scroll speed
+    Dim _speedAkhandPaat As Short = 20
+    Dim _AutoRefresh As Boolean
+    Dim Continueing As Boolean = True
+    Dim Stopped As Boolean
+    Dim SpaceBarPause As Boolean
+
+#Region " Startup and Initialization Routines "
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        AddHandler Me.Load, AddressOf frmAkhand_Load
+    End Sub
+
+#End Region
+
+    'display the multi-line box
+    Public Sub AkhandPaat(ByVal ds As DataSet)
+        ' Cleared before scrolling so a new reading is not left stopped from a previous one.
+        Me.Stopped = False
+        Me.ds = ds
+
+        ' Maximized before ScrollLines so the lines are laid out at full-screen size.
+        Me.WindowState = FormWindowState.Maximized 'set full screen
+        ScrollLines()
+    End Sub
+
+#Region " Keyboard Handling "
+
+    ''' <summary>
+    ''' Index 1 speeds up. Any other value (0 or -1) slows down.
+    ''' </summary>
+    Private Sub KeyboardShortcuts(ByVal Index As Integer)
+        'PURPOSE: Modify the Speed.  Increase or decrease the speed by one step
+
+        If Index = 1 Then
+            Me.AkhandPaatSpeed = _speedAkhandPaat + 1
+        Else
+            Me.AkhandPaatSpeed = _speedAkhandPaat - 1
+        End If
+
+        ' Echoes the clamped value back into the box. At 100, pressing + still shows 100, not 101.
+        SpeedBox.Text = _speedAkhandPaat.ToString
+
+    End Sub
+
+    Private Sub ProcessKey_Old(ByVal intKey As Integer)
+        'PURPOSE: Process key press and do processing cooresponding to that key
+        '         This is where we see what to do for any shortcuts
+
+        If intKey = Asc("+") Then
+            'Speed up scrolling 
+
+            KeyboardShortcuts(1)
+
+        ElseIf intKey = Asc("-") Then
+            'Slow down scrolling
+
+            KeyboardShortcuts(0)
+
+        ElseIf intKey = Asc(" ") Then
+
+            ' Comparing with False flips the flag. Each space bar press or click toggles the
+            ' manual pause on or off.
+            Me.SpaceBarPause = (Me.SpaceBarPause = False)
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Controls the speed of shabad scroll
+    ''' </summary>
+    Public Property AkhandPaatSpeed() As Short
+        Get
+            Return _speedAkhandPaat
+        End Get
+        Set(ByVal Value As Short)
+
+            ' Clamps speed to 0..100. Both ends are inclusive.
+            If Value < 0 Then
+                Value = 0
+            End If
+
+            If Value > 100 Then
+                Value = 100
+            End If
+
+            _speedAkhandPaat = Value
+        End Set
+    End Property
+
+    Private Sub frmAkhand_Deactivate(ByVal e As Integer)
+        Me.ds.Dispose()
+    End Sub
+
+#End Region
+
+    Private Sub txtSpeed_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedBox.TextChanged
+        If IsNumeric(SpeedBox.Text) = True Then
+            ' Non-numeric text is ignored, so the speed keeps its last value. Numeric text goes
+            ' through the clamp, so 150 becomes 100.
+            Me.AkhandPaatSpeed = CLng(SpeedBox.Text)
+        End If
+    End Sub
+
+    Private Sub UltraComboEditor1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EngFontCombo.ValueChanged
+        ' An empty selection leaves the refresh flag untouched.
+        If EngFontCombo.Text = "" Then
+            Exit Sub
+        End If
+
+        Me._AutoRefresh = True
+
+    End Sub
+
+    Private Sub UltraComboEditor2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GurFontCombo.ValueChanged
+        If GurFontCombo.Text = "" Then
+            Exit Sub
+        End If
+
+        Me._AutoRefresh = True
+
+    End Sub
+
+    Private Sub UltraComboPunj_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PunjFontCombo.ValueChanged
+        If PunjFontCombo.Text = "" Then
+            Exit Sub
+        End If
+
+        Me._AutoRefresh = True
+
+    End Sub
+
+    Private Sub frmAkhand_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+        ' Marked handled first and reset only in Case Else. With KeyPreview on, the listed
+        ' characters never reach the focused box, even when typing into SpeedBox.
+        e.Handled = True
+
+        Select Case e.KeyChar
+            Case " "c
+                ' Same toggle as the mouse click path, so the space bar and a click always agree
+                ' on the pause state.
+                Me.SpaceBarPause = (Me.SpaceBarPause = False)
+            Case "+"c, "f"c, "F"c
+                KeyboardShortcuts(1)
+            Case "-"c, "s"c, "S"c
+                KeyboardShortcuts(-1)
+            Case Else
+                e.Handled = False
+        End Select
+
+    End Sub
+
+    Private Sub btnSpeedInc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedIncButton.Click
+        KeyboardShortcuts(1)
+    End Sub
+
+    Private Sub btnSpeedDec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedDecButton.Click
+        KeyboardShortcuts(-1)
+    End Sub
+
+    ''' <summary>
+    ''' The panel and all eleven line pairs are wired, so a click anywhere on the text pauses or
+    ''' resumes.
+    ''' </summary>
+    Private Sub AddClickHandlers()
+        'PURPOSE: Add a click handler to every control so that the scroll bar pauses
+
+        AddHandler Me.MainPanel.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine0.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine1.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine2.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine3.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine4.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine5.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine6.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine7.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine8.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine9.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.EnglishLine10.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine0.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine1.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine2.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine3.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine4.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine5.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine6.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine7.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine8.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine9.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+        AddHandler Me.GurmukhiLine10.MouseDown, New MouseEventHandler(AddressOf ctrls_MouseDown)
+
+    End Sub
+
+    ''' <summary>
+    ''' Reuses the space bar path, so a click behaves exactly like a space press.
+    ''' </summary>
+    Private Sub ctrls_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        'PURPOSE: Toggle manual pause mode
+        'NOTE: We simulate the space bar in this way
+
+        ProcessKey_Old(Asc(" "))
+
+    End Sub
+
+    Private Sub chkTransliteration_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransliterationCheck.CheckedChanged
+
+        Dim I As Short
+
+        For I = 0 To Me.gurmukhiTextBoxes.Count - 1
+
+            If TransliterationCheck.Checked = True Then
+                ' The English box at the same index holds the original line in its Tag, so
+                ' unchecking can restore it. Both lists must stay parallel by index.
+                englishTextBoxes.Item(I).tag = gurmukhiTextBoxes.Item(I).text
+                ' GurFontCombo.Text must be a number here, since it becomes the font size.
+                gurmukhiTextBoxes.Item(I).font = New System.Drawing.Font("Arial", CType(GurFontCombo.Text, Single))
+                gurmukhiTextBoxes.Item(I).text = Transliterator.ShowTransliteration(gurmukhiTextBoxes.Item(I).text)
+            Else
+
+                gurmukhiTextBoxes.Item(I).font = New System.Drawing.Font("GurbaniAkharHeavy", CType(GurFontCombo.Text, Single))
+                gurmukhiTextBoxes.Item(I).text = englishTextBoxes.Item(I).tag
+
+            End If
+
+        Next
+
+        ' Moves focus off the check box and back to the reading panel.
+        MainPanel.Select()
+    End Sub
+
+End Class

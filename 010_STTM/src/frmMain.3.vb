@@ -1,0 +1,681 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Xml.Serialization
+Imports System.Xml
+Imports System.Reflection
+Imports System.Data.OleDb
+Imports System.Text
+Imports Infragistics.Win.UltraWinGrid
+Imports It = iTextSharp.text
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+#Region "Enums"
+    ''' <summary>
+    ''' All copies every column. Gurbani and English copy one column each. GurbaniAndEnglish copies
+    ''' both of those but no other column.
+    ''' </summary>
+    Enum PasteTypeEnum
+        All
+        Gurbani
+        English
+        GurbaniAndEnglish
+    End Enum
+
+#End Region
+
+#Region "Class Variables"
+    ''' <summary>
+    ''' Stores the value of the current search Gurbani search type.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private _lastSearchQuery As String
+    ''' <summary>
+    ''' Stores the value of the current search English searchstring.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private _searchEnglish As String
+    ''' <summary>
+    ''' Stores the value of the current search English search type.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private _searchEnglishType As String
+    ''' <summary>
+    ''' Stores the value of the current search Raag.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private _searchRaag As String
+    ''' <summary>
+    ''' Stores the value of the current search Writer ID.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private _searchWriter As String
+    ''' <summary>
+    ''' Stores the value of the current search Sources.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private _searchSource As String
+#End Region
+
+#Region "Public Functions"
+
+    ''' <summary>
+    ''' Performs a search via the keyword option. This function is meant to be called from another part of the program
+    ''' </summary>
+    ''' <param name="Gur">Searches for this keyword in Gurmukhi</param>
+    ''' <param name="GurType">Specifies the type of search for Gurmukhi Specified</param>
+    ''' <param name="Eng">Searches for this keyword in English</param>
+    ''' <param name="EngType">Specifies the type of search for English Specified</param>
+    ''' <param name="Raag">Searches for this keyword in Raag</param>
+    ''' <param name="Writer">Searches for this keyword in Writer</param>
+    ''' <param name="Source">Searches for this keyword in Sources</param>
+    ''' <remarks>
+    ''' </remarks>
+    Public Sub Search(ByVal Gur As String, ByVal GurType As String, ByVal Eng As String, ByVal EngType As String, ByVal Raag As String, ByVal Writer As String, ByVal Source As String)
+        ' The fields keep these values after the call, so they always hold the last keyword
+        ' search. Note that _lastSearchQuery receives the Gurmukhi search type.
+        Me._searchGurmukhi = Gur
+        Me._lastSearchQuery = GurType
+        Me._searchEnglish = Eng
+        Me._searchEnglishType = EngType
+        Me._searchRaag = Raag
+        Me._searchWriter = Writer
+        Me._searchSource = Source
+
+        ' The keyword search passes 0 in the Pannaa argument.
+        SearchBani(False, False, Me.ResultsGrid, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Performs a seach via the Pannaa number option. This function is meant to be called from another part of the program.
+    ''' </summary>
+    ''' <param name="Pannaa">The Pannaa that is being searched for. This number should be between 1 and 1430.</param>
+    ''' <remarks></remarks>
+    Public Sub Search(ByVal Pannaa As Short)
+        ' This overload leaves the stored keyword fields unchanged.
+        SearchBani(False, False, Me.ResultsGrid, Pannaa)
+    End Sub
+
+    ''' <summary>
+    ''' Display the Tags in the QuickView page
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Sub ShowTags()
+        ' Errors are shown in full in a message box instead of being passed up, so the tab change
+        ' that called this still completes.
+        Try
+            SearchBani(True, False, Me.TagsGrid, 0)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Display the History in the QuickView page
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Sub ShowHistory()
+        ' Errors are shown in full in a message box instead of being passed up, so the tab change
+        ' that called this still completes.
+        Try
+            SearchBani(False, True, Me.HistoryGrid, 0)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Displays the Shabad in Presentation mode, as a PDF, in the Shabad View tab or in the Akhand paat mode.
+    ''' </summary>
+    ''' <param name="ds">Specify the DataSet to be passed in as the data for the presentation</param>
+    ''' <remarks>
+    ''' You can specify which option you would like to use to display the shabad on the Ribbon
+    ''' </remarks>
+    Public Sub ViewShabad(ByVal ds As DataSet)
+        ' The ribbon buttons are tested in this order and the first checked one wins. If none is
+        ' checked, the shabad goes to the Shabad View tab. Tabs(2) and Tabs(3) depend on the
+        ' ribbon's tab order.
+        If CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowPowerpoint"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
+            Dim frmNav As New frmNavigator
+            ' The main form is maximized while the modal presentation is open. Afterwards it is
+            ' always set to Normal, even if it was maximized before.
+            Me.WindowState = FormWindowState.Maximized
+            frmNav.CreatePresentation(ds, Me.ImageList1, CType(CType(Me.ToolbarsManager.Ribbon.Tabs(3).Groups(2).Tools.Item("PPTFile"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text)
+            frmNav.TopMost = True
+            frmNav.ShowDialog()
+            Me.WindowState = FormWindowState.Normal
+        ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowAkhandPaat"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
+            Dim objNewForm As New frmAkhand()
+            objNewForm.Show()
+            objNewForm.AkhandPaat(ds)
+        ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowHukamnama"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
+            Dim i As New frmAkhand
+            i.Show()
+            i.AkhandPaat(ds)
+        ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowPDF"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
+            DisplayPDF(ds)
+        Else
+            DisplayShabad(ds, False)
+            Me.TabControl.Tabs("Shabad View").Selected = True
+        End If
+    End Sub
+
+#End Region
+
+#Region "Keypress Events"
+
+    ''' <summary>
+    ''' Table 0 Header Click Functions. Added Support for Sort by Column.
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub ConfigureGridLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles ResultsGrid.InitializeLayout
+        ' Lets users sort by more than one column from the headers.
+        e.Layout.Override.HeaderClickAction = HeaderClickAction.SortMulti
+    End Sub
+
+    ''' <summary>
+    ''' Copies the selected rows to the clipboard when Ctrl+C is pressed.
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub HandleGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ResultsGrid.KeyDown
+        ' Ctrl+C copies every column of the selected rows.
+        If e.KeyCode = Keys.C Then
+            If e.Control Then
+                CopyToClipBoard(PasteTypeEnum.All)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' AddHandler does not replace earlier handlers. Calling this twice makes each label click
+    ''' append its text twice.
+    ''' </summary>
+    Private Sub WireToolClickHandlers()
+        AddHandler FirstLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler SecondLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler ThirdLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FourthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FifthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler SixthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler SeventhLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler EighthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler NinthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler TenthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler EleventhLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler TwelfthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler ThirteenthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FourteenthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FifteenthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelSixteen.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelSeventeen.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelEighteen.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelNineteen.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler TwentiethLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentyOne.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentyTwo.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentyThree.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentyFour.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentyFive.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentySix.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentySeven.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentyEight.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelTwentyNine.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelThirty.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelThirtyOne.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelThirtyTwo.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelThirtyThree.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelThirtyFour.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler DetailLabelThirtyFive.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler ThirtySixthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler ThirtySeventhLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler ThirtyEighthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler ThirtyNinthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FortiethLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FortyFirstLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FortySecondLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FortyThirdLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FortyFourthLabel.Click, AddressOf AppendGurmukhiCharacter
+        AddHandler FortyFifthLabel.Click, AddressOf AppendGurmukhiCharacter
+    End Sub
+
+    Private Sub AppendGurmukhiCharacter(ByVal sender As Object, ByVal e As EventArgs)
+
+        Dim btn As Infragistics.Win.UltraWinToolbars.TextBoxTool = CType(Me.ToolbarsManager.Ribbon.Tabs(0).Groups(0).Tools("Gurmukhi"), Infragistics.Win.UltraWinToolbars.TextBoxTool)
+        ' Every label wired above must be a Label, because sender is cast to one. Its text is
+        ' appended to the end of the Gurmukhi box, not at the cursor.
+        btn.Text = btn.Text & CType(sender, Label).Text
+
+    End Sub
+
+#End Region
+
+
+#Region "UltraTabControl "
+
+    ''' <summary>
+    ''' Perform specific tasks based on which tab is currently selected. 
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks>
+    ''' When the history tab or tags tab is chosen, its list is filled.
+    ''' </remarks>
+    Private Sub OnShabadTabChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles TabControl.SelectedTabChanged
+        ' Index 1 is history and index 2 is tags, so reordering the tabs changes which list loads.
+        ' The list is refilled each time its tab is selected.
+        Select Case Me.TabControl.SelectedTab.Index
+            Case 1
+                ShowHistory()
+            Case 2
+                ShowTags()
+
+        End Select
+
+    End Sub
+
+    ''' <summary>
+    ''' This function is used to process the Xml and fill the Nodes in the tree with the right levels. 
+    ''' </summary>
+    ''' <param name="XmlFile">The name of the embedded Xml resource that holds the layout for the Tree.</param>
+    ''' <param name="tvwControl">Gets the Tree that is to be filled up from the Xml.</param>
+    ''' <remarks></remarks>
+    Private Sub LoadTreeFromResource(ByVal XmlFile As String, ByVal tvwControl As Infragistics.Win.UltraWinTree.UltraTree)
+
+        Dim j As Short
+        Dim tnMajor As Infragistics.Win.UltraWinTree.UltraTreeNode
+        Dim tnMinor As Infragistics.Win.UltraWinTree.UltraTreeNode
+
+        Try
+
+            Dim Xmlfilepath As XmlTextReader
+            'Accessing XmlContents from the embedded Recources
+            Xmlfilepath = New XmlTextReader(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("STTM." & XmlFile))
+
+            While Xmlfilepath.Read
+
+                Select Case Xmlfilepath.NodeType
+
+                    Case XmlNodeType.Element
+
+                        Select Case Xmlfilepath.Name.ToLower
+
+                            Case "header"
+
+                                ' The counter gives each header a distinct key: header1, header2
+                                ' and so on. Items are added with an empty key.
+                                j = j + 1
+                                tnMajor = tvwControl.Nodes.Add("header" & j, Xmlfilepath.GetAttribute("description"))
+                                ' Headers use image 1 and items use image 0, so ImageList1 must
+                                ' hold at least two images.
+                                tnMajor.Override.NodeAppearance.Image = Me.ImageList1.Images.Item(1)
+
+                            Case "item"
+
+                                tnMinor = tnMajor.Nodes.Add("", Xmlfilepath.GetAttribute("description"))
+                                tnMinor.Tag = Xmlfilepath.GetAttribute("id")
+                                ' XmlTextReader.GetAttribute returns Nothing for a missing
+                                ' attribute. When idtype is present, the tag becomes "idtype|id",
+                                ' for example "X|5".
+                                If Not IsNothing(Xmlfilepath.GetAttribute("idtype")) Then
+                                    tnMinor.Tag = Xmlfilepath.GetAttribute("idtype") & "|" & tnMinor.Tag
+                                End If
+
+                                ' The page attribute is used only when neither id nor idtype is
+                                ' present, because an idtype on its own still leaves a non-Nothing
+                                ' tag like "X|".
+                                If tnMinor.Tag Is Nothing Then
+                                    tnMinor.Tag = Xmlfilepath.GetAttribute("page")
+                                End If
+
+                                tnMinor.Override.NodeAppearance.Image = Me.ImageList1.Images.Item(0)
+
+                        End Select
+                    ' These node types are read past and ignored. Only header and item elements
+                    ' create nodes.
+                    Case XmlNodeType.Text
+
+                    Case XmlNodeType.CDATA
+
+                    Case XmlNodeType.Comment
+
+                    Case XmlNodeType.DocumentType
+
+                    Case XmlNodeType.XmlDeclaration
+
+                End Select
+
+            End While
+
+        Catch exp As Exception
+            MsgBox(exp.ToString)
+        End Try
+
+    End Sub
+
+#Region "AmritKeertanTree Click Functions"
+
+    ''' <summary>
+    ''' When a user double clicks on one of the items in this index, this function will be called to show the shabad. 
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks>The value stored in the item is used as the start of the shabad view.</remarks>
+    Private Sub OnIndexSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AmritKeertanTree.DoubleClick
+
+        'Check to see if there is really a row selected (It is possible to double click a place where a row is not selected.)
+        If Not Me.AmritKeertanTree.SelectedNodes Is Nothing Then
+
+            'Check to see if there is a row selected
+            If Me.AmritKeertanTree.SelectedNodes.Count = 0 Then Exit Sub
+
+            ' A node without a Tag, such as a header, is ignored.
+            If Me.AmritKeertanTree.SelectedNodes(0).Tag Is Nothing Then Exit Sub
+
+            ' The AkhandPaat function cannot work with the value stored in the Tag of the selected node
+            If CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowAkhandPaat"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
+                ' The tags in this index are not accepted in Akhand Paat mode, so the request is
+                ' refused before any window opens.
+                MsgBox("This Index cannot be used in Akhand Paat mode")
+                Exit Sub
+            End If
+
+            'Call the ViewShabad Function with the value stored in the selected node.
+            If Not (Me.AmritKeertanTree.SelectedNodes(0).Tag = "") Then
+                Me.ViewShabad(CType(Me.AmritKeertanTree.SelectedNodes(0).Tag, Integer), -1, "")
+            End If
+
+        End If
+
+    End Sub
+
+#End Region
+
+#Region "HukamnamasTree Click Functions"
+
+    ''' <summary>
+    ''' When a user double clicks on one of the items in this index, this function will be called to show the shabad. 
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks>The value stored in the item is either a single value or something like 1234,2345 where both values are to be included in the Shabad view search.</remarks>
+    Private Sub OnSearchResultSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles HukamnamasTree.DoubleClick
+
+        'Check to see if there is really a row selected (It is possible to double click a place where a row is not selected.)
+        If Not Me.HukamnamasTree.SelectedNodes Is Nothing Then
+
+            'Check to see if there is a row selected
+            If Me.HukamnamasTree.SelectedNodes.Count = 0 Then Exit Sub
+
+            If Me.HukamnamasTree.SelectedNodes(0).Tag Is Nothing Then Exit Sub
+
+            'Call the ViewShabad Function with the value stored in the selected node.
+            If Not (Me.HukamnamasTree.SelectedNodes(0).Tag = "") Then
+
+
+                ' A tag such as "10,20,30" passes only the first and last values (10 and 30), and
+                ' any middle values are ignored. A tag with no comma uses the single-value
+                ' ViewShabad overload.
+                If InStr(CType(Me.HukamnamasTree.SelectedNodes(0).Tag, String), ",") > 0 Then
+
+                    Dim Temp() As String
+                    Temp = Split(CType(Me.HukamnamasTree.SelectedNodes(0).Tag, String), ",")
+                    Me.ViewShabad(CType(Temp(0), Integer), CType(Temp(Temp.GetUpperBound(0)), Integer), "")
+
+                Else
+
+                    Me.ViewShabad(Me.HukamnamasTree.SelectedNodes(0).Tag)
+
+                End If
+
+            End If
+
+        End If
+
+
+    End Sub
+
+#End Region
+
+#Region "DasamGranthTree Click Functions"
+
+    ''' <summary>
+    ''' When a user double clicks on one of the items in this index, this function will be called to show the shabad. 
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks>The value stored in the item is used as the start of the shabad view.</remarks>
+    Private Sub OnShabadNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles DasamGranthTree.DoubleClick
+
+        'Check to see if there is really a row selected (It is possible to double click a place where a row is not selected.)
+        If Not Me.DasamGranthTree.SelectedNodes Is Nothing Then
+
+            'Check to see if there is a row selected
+            If Me.DasamGranthTree.SelectedNodes.Count = 0 Then Exit Sub
+
+            If Me.DasamGranthTree.SelectedNodes(0).Tag Is Nothing Then Exit Sub
+
+            'Call the ViewShabad Function with the value stored in the selected node.
+            If Not (Me.DasamGranthTree.SelectedNodes(0).Tag = "") Then
+                ' The Dasam Granth index passes "D" where the other indexes pass "".
+                Me.ViewShabad(CType(Me.DasamGranthTree.SelectedNodes(0).Tag, Integer), -1, "D")
+            End If
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' When a user double clicks on one of the items in this index, the Akhand Paat window is opened at the selected Pannaa.
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub OnAkhandNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles GuruGranthSahibTree.DoubleClick
+
+        'Check to see if there is really a row selected (It is possible to double click a place where a row is not selected.)
+        If Not Me.GuruGranthSahibTree.SelectedNodes Is Nothing Then
+
+            'Check to see if there is a row selected
+            If Me.GuruGranthSahibTree.SelectedNodes.Count = 0 Then Exit Sub
+
+            If Me.GuruGranthSahibTree.SelectedNodes(0).Tag Is Nothing Then Exit Sub
+
+            ' This index always opens the Akhand Paat window at the Pannaa in the tag, whatever
+            ' option is checked on the ribbon.
+            Dim objAkhand As New frmAkhand
+            objAkhand.Show()
+            objAkhand.AkhandPaat(CType(Me.GuruGranthSahibTree.SelectedNodes(0).Tag, String), "G", STTMSearchEngine.IDTypeEnum.Pannaa)
+
+        End If
+
+    End Sub
+
+#End Region
+#End Region
+
+#Region "Printing"
+
+    ''' <summary>
+    ''' Writes the default settings to the XML File and then reads them back from the File.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub SaveAndLoadSettings()
+        Dim Writer As System.IO.StreamWriter
+        Dim Reader As System.IO.FileStream
+
+        Dim mySettingsClass As New Settings()
+
+        ' These are the default font sizes written to the file.
+        mySettingsClass.EnglishFontSize = 12
+        mySettingsClass.GurmukhiFontSize = 55
+
+        Dim mySettingsClass2 As Settings
+
+        Dim mySerializer As New XmlSerializer(GetType(Settings))
+        ' To write to a file, create a StreamWriter object.
+        Writer = New StreamWriter("Settings.xml")
+        mySerializer.Serialize(Writer, mySettingsClass)
+        Writer.Close()
+
+        'Read
+        mySettingsClass2 = New Settings()
+
+        mySerializer = New XmlSerializer(GetType(Settings))
+        ' Create a FileStream to open the file.
+        Reader = New FileStream("Settings.xml", FileMode.Open)
+        ' Use the Deserialize method to read the file and create a new Settings object.
+        mySettingsClass2 = CType(mySerializer.Deserialize(Reader), Settings)
+        Reader.Close()
+    End Sub
+
+    Private Sub PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles ShabadPrintDocument.PrintPage
+
+        ' Print the content of the RichTextBox. Store the last character printed.
+        Me._currentPageIndex = Me.RichTextBox.FormatRange(False, e, Me._currentPageIndex, Me.RichTextBox.TextLength)
+        ' Check for more pages
+        If Me._currentPageIndex < Me.RichTextBox.TextLength Then
+            e.HasMorePages = True
+        Else
+            e.HasMorePages = False
+        End If
+
+    End Sub
+    Private Sub FinishPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles ShabadPrintDocument.EndPrint
+        ' Called once after the last page so that it pairs with the FormatRange calls made during
+        ' the job.
+        Me.RichTextBox.FormatRangeDone()
+    End Sub
+
+#End Region
+
+#Region "Form Methods"
+
+    Public Sub CopyToClipBoard(ByVal PasteType As PasteTypeEnum)
+
+        Dim row As UltraGridRow
+        Dim Cell As UltraGridCell
+        Dim Value As New System.Text.StringBuilder
+        Dim tempincr As Decimal
+        Dim type As String
+        Dim ColumnName As String
+
+        'Loop 'n' Copy
+        For Each row In Me.ResultsGrid.Selected.Rows
+            For Each Cell In row.Cells
+
+                ColumnName = Cell.Column.Header.Caption
+
+                ' Columns are matched by header caption, so renaming a caption changes what gets
+                ' copied.
+                Select Case ColumnName
+
+                    Case "Gurbani"
+                        If PasteType = PasteTypeEnum.English Then
+                            ' GoTo Skip jumps to the Next below, leaving this cell out of the
+                            ' copied text.
+                            GoTo Skip
+                        End If
+                        Value.Append(CStr(Cell.Value))
+                        Value.Append(vbCrLf)
+                    Case "English"
+                        If PasteType = PasteTypeEnum.Gurbani Then
+                            GoTo Skip
+                        End If
+                        Value.Append(CStr(Cell.Value))
+                        Value.Append(vbCrLf)
+                    Case Else
+                        ' Columns other than Gurbani and English are copied only for All.
+                        ' GurbaniAndEnglish therefore copies just those two columns, each followed
+                        ' by a line break.
+                        If PasteType = PasteTypeEnum.All Then
+                            type = Cell.Column.DataType.ToString
+                            Select Case type
+                                Case GetType(String).ToString
+                                    Value.Append(CStr(Cell.Value))
+                                    Value.Append(vbCrLf)
+                                ' Of the Double columns, only "Pannaa" is copied. Its value goes
+                                ' through Decimal, so 123.0 is written as "Pannaa 123". Columns of
+                                ' any other type are dropped.
+                                Case GetType(Double).ToString
+                                    tempincr = CType(Cell.Value, Decimal)
+                                    If Cell.Column.Header.Caption = "Pannaa" Then
+                                        Value.Append("Pannaa " & tempincr.ToString)
+                                        Value.Append(vbCrLf)
+                                    End If
+                            End Select
+                        End If
+                End Select
+
+Skip:
+            Next
+            ' Adds a second line break so rows are separated by a blank line. A Gurbani and
+            ' English row becomes "g", CrLf, "e", CrLf, NewLine.
+            Value.Append(Environment.NewLine)
+        Next
+
+        ' With no selected rows, the clipboard is still overwritten with the empty result.
+        Clipboard.SetDataObject(Value.ToString)
+
+    End Sub
+
+#End Region
+
+    Private Sub HandleToolKey(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolKeyEventArgs) Handles ToolbarsManager.ToolKeyUp
+
+        If e.KeyCode = Keys.Enter Then
+            If e.Tool.Key.ToLower = "gurmukhi" OrElse e.Tool.Key.ToLower = "english" Then
+
+                Dim Tab As Infragistics.Win.UltraWinToolbars.RibbonTab
+                ' Both search boxes are read together, so Enter in either one runs one search
+                ' using the Gurmukhi and English text plus every combo. Each of the five combos
+                ' needs a selected item. The type combos pass their DisplayText, while Raag,
+                ' Writer and Source pass their DataValue.
+                Tab = Me.ToolbarsManager.Ribbon.Tabs(0)
+                Search(CType(Tab.Groups(0).Tools("Gurmukhi"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text, CType(CType(Tab.Groups(1).Tools("GurmukhiType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedItem, Infragistics.Win.ValueListItem).DisplayText, CType(Tab.Groups(0).Tools("English"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text, CType(CType(Tab.Groups(1).Tools("EnglishType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedItem, Infragistics.Win.ValueListItem).DisplayText, CType(CType(Tab.Groups(2).Tools("RaagList"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedItem, Infragistics.Win.ValueListItem).DataValue, CType(CType(Tab.Groups(2).Tools("WriterList"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedItem, Infragistics.Win.ValueListItem).DataValue, CType(CType(Tab.Groups(2).Tools("SourceList"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedItem, Infragistics.Win.ValueListItem).DataValue)
+                Tab = Nothing
+                Me.TabControl.Tabs(0).Selected = True
+            ElseIf e.Tool.Key.ToLower = "pannaa" Then
+                Dim Ribbon As Infragistics.Win.UltraWinToolbars.Ribbon
+                Ribbon = Me.ToolbarsManager.Ribbon
+                ' IsNumeric also accepts text such as "12.5", which CShort rounds to even: "12.5"
+                ' gives 12 and "13.5" gives 14. Text outside the Short range (-32768 to 32767)
+                ' raises an overflow here rather than showing the message.
+                If IsNumeric(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) Then
+                    Search(CShort((CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text)))
+                Else
+                    MsgBox("Please enter a numeric value between 1 and 1430", MsgBoxStyle.Exclamation, "Guru Granth Sahib Search")
+                End If
+                Ribbon = Nothing
+                ' The results tab is selected in both branches, even after the warning message.
+                Me.TabControl.Tabs(0).Selected = True
+            End If
+        End If
+
+    End Sub
+
+    Private Sub OnRibbonActionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpandRibbonButton.Click
+        CollapseRibbon()
+
+    End Sub
+
+    Private Sub ToggleSplitShabad(ByVal sender As Object, ByVal e As System.EventArgs) Handles SplitShabadButton.Click
+
+        ' The button caption doubles as the split state, so changing either caption string breaks
+        ' the toggle.
+        If Me.SplitShabadButton.Text = "Split Shabad" Then
+            DisplayShabad(Nothing, True)
+            SplitShabadButton.Text = "Reset Shabad"
+        Else
+            DisplayShabad(Nothing, False)
+            SplitShabadButton.Text = "Split Shabad"
+        End If
+
+    End Sub
+
+
+End Class

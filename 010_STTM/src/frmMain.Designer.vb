@@ -1,0 +1,57 @@
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TwentiethLabel As System.Windows.Forms.Label
+    Friend WithEvents EleventhLabel As System.Windows.Forms.Label
+    Friend WithEvents TwelfthLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirteenthLabel As System.Windows.Forms.Label
+    Friend WithEvents FourteenthLabel As System.Windows.Forms.Label
+    Friend WithEvents FifteenthLabel As System.Windows.Forms.Label
+    Friend WithEvents SeventhLabel As System.Windows.Forms.Label
+    Friend WithEvents EighthLabel As System.Windows.Forms.Label
+    Friend WithEvents PrintPreviewDialog As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents NinthLabel As System.Windows.Forms.Label
+    Friend WithEvents TenthLabel As System.Windows.Forms.Label
+    Friend WithEvents GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents FortyFirstLabel As System.Windows.Forms.Label
+    Friend WithEvents FirstLabel As System.Windows.Forms.Label
+    Friend WithEvents FortySecondLabel As System.Windows.Forms.Label
+    Friend WithEvents FortyThirdLabel As System.Windows.Forms.Label
+    Friend WithEvents FortyFourthLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondLabel As System.Windows.Forms.Label
+    Friend WithEvents FortyFifthLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirdLabel As System.Windows.Forms.Label
+    Friend WithEvents PageSetupDialog As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents ThirtySixthLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirtySeventhLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirtyEighthLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirtyNinthLabel As System.Windows.Forms.Label
+    Friend WithEvents FortiethLabel As System.Windows.Forms.Label
+    Friend WithEvents IndexTabsSplitter As System.Windows.Forms.Splitter
+    Public WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents CompiledBanisTree As Infragistics.Win.UltraWinTree.UltraTree
+    Friend WithEvents ExplorerBarContainerOne As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents GuruGranthSahibTree As Infragistics.Win.UltraWinTree.UltraTree
+    Friend WithEvents ExplorerBarContainerTwo As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents AmritKeertanTree As Infragistics.Win.UltraWinTree.UltraTree
+    Friend WithEvents PrintDocument As System.Drawing.Printing.PrintDocument
+    Friend WithEvents ExplorerBarContainerFive As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents ExplorerBarContainerThree As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents DasamGranthTree As Infragistics.Win.UltraWinTree.UltraTree
+    Friend WithEvents ExplorerBarContainerFour As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents BhaiGurdaasTree As Infragistics.Win.UltraWinTree.UltraTree
+    Friend WithEvents ExplorerBar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+    Friend WithEvents ExplorerBarContainerSix As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents HukamnamasTree As Infragistics.Win.UltraWinTree.UltraTree
+    Friend WithEvents SearchingLabel As System.Windows.Forms.Label
+    Friend WithEvents SearchingPanel As System.Windows.Forms.Panel
+    Friend WithEvents PrintDialog As System.Windows.Forms.PrintDialog
+    Friend WithEvents RichTextBox As RichTextBoxEx
+    Friend WithEvents HistoryGrid As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents FourthLabel As System.Windows.Forms.Label
+    Friend WithEvents FifthLabel As System.Windows.Forms.Label
+    Friend WithEvents SixthLabel As System.Windows.Forms.Label
+    Friend WithEvents TagsGrid As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents PresentTagsButton As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents SplitShabadButton As Infragistics.Win.Misc.UltraButton
+End Class

@@ -1,0 +1,83 @@
+Option Explicit On 
+Imports Infragistics.Win.UltraWinGrid
+
+Public Class frmPresent
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+        Dim ds As New Infragistics.Win.UltraWinDataSource.UltraDataSource
+        ' Both combos share this source, so row changes show in both.
+        EnglishFontCombo.DataSource = ds
+        GurmukhiFontCombo.DataSource = ds
+
+        'add the columns
+        ds.Band.ResetColumns()
+        ds.Band.Columns.Add("Font Size", GetType(String))
+
+        'add the rows
+        ds.Rows.SetCount(33)
+        For i As Int16 = 1 To 32
+            ' Rows 0 to 31 hold 8, 10, ... 70 (row i-1 gets 8 + (i-1)*2).
+            ds.Rows(i - 1).Item("Font Size") = 8 + (i - 1) * 2
+        Next
+
+        EnglishFontCombo.Rows(0).Selected = True
+        GurmukhiFontCombo.Rows(0).Selected = True
+
+        AddHandler SearchButton.Click, AddressOf SearchButton_Click
+        AddHandler SubSearchList.DoubleClick, AddressOf SubSearchList_DoubleClick
+    End Sub
+
+#End Region
+
+    Private Sub DisplayHTML(ByVal Gurmukhi As String, ByVal English As String)
+        ' The browser Document cannot be written while it is still loading; DoEvents lets the load
+        ' finish, but other handlers may run meanwhile.
+        While Browser.Busy
+            Application.DoEvents()
+        End While
+
+        Browser.Document.body.innerhtml = ""
+        Browser.Document.body.innerhtml = HTMLForLine(Gurmukhi, English, False)
+    End Sub
+
+    Private Sub BackButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BackButton.Click
+        Me.Close()
+    End Sub
+
+    Private Sub DisplayAnItem(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShabadList.SelectedIndexChanged
+        ' This also fires when the selection is cleared, leaving nothing to show.
+        If ShabadList.SelectedItems.Count = 0 Then Exit Sub
+        DisplayHTML(ShabadList.SelectedItems(0).Text, CStr(ShabadList.SelectedItems(0).Tag))
+    End Sub
+
+    Private Sub SubSearchList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubSearchList.Click
+
+    End Sub
+
+    Private Sub FillList(ByVal List As System.Windows.Forms.ListView, ByVal ds As DataSet)
+        Dim row As DataRow
+        'clear it
+        List.Items.Clear()
+
+        'fill the listview with the data
+        With ds.Tables(0)
+            For Each row In .Rows
+                If Not IsDBNull(row.Item("WriterID")) Then
+                    Dim li As ListViewItem = List.Items.Add(row.Item("Gurmukhi"))
+                    ' DisplayAnItem reads Text as the Gurmukhi line and Tag as its English.
+                    li.Tag = row.Item("English").ToString
+
+                End If
+            Next
+        End With
+    End Sub
+End Class
