@@ -205,7 +205,9 @@ namespace Infragistics.Win.SupportDialogs.FormattedTextEditor
 
         private void SetSelectedText(string newText)
         {
-            int ret = SendMessage(this.txtXMLValue.Handle, EM_REPLACESEL, 1, newText);
+            // EM_REPLACESEL sent through user32 does nothing under Mono; the TextBox's own SelectedText
+            // setter replaces the selection the same way (undoable) on every platform.
+            this.txtXMLValue.SelectedText = newText;
         }
 
         private Infragistics.Win.FormattedLinkLabel.FormattedLinkEditor LinkEditor
@@ -293,7 +295,7 @@ namespace Infragistics.Win.SupportDialogs.FormattedTextEditor
             {
                 case TAB_RAW_TEXT:
                     specificTools = new string[] {
-                                                     "Font", "Less Than", "Greater Than", "Line Break", "Ampersand"};
+                                                     "Font", "Less than", "Greater than", "Line Break", "Ampersand"};
                     break;
                 case TAB_VALUE:
                     specificTools = new string[] { 
@@ -850,7 +852,7 @@ namespace Infragistics.Win.SupportDialogs.FormattedTextEditor
 				case "Back Color":
 					PopupColorPickerTool bgColorTool = (PopupColorPickerTool)e.Tool;
 					System.Drawing.Color bgColor = bgColorTool.SelectedColor;
-					bool bgIsDefault = bgColor.IsSystemColor && bgColor == System.Drawing.SystemColors.WindowText;
+					bool bgIsDefault = bgColor.IsSystemColor && bgColor == System.Drawing.SystemColors.Window;
 
 					if (bgIsDefault)
 						info.ClearStyleAttributes(new string[]{ "background-color" });

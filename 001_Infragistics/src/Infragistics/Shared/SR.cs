@@ -16,7 +16,7 @@ namespace Infragistics.Shared
 			// The list is semicolon separated and empty entries are skipped. The array therefore
 			// holds exactly one ResourceManager per non-empty name, and lookups try them in this
 			// order.
-			string resourceNames = "Infragistics.Win.UltraWinCalcManager.FormulaBuilder.strings";
+			string resourceNames = AssemblyRef.BaseResourceName;
 			string[] names = resourceNames.Split( new char[] { ';' } );
 
 			// count the non-empty resource names
