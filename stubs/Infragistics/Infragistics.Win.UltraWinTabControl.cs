@@ -104,6 +104,9 @@ namespace Infragistics.Win.UltraWinTabControl
     public class UltraTabPageControl : TabPage
     {
         public UltraTab Tab { get; internal set; }
+        /// <summary>The tab control sizes its pages, and anchors place what is on them: the form's autoscaling leaves the page
+        /// and its controls alone (under Mono it would move anchored controls a second time, off the page).</summary>
+        protected override void ScaleCore(float dx, float dy) { }
     }
 
     /// <summary>The page of controls shared by every tab (kept aside: nothing is shared here).</summary>

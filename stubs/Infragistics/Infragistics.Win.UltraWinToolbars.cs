@@ -486,6 +486,8 @@ namespace Infragistics.Win.UltraWinToolbars
         public ToolbarStyle Style { get; set; }
 
         public event ToolClickEventHandler ToolClick;
+        /// <summary>Lets the user draw elements of the toolbars and menus (here: the image area of list tool items).</summary>
+        public Infragistics.Win.IUIElementDrawFilter DrawFilter { get; set; }
         private readonly ToolbarEventManager eventManager = new ToolbarEventManager();
         private bool enabled = true;
         public ToolbarEventManager EventManager { get { return eventManager; } }
@@ -1036,6 +1038,9 @@ namespace Infragistics.Win.UltraWinToolbars
         public string Text { get; set; }
         public bool Enabled { get; set; }
         public int Index { get; private set; }
+        public object Tag { get; set; }
+        /// <summary>The items collection (of the list tool) that holds the item.</summary>
+        public ListToolItemsCollection ParentCollection { get; internal set; }
         public override string ToString() { return Text; }
     }
 
@@ -1044,8 +1049,11 @@ namespace Infragistics.Win.UltraWinToolbars
         private readonly List<ListToolItem> items = new List<ListToolItem>();
         public int Count { get { return items.Count; } }
         public ListToolItem this[int index] { get { return items[index]; } }
-        public ListToolItem Add(string key, string text) { ListToolItem item = new ListToolItem(key, text, items.Count); items.Add(item); return item; }
+        public ListToolItem Add(string key, string text) { ListToolItem item = new ListToolItem(key, text, items.Count); item.ParentCollection = this; items.Add(item); return item; }
         public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
+        internal ListTool listTool;
+        /// <summary>The list tool the items belong to.</summary>
+        public ListTool ListTool { get { return listTool; } }
     }
 
     /// <summary>A list of items shown in a menu, one of which is selected.</summary>
@@ -1053,7 +1061,7 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         private readonly ListToolItemsCollection items = new ListToolItemsCollection();
         private int selectedItemIndex = -1;
-        public ListTool(string key) : base(key) { }
+        public ListTool(string key) : base(key) { items.listTool = this; }
         public ListToolItemsCollection ListToolItems { get { return root != null ? ((ListTool)root).ListToolItems : items; } }
         public int SelectedItemIndex
         {
@@ -1081,6 +1089,8 @@ namespace Infragistics.Win.UltraWinToolbars
                     {
                         ListToolItem listItem = li;
                         ToolStripMenuItem item = new ToolStripMenuItem(li.Text) { Name = li.Key, Enabled = li.Enabled && tool.SharedProps.Enabled, Checked = list.SelectedItemIndex == li.Index };
+                        // The item's image area is an image element, drawn through the manager's draw filter.
+                        if (m.DrawFilter != null) item.Paint += (sender, pe) => ListToolItemUIElement.DrawImageArea(m.DrawFilter, listItem, (ToolStripItem)sender, pe.Graphics);
                         item.Click += delegate
                         {
                             list.SelectedItemIndex = listItem.Index;
@@ -1110,6 +1120,30 @@ namespace Infragistics.Win.UltraWinToolbars
                     items.Add(item);
                 }
             }
+        }
+    }
+}
+
+namespace Infragistics.Win.UltraWinToolbars
+{
+    /// <summary>The element of a list tool item in a menu (context: the item); its image area is an image element.</summary>
+    internal class ListToolItemUIElement : Infragistics.Win.UIElement
+    {
+        private readonly ListToolItem item;
+        internal ListToolItemUIElement(Infragistics.Win.UIElement parent, ListToolItem item) : base(parent) { this.item = item; }
+        protected override object PrimaryContext { get { return item; } }
+
+        internal static void DrawImageArea(Infragistics.Win.IUIElementDrawFilter filter, ListToolItem item, ToolStripItem menuItem, Graphics g)
+        {
+            Infragistics.Win.ControlUIElementBase root = new Infragistics.Win.ControlUIElementBase(menuItem.Owner) { DrawFilter = filter };
+            root.Rect = new Rectangle(Point.Empty, menuItem.Size);
+            ListToolItemUIElement itemElement = new ListToolItemUIElement(root, item) { Rect = root.Rect };
+            Size size = new Size(16, 16);
+            Infragistics.Win.ImageUIElementBase image = new Infragistics.Win.ImageUIElementBase(itemElement, null)
+            {
+                Rect = new Rectangle(new Point(4, (menuItem.Height - size.Height) / 2), size)
+            };
+            image.Draw(g, root.Rect, false, Infragistics.Win.AlphaBlendMode.Disabled, false);
         }
     }
 }

@@ -390,6 +390,34 @@ namespace Infragistics.Win.UltraWinTree
             }
         }
 
+        /// <summary>With a draw filter (DrawMode OwnerDrawText) each node's image is an image element in the node's element, drawn through it.</summary>
+        protected override void OnDrawNode(DrawTreeNodeEventArgs e)
+        {
+            base.OnDrawNode(e);
+            e.DrawDefault = true;
+            UltraTreeNode node = e.Node as UltraTreeNode;
+            // Mono's default owner-draw text of the selected node is white on white: draw it highlighted here.
+            if ((e.State & TreeNodeStates.Selected) != 0 && node != null)
+            {
+                e.DrawDefault = false;
+                Rectangle text = new Rectangle(node.Bounds.X, node.Bounds.Y, TextRenderer.MeasureText(node.Text, node.NodeFont ?? Font).Width + 2, node.Bounds.Height);
+                e.Graphics.FillRectangle(SystemBrushes.Highlight, text);
+                TextRenderer.DrawText(e.Graphics, node.Text, node.NodeFont ?? Font, text, SystemColors.HighlightText, TextFormatFlags.VerticalCenter | TextFormatFlags.Left);
+            }
+            Infragistics.Win.IUIElementDrawFilter drawFilter = UIElement.DrawFilter;
+            if (drawFilter == null || node == null || ImageList == null || node.Bounds.IsEmpty) return;
+            int index = node.ImageIndex >= 0 ? node.ImageIndex : ImageIndex;
+            Image image = index >= 0 && index < ImageList.Images.Count ? ImageList.Images[index] : null;
+            Size size = ImageList.ImageSize;
+            Infragistics.Win.ControlUIElementBase root = UIElement;
+            TreeNodeUIElement nodeElement = new TreeNodeUIElement(root, node);
+            Infragistics.Win.ImageUIElement imageElement = new Infragistics.Win.ImageUIElement(nodeElement, image)
+            {
+                Rect = new Rectangle(node.Bounds.Left - size.Width - 1, node.Bounds.Top + (node.Bounds.Height - size.Height) / 2, size.Width, size.Height)
+            };
+            imageElement.Draw(e.Graphics, imageElement.Rect, false, Infragistics.Win.AlphaBlendMode.Disabled, false);
+        }
+
         protected override void OnBeforeSelect(TreeViewCancelEventArgs e)
         {
             base.OnBeforeSelect(e);
@@ -862,7 +890,8 @@ namespace Infragistics.Win.UltraWinTree
             {
                 int want = kv.Key.LayoutInfo.PreferredCellSize.Width;
                 if (want <= 0) continue;
-                if (labelsBeside && LabelPosition(kv.Key) != NodeLayoutLabelPosition.None) want += LabelWidth;
+                NodeLayoutLabelPosition pos = LabelPosition(kv.Key);
+                if (labelsBeside && (pos == NodeLayoutLabelPosition.Left || pos == NodeLayoutLabelPosition.Right)) want += LabelWidth;
                 int each = (want + kv.Value.Width - 1) / kv.Value.Width;
                 for (int i = kv.Value.X; i < kv.Value.Right; i++) w[i] = Math.Max(w[i] == UnitWidth ? 0 : w[i], each);
             }
@@ -1010,7 +1039,7 @@ namespace Infragistics.Win.UltraWinTree
         public UltraTreeColumnSettings ColumnSettings { get { if (columnSettings == null) columnSettings = new UltraTreeColumnSettings(this); return columnSettings; } }
         public Override Override { get { return treeOverride; } }
         public IUIElementCreationFilter CreationFilter { get { return UIElement.CreationFilter; } set { UIElement.CreationFilter = value; UIElement.DirtyChildElements(true); } }
-        public IUIElementDrawFilter DrawFilter { get { return UIElement.DrawFilter; } set { UIElement.DrawFilter = value; Invalidate(); } }
+        public IUIElementDrawFilter DrawFilter { get { return UIElement.DrawFilter; } set { UIElement.DrawFilter = value; DrawMode = value != null ? TreeViewDrawMode.OwnerDrawText : TreeViewDrawMode.Normal; Invalidate(); } }
         public ViewStyle ViewStyle
         {
             get { return viewStyle; }
@@ -1126,6 +1155,8 @@ namespace Infragistics.Win.UltraWinTree
                 if (item != null && SelectionManager.OnDragStart(item, pressPoint)) { dragging = true; Capture = true; UIElement.SetMouseCapture(true); }
                 return;
             }
+            // A drag that began on a handle resizes (or re-spans) as the mouse moves.
+            if (adjusting != null && e.Button == MouseButtons.Left) pressPoint = ApplyAdjustment(pressPoint, e.Location);
             UIElement adjustable = adjusting ?? UIElement.AdjustableElementFromPoint(e.Location, UIElementInputType.MouseMove);
             Cursor cursor = adjustable == null ? null : adjustable.GetAdjustableCursor(e.Location) ?? adjustable.Cursor;
             if (adjustable != null && cursor == null) cursor = NearRight(adjustable, e.Location) ? Cursors.VSplit : Cursors.HSplit;
@@ -1148,7 +1179,7 @@ namespace Infragistics.Win.UltraWinTree
             if (IsColumnView)
             {
                 if (dragging) { dragging = false; Capture = false; UIElement.SetMouseCapture(false); SelectionManager.OnDragEnd(false); }
-                else if (adjusting != null) { Capture = false; UIElement.SetMouseCapture(false); ApplyAdjustment(pressPoint, e.Location); }
+                else if (adjusting != null) { Capture = false; UIElement.SetMouseCapture(false); }
                 adjusting = null; pressed = null;
             }
             base.OnMouseUp(e);
@@ -1156,30 +1187,35 @@ namespace Infragistics.Win.UltraWinTree
 
         private static bool NearRight(UIElement element, Point p) { return Math.Abs(p.X - element.Rect.Right) <= element.Rect.Width / 2 && element.Rect.Height > element.Rect.Width ? true : Math.Abs(p.X - element.Rect.Right) < Math.Abs(p.Y - element.Rect.Bottom); }
 
-        /// <summary>Resizes (or, in span mode, re-spans) the cell or label whose right or bottom edge the drag began on.</summary>
-        private void ApplyAdjustment(Point from, Point to)
+        /// <summary>Resizes (or, in span mode, re-spans by whole units) the cell or label whose right or bottom edge is at the
+        /// drag's last point; gives the point the drag has been applied up to.</summary>
+        private Point ApplyAdjustment(Point from, Point to)
         {
             UIElement target = null;
             foreach (UIElement e in EdgeElements(UIElement))
                 if (ColumnLayout.OnEdge(e.Rect, from) || (e.Rect.Right - from.X <= ColumnLayout.Edge + 2 && from.X - e.Rect.Right <= ColumnLayout.Edge + 2 && from.Y >= e.Rect.Top && from.Y <= e.Rect.Bottom)
                     || (e.Rect.Bottom - from.Y <= ColumnLayout.Edge + 2 && from.Y - e.Rect.Bottom <= ColumnLayout.Edge + 2 && from.X >= e.Rect.Left && from.X <= e.Rect.Right))
                 { target = e; break; }
-            if (target == null) return;
+            if (target == null) return from;
             UltraTreeNodeColumn column = target.GetContext(typeof(UltraTreeNodeColumn), true) as UltraTreeNodeColumn;
-            if (column == null) return;
+            if (column == null) return from;
             bool horizontal = Math.Abs(from.X - target.Rect.Right) <= Math.Abs(from.Y - target.Rect.Bottom);
             int delta = horizontal ? to.X - from.X : to.Y - from.Y;
             UltraTreeNodeLayoutInfo li = column.LayoutInfo;
             ITreeDesignInfo info = this;
             if (info.ForceSpanResizeMode)
             {
-                int units = (int)Math.Round(delta / (double)(horizontal ? ColumnLayout.UnitWidth : ColumnLayout.UnitHeight));
+                int unit = horizontal ? ColumnLayout.UnitWidth : ColumnLayout.UnitHeight;
+                int units = (int)Math.Round(delta / (double)unit);
+                if (units == 0) return from;
                 if (horizontal) li.SpanX = Math.Max(1, li.SpanX + units); else li.SpanY = Math.Max(1, li.SpanY + units);
+                return horizontal ? new Point(from.X + units * unit, from.Y) : new Point(from.X, from.Y + units * unit);
             }
             else if (target is UltraTreeNodeColumnHeaderUIElement)
                 li.PreferredLabelSize = new Size(Math.Max(8, target.Rect.Width + (horizontal ? delta : 0)), Math.Max(8, target.Rect.Height + (horizontal ? 0 : delta)));
             else
                 li.PreferredCellSize = new Size(Math.Max(8, target.Rect.Width + (horizontal ? delta : 0)), Math.Max(8, target.Rect.Height + (horizontal ? 0 : delta)));
+            return horizontal ? new Point(to.X, from.Y) : new Point(from.X, to.Y);
         }
 
         private static IEnumerable<UIElement> EdgeElements(UIElement parent)

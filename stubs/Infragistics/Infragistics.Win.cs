@@ -241,7 +241,8 @@ namespace Infragistics.Win
                     UIElement found = childElements[i].ElementFromPoint(point, ignoreDisabled, inputType);
                     if (found != null) return found;
                 }
-            return WantsInputNotification(inputType, point) ? this : null;
+            // Mouse asks for the element under the point whatever input it takes.
+            return inputType == UIElementInputType.Mouse || WantsInputNotification(inputType, point) ? this : null;
         }
 
         /// <summary>The innermost adjustable element (a resize handle) whose adjustable area holds the point.</summary>

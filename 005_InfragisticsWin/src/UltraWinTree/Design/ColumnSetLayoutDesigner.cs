@@ -1178,7 +1178,7 @@ namespace Infragistics.Win.UltraWinTree.Design
 				bool separateElementLayout = this.LabelStyleResolved == NodeLayoutLabelStyle.SeparateElement;
 				foreach ( ListToolItem item in listTool.ListToolItems )
 				{
-					NodeLayoutLabelPosition pos = (NodeLayoutLabelPosition)System.Enum.Parse( type, item.Text );
+					NodeLayoutLabelPosition pos = (NodeLayoutLabelPosition)System.Enum.Parse( type, item.Key );
 
 					// When labels are not a separate element, AboveCell, BelowCell and Default are
 					// disabled. Every position is allowed when the resolved style is
