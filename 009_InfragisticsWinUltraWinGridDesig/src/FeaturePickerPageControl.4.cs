@@ -58,7 +58,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
 						// that may be made to the grid don't get applied to it.
 						//						
 						if ( this.fireDirtyStateChangedInOnPropertyChangedDeferred )
-							this.f( this, EventArgs.Empty );
+							this.OnSettingsDirty( EventArgs.Empty );
 
 						if ( ! gridDataStructuresEquivalent )
 						{

@@ -312,7 +312,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
 				this.SetNodeCheckedState( FEATURENODE_ALLOWADDNEW_TEMPLATEBOTTOM, true );
 			else if ( fromGrid.DisplayLayout.Override.AllowAddNew == AllowAddNew.TemplateOnTop )
 				this.SetNodeCheckedState( FEATURENODE_ALLOWADDNEW_TEMPLATETOP, true );
-			else if ( fromGrid.DisplayLayout.Override.AllowAddNew == AllowAddNew.TemplateOnTopWithRepeat )
+			else if ( fromGrid.DisplayLayout.Override.AllowAddNew == AllowAddNew.TemplateOnTopWithTabRepeat )
 				this.SetNodeCheckedState( FEATURENODE_ALLOWADDNEW_TEMPLATETOPREP, true );
 			else if ( fromGrid.DisplayLayout.Override.AllowAddNew == AllowAddNew.FixedAddRowOnTop )
 				this.SetNodeCheckedState( FEATURENODE_ALLOWADDNEW_FIXEDADDROWONTOP, true );

@@ -5,6 +5,15 @@ namespace Infragistics.Win.UltraWinGrid.Design
 {
     internal partial class FeaturePickerPageControl : System.Windows.Forms.UserControl, IToolTipItem
     {
+        // Feature node key -> case number of treeFeatures_AfterCheck; built on first use.
+        private static Hashtable s_hashTreeNodes;
+
+        private void OnSettingsDirty( EventArgs e )
+        {
+            if ( null != this.f )
+                this.f( this, e );
+        }
+
         /// <summary>
         /// Runs after any node in the feature tree changes its check state. It copies the matching
         /// setting onto both gridTemp and gridPreviewFeatures so the two layouts stay the same,
@@ -339,7 +348,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
                         // update the designtime grid
                         this.gridTemp.DisplayLayout.ScrollBounds =
                         this.gridPreviewFeatures.DisplayLayout.ScrollBounds =
-                            ScrollBounds.ScrollToLastItem;
+                            ScrollBounds.ScrollToFill;
                     }
                     break;
 
@@ -348,7 +357,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
                         // update the designtime grid
                         this.gridTemp.DisplayLayout.ScrollBounds =
                         this.gridPreviewFeatures.DisplayLayout.ScrollBounds =
-                            ScrollBounds.ScrollToFill;
+                            ScrollBounds.ScrollToLastItem;
                     }
                     break;
 
@@ -664,7 +673,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
                             // update the designtime grid
                             this.gridTemp.DisplayLayout.Override.FilterOperatorLocation =
                                 this.gridPreviewFeatures.DisplayLayout.Override.FilterOperatorLocation =
-                                FilterOperatorLocation.WithOperand;
+                                FilterOperatorLocation.Hidden;
                         }
                         break;
 
@@ -682,7 +691,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
                             // update the designtime grid
                             this.gridTemp.DisplayLayout.Override.FilterOperatorLocation =
                                 this.gridPreviewFeatures.DisplayLayout.Override.FilterOperatorLocation =
-                                FilterOperatorLocation.Hidden;
+                                FilterOperatorLocation.WithOperand;
                         }
                         break;
 

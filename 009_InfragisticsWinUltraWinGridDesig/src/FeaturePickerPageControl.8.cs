@@ -38,6 +38,9 @@ namespace Infragistics.Win.UltraWinGrid.Design
             }
         }				
 
+		// Backing field of DirtyStateChanged.
+		private EventHandler f;
+
 		public event EventHandler DirtyStateChanged
 		{
 			// Synchronized locks add and remove so that concurrent subscriptions do not lose

@@ -403,7 +403,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
                 case FEATURENODE_ROWSIZING_FREE:
                     return "DisplayLayout.Override.RowSizing = RowSizing.Free";
                 case FEATURENODE_ROWSIZING_SYNCHRONIZED:
-                    return "DisplayLayout.Override.RowSizing = RowSizing.Sychronized";
+                    return "DisplayLayout.Override.RowSizing = RowSizing.Synchronized";
                 case FEATURENODE_ROWSIZING_AUTOFIXED:
                     return "DisplayLayout.Override.RowSizing = RowSizing.AutoFixed";
                 case FEATURENODE_ROWSIZING_AUTOFREE:
