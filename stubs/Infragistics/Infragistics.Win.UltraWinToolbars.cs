@@ -724,6 +724,8 @@ namespace Infragistics.Win.UltraWinToolbars
                 if (state != null)
                 {
                     CheckBox check = new CheckBox { Appearance = System.Windows.Forms.Appearance.Button, AutoCheck = false, Checked = state.Checked };
+                    // a checked tool is lit, as the ribbon shows it
+                    check.CheckedChanged += delegate { check.BackColor = check.Checked ? Color.FromArgb(255, 210, 130) : SystemColors.Control; };
                     tool.AddStateHandler(delegate { check.Checked = state.Checked; });
                     button = check;
                 }
@@ -731,7 +733,7 @@ namespace Infragistics.Win.UltraWinToolbars
                 button.Text = tool.CaptionResolved;
                 button.Name = tool.Key;
                 button.FlatStyle = FlatStyle.Standard;
-                button.BackColor = SystemColors.Control;
+                button.BackColor = state != null && state.Checked ? Color.FromArgb(255, 210, 130) : SystemColors.Control;
                 Image img = tool.ImageResolved(large);
                 if (img != null) { button.Image = img; button.TextImageRelation = large ? TextImageRelation.ImageAboveText : TextImageRelation.ImageBeforeText; }
                 button.AutoSize = true;

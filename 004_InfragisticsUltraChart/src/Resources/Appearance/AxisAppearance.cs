@@ -1081,9 +1081,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		
 		public void ResetTimeAxisStyle()
 		{
-			// This checks labelAppearance, not timeAxisAppearance. When labels exist, it calls
-			// ResetTimeAxisStyle on the current TimeAxisStyle.
-			if ( labelAppearance != null )
+			// An existing TimeAxisStyle is reset in place; a missing one is created anew.
+			if ( timeAxisAppearance != null )
 			{
 				this.TimeAxisStyle.ResetTimeAxisStyle();
 			}
@@ -1201,11 +1200,14 @@ namespace Infragistics.UltraChart.Resources.Appearance
 
         public override void SetComponent(IChartComponent component)
 		{
-			// The handler is removed from the old component when the component changes.
-			// Subscribing to the new component is not done here.
+			// The handler moves from the old component to the new one when the component changes.
 			if( this.component != null && this.component != component )
 			{
 				this.component.Subscribe("-ChartTypeChanged", chartTypeChangedHandler);
+			}
+			if( this.axisNumber == Infragistics.UltraChart.Shared.Styles.AxisNumber.Y_Axis && component != null && this.component != component )
+			{
+				component.Subscribe("+ChartTypeChanged", chartTypeChangedHandler);
 			}
 			base.SetComponent(component);
 			MajorGridLines.SetComponent(component);

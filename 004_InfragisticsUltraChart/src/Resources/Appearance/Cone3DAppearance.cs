@@ -93,7 +93,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		/// <summary>
 		/// Specifies what axis of the displayed hierarchical values should correspond to the depth (in pixels) of the outer-most chart ‘ring’.
 		/// </summary>
-		[DefaultValue(HierarchicalChartAxis.HeightAndRadius)]
+		[DefaultValue(HierarchicalChartAxis.HeightWithSlopeConstant)]
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
 		[NotifyParentProperty(true)]
 		[ LocalizedDescription("SR_20062_26")]
@@ -233,7 +233,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		/// <summary>
 		/// Specifies what axis of the displayed hierarchical values should correspond to the depth (in pixels) of the outer-most chart ‘ring’.
 		/// </summary>
-		[DefaultValue( HierarchicalChartAxis.HeightAndRadius )]
+		[DefaultValue( HierarchicalChartAxis.HeightWithSlopeConstant )]
 		[DesignerSerializationVisibility( DesignerSerializationVisibility.Visible )]
 		[NotifyParentProperty( true )]
 		[LocalizedDescription( "SR_20062_26" )]

@@ -160,9 +160,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
 
         protected override AxisLabelLayoutBehavior OnClone()
         {
-            // OnClone returns a new instance with default settings, unlike Clone, which copies
-            // Enabled, EnableRollback and UseOnlyToPreventCollisions.
-            return new DefaultPostAxisLabelLayoutBehavior(this.ChartComponent);
+            // Clone copies Enabled, EnableRollback and UseOnlyToPreventCollisions.
+            return this.Clone();
         }
 
         #region Clone

@@ -182,21 +182,23 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			{
 				DataTable table = (System.Data.DataTable)this.Data.DataSource;
 
-				// Only the label column is checked for existence. A value column name that is
-				// missing from the table, including the default "", makes the row indexer throw
-				// ArgumentException.
+				// Only the label column is checked for existence. An X, Y or Z column name that is
+				// missing from the table makes the row indexer throw ArgumentException.
 				bool labelColumnUsable = ( this.Data.LabelColumn != null && table.Columns.Contains( this.Data.LabelColumn ) );
 
-				// Every row is read. RowState is not checked here.
+				// Deleted rows are skipped.
 				for ( int i = 0; i < table.Rows.Count; i++ )
 				{
+					if ( table.Rows[ i ].RowState == DataRowState.Deleted )
+						continue;
 					FourDimensionalNumericDataPoint item = 
 						new FourDimensionalNumericDataPoint();
 					
 
 					// obj_z is read from ValueWColumn and obj_t from ValueZColumn. The variable
 					// letters do not match the column letters, so keep this mapping when editing.
-					Object obj_z = table.Rows[ i ][ this.Data.ValueWColumn ];
+					// W is optional: no DataBind sets ValueWColumn, so an unset W reads as 0.
+					Object obj_z = this.Data.ValueWColumn != null && this.Data.ValueWColumn.Length > 0 ? table.Rows[ i ][ this.Data.ValueWColumn ] : (object)0.0d;
 					Object obj_x = table.Rows[ i ][ this.Data.ValueXColumn ];
 					Object obj_y = table.Rows[ i ][ this.Data.ValueYColumn ];
 					Object obj_t = table.Rows[ i ][ this.Data.ValueZColumn ];

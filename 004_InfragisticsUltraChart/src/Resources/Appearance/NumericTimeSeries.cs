@@ -175,9 +175,11 @@ namespace Infragistics.UltraChart.Resources.Appearance
 				// throw on the first row read.
 				bool labelColumnUsable = ( Data.LabelColumn != null && table.Columns.Contains( Data.LabelColumn ) );
 
-				// Every row is read, including Deleted ones, unlike NumericSeries.
+				// Deleted rows are skipped, as in NumericSeries.
 				for (int i = 0; i < table.Rows.Count; i++)
 				{
+					if (table.Rows[i].RowState == DataRowState.Deleted)
+						continue;
 					NumericTimeDataPoint item = new NumericTimeDataPoint();
 
 					Object obj = table.Rows[i][Data.ValueColumn];

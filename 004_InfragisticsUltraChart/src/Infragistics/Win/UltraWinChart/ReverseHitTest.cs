@@ -29,10 +29,11 @@ namespace Infragistics.Win.UltraWinChart
 			set
 			{
 				_Hull = value;
-				if(_Hull != null)
+				// The center is the integer average of the hull points. For example, (0,0) and
+				// (4,2) give (2,1). It is computed afresh each time Hull is set.
+				_Center = new System.Drawing.Point();
+				if(_Hull != null && _Hull.Length > 0)
 				{
-					// The center is the integer average of the hull points. For example, (0,0) and
-					// (4,2) give (2,1). Setting Hull adds to the current center value.
 					foreach(System.Drawing.Point p in _Hull)
 					{
 						_Center.X += p.X;
