@@ -10,7 +10,7 @@ Public Class PDFHelper
 
     Public Sub New(ByVal FileName As String, ByVal FooterText As String, ByVal Portrait As Boolean)
 
-        If Portrait Then
+        If Not Portrait Then
             document = New Document(PageSize.A4.Rotate)
         Else
             document = New Document()

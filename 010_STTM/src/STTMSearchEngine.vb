@@ -110,6 +110,7 @@ Public Class STTMSearchEngine
 
             Case IDTypeEnum.Pangthee
 
+                Return mcnSTTM.GetDataSet("SELECT * FROM Shabad WHERE ID = ?", New Object() {ID}, TableName)
 
             Case IDTypeEnum.Vaar
 
@@ -117,9 +118,76 @@ Public Class STTMSearchEngine
 
             Case IDTypeEnum.Pannaa
 
+                Return mcnSTTM.GetDataSet("SELECT * FROM Shabad WHERE SourceID = 'G' AND PageNo = ? ORDER BY ID", New Object() {ID}, TableName)
+
         End Select
 
         Return mcnSTTM.GetDataSet(strSql, TableName)
+
+    End Function
+
+    ''' <summary>
+    ''' Values fill the query's ? markers in their order.
+    ''' </summary>
+    Public Function GetDataSet(ByVal Sql As String, ByVal Values() As Object, Optional ByVal TableName As String = "TBL") As DataSet
+
+        Return mcnSTTM.GetDataSet(Sql, Values, TableName)
+
+    End Function
+
+    ''' <summary>
+    ''' The keyword search: the lines whose Gurmukhi and English match the text in the way their search types say,
+    ''' narrowed by Raag, Writer and Source as the ribbon's lists give them (an ID, or a group such as AllGurus or NoRaag).
+    ''' </summary>
+    Public Function Search(ByVal Gurmukhi As String, ByVal GurmukhiType As String, ByVal English As String, ByVal EnglishType As String, ByVal Raag As String, ByVal Writer As String, ByVal Source As String, Optional ByVal TableName As String = "TBL") As DataSet
+
+        Dim Conditions As New ArrayList
+        Dim Values As New ArrayList
+
+        If Len(Gurmukhi) > 0 Then Conditions.Add("(" & CompileQuery(Gurmukhi, GurmukhiType, "Gurmukhi") & ")")
+        If Len(English) > 0 Then Conditions.Add("(" & CompileQuery(English, EnglishType, "English") & ")")
+
+        Select Case Raag
+            Case "", "AllRaags"
+            Case "NoRaag"
+                Conditions.Add("Shabad.RaagID NOT BETWEEN 5 AND 35")
+            Case Else
+                Conditions.Add("Shabad.RaagID = ?")
+                Values.Add(CInt(Raag))
+        End Select
+
+        Select Case Writer
+            Case "", "AllWriters"
+            Case "AllGurus"
+                Conditions.Add("Shabad.WriterID IN (1, 2, 3, 4, 5, 6, 47)")
+            Case "AllBhagats"
+                Conditions.Add("Shabad.WriterID BETWEEN 7 AND 21")
+            Case "AllBhatts"
+                Conditions.Add("Shabad.WriterID BETWEEN 23 AND 46")
+            Case Else
+                Conditions.Add("Shabad.WriterID = ?")
+                Values.Add(CInt(Writer))
+        End Select
+
+        Select Case Source
+            Case "", "All"
+            Case Else
+                Conditions.Add("Shabad.SourceID = ?")
+                Values.Add(Source)
+        End Select
+
+        If Conditions.Count = 0 Then Conditions.Add("1 = 1")
+
+        Return mcnSTTM.GetDataSet(mstrBaseSql & Join(Conditions.ToArray, " AND ") & " ORDER BY Shabad.ID", Values.ToArray, TableName)
+
+    End Function
+
+    ''' <summary>
+    ''' The page search: the lines of that Pannaa of the Guru Granth Sahib.
+    ''' </summary>
+    Public Function Search(ByVal Pannaa As Short, Optional ByVal TableName As String = "TBL") As DataSet
+
+        Return mcnSTTM.GetDataSet(mstrBaseSql & "Shabad.SourceID = 'G' AND Shabad.PageNo = ? ORDER BY Shabad.ID", New Object() {Pannaa}, TableName)
 
     End Function
 

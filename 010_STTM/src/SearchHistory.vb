@@ -3,6 +3,7 @@
 ''' </summary>
 Interface IDataAccess
 	Function GetDataSet(ByVal Sql As String, Optional ByVal TableName As String = "TBL") As DataSet
+	Function GetDataSet(ByVal Sql As String, ByVal Values() As Object, Optional ByVal TableName As String = "TBL") As DataSet
 	Function ExecuteScalar(ByVal Sql As String) As String
 	Function ExecuteNonQuery(ByVal Sql As String) As Integer
 End Interface
@@ -13,4 +14,7 @@ End Interface
 <AttributeUsage(AttributeTargets.All)> _
 Class InfoAttribute : Inherits Attribute
     Private Source As String
+    Public Sub New(ByVal Source As String)
+        Me.Source = Source
+    End Sub
 End Class

@@ -69,7 +69,7 @@ Public Class SmartUpdate
         Dim l As String = ""
         'Call the SmartUpdate Webservice to get new files
         Dim w As New localhost.SmartUpdate
-        w.Url = "http://updates.example/SmartUpdate/SmartUpdate.asmx"
+        w.Url = System.Configuration.ConfigurationManager.AppSettings("SmartUpdateServer") & "/SmartUpdate/SmartUpdate.asmx"
         Dim Map As String = w.GetFileMap("STTM2")
 
         'Load string xml document
@@ -95,7 +95,7 @@ Public Class SmartUpdate
                 AdditionalFileSize = AdditionalFileSize + (CType(i.Current.GetAttribute("FileSize", i.Current.BaseURI), Long) / 1000000)
             Else
                 f = CType(s.Item(i.Current.Value), FileInformation)
-                If f.Version.Length > 0 Then
+                If Len(f.Version) > 0 Then
                     If i.Current.GetAttribute("Version", i.Current.BaseURI) <> f.Version Then
                         l = l & i.Current.Value & "?"
                         AdditionalFileSize = AdditionalFileSize + (CType(i.Current.GetAttribute("FileSize", i.Current.BaseURI), Long) / 1000000)

@@ -251,4 +251,130 @@ Public Class frmAkhand
         MainPanel.Select()
     End Sub
 
+#Region " Reading "
+
+    ''' <summary>
+    ''' The Pannaa being read when the reading was started at a Pannaa; the reading goes on to the next one.
+    ''' </summary>
+    Dim _pannaa As Integer
+
+    Private Sub frmAkhand_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        'The font sizes offered for each kind of line
+        Dim Sizes As New Infragistics.Win.UltraWinDataSource.UltraDataSource
+        Sizes.Band.Columns.Add("Font Size", GetType(String))
+        Sizes.Rows.SetCount(32)
+        For i As Int16 = 0 To 31
+            Sizes.Rows(i).Item("Font Size") = 8 + i * 2
+        Next
+        GurFontCombo.DataSource = Sizes
+        EngFontCombo.DataSource = Sizes
+        PunjFontCombo.DataSource = Sizes
+        GurFontCombo.Rows(8).Selected = True
+        EngFontCombo.Rows(2).Selected = True
+        PunjFontCombo.Rows(2).Selected = True
+
+        'The eleven line pairs, top to bottom
+        gurmukhiTextBoxes = New System.Collections.ArrayList(New Object() {GurmukhiLine0, GurmukhiLine1, GurmukhiLine2, GurmukhiLine3, GurmukhiLine4, GurmukhiLine5, GurmukhiLine6, GurmukhiLine7, GurmukhiLine8, GurmukhiLine9, GurmukhiLine10})
+        englishTextBoxes = New System.Collections.ArrayList(New Object() {EnglishLine0, EnglishLine1, EnglishLine2, EnglishLine3, EnglishLine4, EnglishLine5, EnglishLine6, EnglishLine7, EnglishLine8, EnglishLine9, EnglishLine10})
+
+        'How long a line stays at the top for each speed, in milliseconds (speed 0 is the slowest)
+        Delay = New System.Collections.ArrayList
+        For i As Integer = 0 To 100
+            Delay.Add(CInt(12000 * (101 - i) / 101))
+        Next
+
+        SpeedBox.Text = _speedAkhandPaat.ToString
+        _AutoRefresh = True
+        AddClickHandlers()
+        AddHandler Me.FormClosed, AddressOf frmAkhand_FormClosed
+
+    End Sub
+
+    Private Sub frmAkhand_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        Me.Stopped = True
+    End Sub
+
+    ''' <summary>
+    ''' Opens the reading at a Pannaa (or a shabad, a line or a Vaar) and reads on from there.
+    ''' </summary>
+    Public Sub AkhandPaat(ByVal ID As String, ByVal SourceID As String, ByVal IDType As STTMSearchEngine.IDTypeEnum)
+
+        If IDType = STTMSearchEngine.IDTypeEnum.Pannaa Then _pannaa = CInt(ID)
+        AkhandPaat(SearchEngine.GetDataSet(CInt(ID), IDType))
+
+    End Sub
+
+    ''' <summary>
+    ''' Moves the dataset's lines up through the eleven line pairs, one line at a time at the set speed. The space bar
+    ''' or a click pauses and resumes; closing the window stops. A reading started at a Pannaa goes on to the next Pannaa.
+    ''' </summary>
+    Private Sub ScrollLines()
+
+        Dim Waited As Integer
+
+        lineCurrent = 0
+        Do While Continueing And Not Stopped
+
+            If lineCurrent >= ds.Tables(0).Rows.Count Then
+                If _pannaa = 0 Then Exit Do
+                Dim NextPannaa As DataSet = SearchEngine.GetDataSet(_pannaa + 1, STTMSearchEngine.IDTypeEnum.Pannaa)
+                If NextPannaa.Tables(0).Rows.Count = 0 Then Exit Do
+                _pannaa += 1
+                ds = NextPannaa
+                lineCurrent = 0
+            End If
+
+            ShowLines()
+
+            Waited = 0
+            Do
+                Application.DoEvents()
+                If Stopped Or Me.IsDisposed Then Exit Sub
+                If _AutoRefresh Then ShowLines()
+                System.Threading.Thread.Sleep(20)
+                If Not SpaceBarPause Then Waited += 20
+            Loop While Waited < CInt(Delay(_speedAkhandPaat))
+
+            lineCurrent += 1
+        Loop
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the current line and the ten after it into the line pairs, in the chosen font sizes.
+    ''' </summary>
+    Private Sub ShowLines()
+
+        Dim Row As DataRow
+        Dim Gurmukhi As String
+
+        _AutoRefresh = False
+        For I As Integer = 0 To gurmukhiTextBoxes.Count - 1
+            If lineCurrent + I < ds.Tables(0).Rows.Count Then
+                Row = ds.Tables(0).Rows(lineCurrent + I)
+                Gurmukhi = CStr(Row("Gurmukhi"))
+                If Not SearchEngine Is Nothing AndAlso SearchEngine.Bisrams Then Gurmukhi = InsertSeparators(Gurmukhi, Row("Bisram").ToString)
+                If Not SearchEngine Is Nothing AndAlso SearchEngine.LarreeVaar Then Gurmukhi = Gurmukhi.Replace(" ", "")
+                englishTextBoxes.Item(I).Text = Row("English").ToString
+            Else
+                Gurmukhi = ""
+                englishTextBoxes.Item(I).Text = ""
+            End If
+            englishTextBoxes.Item(I).Font = New System.Drawing.Font("Verdana", CType(EngFontCombo.Text, Single))
+            If TransliterationCheck.Checked Then
+                englishTextBoxes.Item(I).Tag = Gurmukhi
+                gurmukhiTextBoxes.Item(I).Font = New System.Drawing.Font("Arial", CType(GurFontCombo.Text, Single))
+                gurmukhiTextBoxes.Item(I).Text = Transliterator.ShowTransliteration(Gurmukhi)
+            Else
+                gurmukhiTextBoxes.Item(I).Font = New System.Drawing.Font("GurbaniAkharHeavy", CType(GurFontCombo.Text, Single))
+                gurmukhiTextBoxes.Item(I).Text = Gurmukhi
+            End If
+        Next
+
+    End Sub
+
+#End Region
+
+
 End Class

@@ -533,7 +533,12 @@ Partial Public Class frmMain
         Reader.Close()
     End Sub
 
-    Private Sub PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles ShabadPrintDocument.PrintPage
+    Private Sub StartPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
+        ' Each print or preview starts again at the first character.
+        Me._currentPageIndex = 0
+    End Sub
+
+    Private Sub PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
 
         ' Print the content of the RichTextBox. Store the last character printed.
         Me._currentPageIndex = Me.RichTextBox.FormatRange(False, e, Me._currentPageIndex, Me.RichTextBox.TextLength)
@@ -545,7 +550,7 @@ Partial Public Class frmMain
         End If
 
     End Sub
-    Private Sub FinishPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles ShabadPrintDocument.EndPrint
+    Private Sub FinishPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.EndPrint
         ' Called once after the last page so that it pairs with the FormatRange calls made during
         ' the job.
         Me.RichTextBox.FormatRangeDone()
@@ -676,6 +681,484 @@ Skip:
         End If
 
     End Sub
+
+
+#Region "Form Load"
+
+    ''' <summary>
+    ''' The small button at the top right of the window that folds the ribbon away and brings it back.
+    ''' </summary>
+    Friend WithEvents ExpandRibbonButton As Infragistics.Win.Misc.UltraButton
+
+    ''' <summary>
+    ''' Creates the search engine, fills the indexes and readies the ribbon while the splash screen shows.
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Dim Splash As New frmSplash
+        Splash.ShowSplash()
+
+        StartupModule.SearchEngine = New STTMSearchEngine
+        ApplyGurbaniSettings()
+
+        'Fill the indexes in the left pane from the embedded Xml files
+        LoadTreeFromResource("GGS.xml", Me.GuruGranthSahibTree)
+        LoadTreeFromResource("AmritKeertan.xml", Me.AmritKeertanTree)
+        LoadTreeFromResource("DasamGranth.xml", Me.DasamGranthTree)
+        LoadTreeFromResource("BhaiGurdaas.xml", Me.BhaiGurdaasTree)
+        LoadTreeFromResource("Hukamnamas.xml", Me.HukamnamasTree)
+        LoadTreeFromResource("CompiledBanis.xml", Me.CompiledBanisTree)
+
+        WireToolClickHandlers()
+
+        'Select the first item of each list so that a search can run straight away
+        Dim Tab As Infragistics.Win.UltraWinToolbars.RibbonTab = Me.ToolbarsManager.Ribbon.Tabs(0)
+        CType(Tab.Groups(1).Tools("GurmukhiType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex = 0
+        CType(Tab.Groups(1).Tools("EnglishType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex = 0
+        CType(Tab.Groups(2).Tools("RaagList"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex = 0
+        CType(Tab.Groups(2).Tools("WriterList"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex = 0
+        CType(Tab.Groups(2).Tools("SourceList"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex = 0
+        Tab = Nothing
+
+        FillPowerpointFiles()
+
+        Me.ExpandRibbonButton = New Infragistics.Win.Misc.UltraButton
+        Me.ExpandRibbonButton.Text = "^"
+        Me.ExpandRibbonButton.Size = New System.Drawing.Size(22, 20)
+        Me.ExpandRibbonButton.Location = New System.Drawing.Point(Me.ClientSize.Width - Me.ExpandRibbonButton.Width - 4, 2)
+        Me.ExpandRibbonButton.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+        Me.Controls.Add(Me.ExpandRibbonButton)
+        Me.ExpandRibbonButton.BringToFront()
+
+        'Look for newer files on the update server the settings name
+        Dim UpdateServer As String = System.Configuration.ConfigurationManager.AppSettings("SmartUpdateServer")
+        If Len(UpdateServer) > 0 Then
+            Try
+                Dim CommandLine As String = ""
+                If New SmartUpdate().AutoUpdate(UpdateServer, "STTM2", CommandLine) Then
+                    'The updater has been started: it needs the program closed
+                    Splash.Close()
+                    Me.Close()
+                    Exit Sub
+                End If
+            Catch ex As STTMException
+                ex.Log(Guid.NewGuid, True, False)
+            End Try
+        End If
+
+        Splash.Close()
+
+    End Sub
+
+    ''' <summary>
+    ''' Folds the ribbon away, or brings it back when it is folded.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub CollapseRibbon()
+
+        Me.ToolbarsManager.Ribbon.Visible = Not Me.ToolbarsManager.Ribbon.Visible
+        If Me.ToolbarsManager.Ribbon.Visible Then
+            Me.ExpandRibbonButton.Text = "^"
+        Else
+            Me.ExpandRibbonButton.Text = "v"
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Gives the search engine the Gurbani settings checked on the Options tab.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub ApplyGurbaniSettings()
+
+        Dim Group As Infragistics.Win.UltraWinToolbars.RibbonGroup = Me.ToolbarsManager.Ribbon.Tabs(3).Groups(0)
+        SearchEngine.LarreeVaar = CType(Group.Tools("Larreevaar"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked
+        SearchEngine.ShowTransliteration = CType(Group.Tools("Transliteration"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked
+        SearchEngine.Bisrams = CType(Group.Tools("Show Bisraams"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked
+
+    End Sub
+
+    ''' <summary>
+    ''' Lists the Powerpoint templates (*.ppt) placed in the program's folder.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub FillPowerpointFiles()
+
+        Dim PPTFile As Infragistics.Win.UltraWinToolbars.ComboBoxTool = CType(Me.ToolbarsManager.Ribbon.Tabs(3).Groups(2).Tools("PPTFile"), Infragistics.Win.UltraWinToolbars.ComboBoxTool)
+        PPTFile.ValueList.ValueListItems.Clear()
+        For Each File As String In System.IO.Directory.GetFiles(Application.StartupPath, "*.ppt")
+            PPTFile.ValueList.ValueListItems.Add(File, System.IO.Path.GetFileName(File))
+        Next
+        If PPTFile.ValueList.ValueListItems.Count > 0 Then PPTFile.SelectedIndex = 0
+
+    End Sub
+
+#End Region
+
+#Region "Searching and Display"
+
+    ''' <summary>
+    ''' Fills the grid with the tagged shabads, the history, the lines of a Pannaa or the lines the last keyword search finds.
+    ''' </summary>
+    ''' <param name="Tags">Show the tagged shabads</param>
+    ''' <param name="History">Show the shabads viewed so far</param>
+    ''' <param name="Grid">The grid to fill</param>
+    ''' <param name="Pannaa">The Pannaa to show, or 0 for the keyword search</param>
+    ''' <remarks>Search results carry a Tag check box column for tagging a shabad.</remarks>
+    Private Sub SearchBani(ByVal Tags As Boolean, ByVal History As Boolean, ByVal Grid As UltraGrid, ByVal Pannaa As Short)
+
+        Dim ds As DataSet
+        Dim Row As DataRow
+        Dim Column As UltraGridColumn
+
+        Me.SearchingPanel.Visible = True
+        Me.SearchingPanel.BringToFront()
+        Me.SearchingPanel.Refresh()
+
+        Try
+            If Tags Then
+                ds = SearchEngine.GetDataSet(Split(SearchEngine.GetTags, ","))
+            ElseIf History Then
+                ds = SearchEngine.GetDataSet(Split(SearchEngine.GetHistory, ","))
+            ElseIf Pannaa <> 0 Then
+                ds = SearchEngine.Search(Pannaa)
+            Else
+                ds = SearchEngine.Search(Me._searchGurmukhi, Me._lastSearchQuery, Me._searchEnglish, Me._searchEnglishType, Me._searchRaag, Me._searchWriter, Me._searchSource)
+            End If
+
+            If Not Tags And Not History Then
+                ds.Tables(0).Columns.Add("Tag", GetType(Boolean))
+                For Each Row In ds.Tables(0).Rows
+                    Row("Tag") = InStr("," & SearchEngine.GetTags & ",", "," & CStr(Row("ShabadID")) & ",") > 0
+                Next
+            End If
+
+            Grid.DataSource = ds
+
+            'The captions are the names CopyToClipBoard looks for
+            For Each Column In Grid.DisplayLayout.Bands(0).Columns
+                Select Case Column.Key
+                    Case "Gurmukhi"
+                        Column.Header.Caption = "Gurbani"
+                    Case "English"
+                        Column.Header.Caption = "English"
+                    Case "WriterEnglish"
+                        Column.Header.Caption = "Writer"
+                    Case "RaagEnglish"
+                        Column.Header.Caption = "Raag"
+                    Case "PageNo"
+                        Column.Header.Caption = "Pannaa"
+                    Case "Tag"
+                        Column.Header.Caption = "Tag"
+                    Case Else
+                        Column.Hidden = True
+                End Select
+            Next
+
+            Me.StatusBar.Panels(0).Text = CStr(ds.Tables(0).Rows.Count) & " lines"
+        Finally
+            Me.SearchingPanel.Visible = False
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows a shabad (or the shabads from StartID to EndID) in the mode chosen on the ribbon, and adds it to the history.
+    ''' </summary>
+    ''' <param name="StartID">The ShabadID</param>
+    ''' <param name="EndID">The last ShabadID of a range, or -1 for the one shabad</param>
+    ''' <param name="SourceID">The source the ShabadID belongs to (G, D or B), or "" for any</param>
+    ''' <remarks></remarks>
+    Public Sub ViewShabad(ByVal StartID As Integer, Optional ByVal EndID As Integer = -1, Optional ByVal SourceID As String = "")
+
+        Dim ds As DataSet
+
+        If EndID = -1 Then
+            If SourceID = "" Then
+                ds = SearchEngine.GetDataSet(StartID, STTMSearchEngine.IDTypeEnum.Shabad)
+            Else
+                ds = SearchEngine.GetDataSet("SELECT * FROM Shabad WHERE ShabadID = ? AND SourceID = ?", New Object() {StartID, SourceID})
+            End If
+            SearchEngine.AddHistory(CStr(StartID))
+        Else
+            ds = SearchEngine.GetDataSet(StartID, EndID)
+            SearchEngine.AddHistory(CStr(StartID) & "-" & CStr(EndID))
+        End If
+
+        ViewShabad(ds)
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the shabad in the Shabad View tab: each line in Gurmukhi (Larreevaar and Bisraams as set), its
+    ''' transliteration when that is on, and its English. Split shows all the Gurmukhi first and then all the English.
+    ''' </summary>
+    ''' <param name="ds">The shabad, or Nothing to show the last one again</param>
+    ''' <param name="Split">Show the Gurmukhi and the English apart</param>
+    ''' <remarks></remarks>
+    Private Sub DisplayShabad(ByVal ds As DataSet, ByVal Split As Boolean)
+
+        Dim Row As DataRow
+
+        If Not ds Is Nothing Then Me._resultData = ds
+        If Me._resultData Is Nothing Then Exit Sub
+
+        Me.RichTextBox.Clear()
+        For Each Row In Me._resultData.Tables(0).Rows
+            AppendShabadText(GurmukhiLine(Row), "GurbaniAkharHeavy", 20, Color.Navy)
+            If SearchEngine.ShowTransliteration Then AppendShabadText(Transliterator.ShowTransliteration(CStr(Row("Gurmukhi"))), "Arial", 11, Color.DarkGreen)
+            If Not Split Then
+                AppendShabadText(Row("English").ToString & vbLf, "Verdana", 11, Color.Black)
+            End If
+        Next
+        If Split Then
+            AppendShabadText("", "Verdana", 11, Color.Black)
+            For Each Row In Me._resultData.Tables(0).Rows
+                AppendShabadText(Row("English").ToString, "Verdana", 11, Color.Black)
+            Next
+        End If
+        Me.RichTextBox.SelectionStart = 0
+
+    End Sub
+
+    ''' <summary>
+    ''' A line's Gurmukhi as the Options tab wants it: with its Bisraam commas, and without spaces in Larreevaar.
+    ''' </summary>
+    Private Function GurmukhiLine(ByVal Row As DataRow) As String
+
+        Dim Gurmukhi As String = CStr(Row("Gurmukhi"))
+        If SearchEngine.Bisrams Then Gurmukhi = InsertSeparators(Gurmukhi, Row("Bisram").ToString)
+        If SearchEngine.LarreeVaar Then Gurmukhi = Gurmukhi.Replace(" ", "")
+        Return Gurmukhi
+
+    End Function
+
+    Private Sub AppendShabadText(ByVal Text As String, ByVal FontName As String, ByVal FontSize As Single, ByVal FontColor As Color)
+
+        Me.RichTextBox.SelectionStart = Me.RichTextBox.TextLength
+        Me.RichTextBox.SelectionLength = 0
+        Me.RichTextBox.SelectionFont = New Font(FontName, FontSize)
+        Me.RichTextBox.SelectionColor = FontColor
+        Me.RichTextBox.SelectionAlignment = HorizontalAlignment.Center
+        Me.RichTextBox.SelectedText = Text & vbLf
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the shabad to a PDF file (Gurmukhi, transliteration when it is on, English) and opens it.
+    ''' </summary>
+    ''' <param name="ds">The shabad</param>
+    ''' <remarks>PDFHelper reads its Gurmukhi font, gurakh_h.ttf, from the working folder.</remarks>
+    Private Sub DisplayPDF(ByVal ds As DataSet)
+
+        Dim Row As DataRow
+        Dim Transliteration As String
+        Dim FileName As String = Path.Combine(Path.GetTempPath(), "STTM Shabad.pdf")
+        Dim Pdf As New PDFHelper(FileName, "SikhiToTheMAX", True)
+
+        For Each Row In ds.Tables(0).Rows
+            Transliteration = ""
+            If SearchEngine.ShowTransliteration Then Transliteration = Transliterator.ShowTransliteration(CStr(Row("Gurmukhi")))
+            Pdf.AddParagraph(GurmukhiLine(Row), Transliteration, Row("English").ToString, "")
+        Next
+        Pdf.Close()
+
+        Try
+            Process.Start(FileName)
+        Catch ex As Exception
+            MsgBox("The shabad has been written to " & FileName, MsgBoxStyle.Information, "Adobe PDF Display")
+        End Try
+
+    End Sub
+
+#End Region
+
+
+#Region "Ribbon Tools"
+
+    ''' <summary>
+    ''' Carries out the ribbon's buttons, the application menu and the quick access toolbar.
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks>The view mode buttons need nothing here: ViewShabad reads them.</remarks>
+    Private Sub OnToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+
+        Select Case e.Tool.Key
+
+            Case "Search"
+                HandleToolKey(sender, New Infragistics.Win.UltraWinToolbars.ToolKeyEventArgs(Me.ToolbarsManager.Ribbon.Tabs(0).Groups(0).Tools("Gurmukhi"), New KeyEventArgs(Keys.Enter)))
+
+            Case "PannaaSearch"
+                HandleToolKey(sender, New Infragistics.Win.UltraWinToolbars.ToolKeyEventArgs(Me.ToolbarsManager.Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), New KeyEventArgs(Keys.Enter)))
+
+            Case "Larreevaar", "Transliteration", "Show Bisraams"
+                ApplyGurbaniSettings()
+                DisplayShabad(Nothing, Me.SplitShabadButton.Text <> "Split Shabad")
+
+            Case "Group Box"
+                Me.ExplorerBar.Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.Listbar
+
+            Case "Explorer Bar"
+                Me.ExplorerBar.Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.ExplorerBar
+
+            Case "Open Tags", "QuickOpen"
+                Dim Dialog As New OpenFileDialog
+                Dialog.Filter = "Tag Files (*.tags)|*.tags|All Files (*.*)|*.*"
+                If Dialog.ShowDialog(Me) = DialogResult.OK Then
+                    OpenTagFile(Dialog.FileName)
+                    Me.TabControl.Tabs("Tags").Selected = True
+                    ShowTags()
+                End If
+
+            Case "Save Tags", "QuickSave", "Save Tags As"
+                If e.Tool.Key = "Save Tags As" OrElse SearchEngine.TagFileName = "" Then
+                    Dim Dialog As New SaveFileDialog
+                    Dialog.Filter = "Tag Files (*.tags)|*.tags|All Files (*.*)|*.*"
+                    Dialog.FileName = SearchEngine.TagFileName
+                    If Dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                    SearchEngine.TagFileName = Dialog.FileName
+                End If
+                SaveTagFile(SearchEngine.TagFileName)
+
+            Case "Close Tags"
+                SearchEngine.ClearTags()
+                SearchEngine.TagFileName = ""
+                ShowTags()
+
+            Case "QuickPresent"
+                ViewShabad(CType(SearchEngine.GetDataSet(Split(SearchEngine.GetTags, ",")), DataSet))
+
+            Case "Print Tab"
+                If Me.PrintDialog.ShowDialog(Me) = DialogResult.OK Then Me.PrintDocument.Print()
+
+            Case "Page Setup"
+                Me.PageSetupDialog.ShowDialog(Me)
+
+            Case "Print Preview"
+                Me.PrintPreviewDialog.ShowDialog(Me)
+
+            Case "Copy"
+                CopyToClipBoard(PasteTypeEnum.All)
+
+            Case "About"
+                MsgBox("SikhiToTheMAX II" & vbNewLine & "Version " & My.Application.Info.Version.ToString, MsgBoxStyle.Information, "About SikhiToTheMAX")
+
+            Case "Exit"
+                Me.Close()
+
+        End Select
+
+    End Sub
+
+#End Region
+
+#Region "Tags"
+
+    ''' <summary>
+    ''' Reads a tag file (the comma separated ShabadIDs GetTags gives) in place of the current tags.
+    ''' </summary>
+    Private Sub OpenTagFile(ByVal FileName As String)
+
+        SearchEngine.ClearTags()
+        For Each ID As String In Split(File.ReadAllText(FileName).Trim, ",")
+            If ID <> "" Then SearchEngine.AddTag(ID)
+        Next
+        SearchEngine.TagFileName = FileName
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the tags to a tag file.
+    ''' </summary>
+    Private Sub SaveTagFile(ByVal FileName As String)
+
+        File.WriteAllText(FileName, SearchEngine.GetTags)
+        SearchEngine.TagFileName = FileName
+
+    End Sub
+
+    ''' <summary>
+    ''' The Tag check box of a search result tags or untags its shabad.
+    ''' </summary>
+    Private Sub OnResultTagChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles ResultsGrid.CellChange
+
+        If e.Cell.Column.Key <> "Tag" Then Exit Sub
+        If CBool(e.Cell.Value) Then
+            SearchEngine.AddTag(CStr(e.Cell.Row.Cells("ShabadID").Value))
+        Else
+            SearchEngine.RemoveTag(CStr(e.Cell.Row.Cells("ShabadID").Value))
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Opens the tagged shabads in the presentation window.
+    ''' </summary>
+    Private Sub OnPresentTagsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PresentTagsButton.Click
+
+        Dim Present As New frmPresent
+        Present.Show()
+        Present.Present(CType(SearchEngine.GetDataSet(Split(SearchEngine.GetTags, ",")), DataSet))
+
+    End Sub
+
+#End Region
+
+#Region "Grid and Index Double Clicks"
+
+    ''' <summary>
+    ''' A double click on a row of the results, the history or the tags views that row's shabad.
+    ''' </summary>
+    Private Sub OnGridDoubleClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles ResultsGrid.DoubleClickRow, HistoryGrid.DoubleClickRow, TagsGrid.DoubleClickRow
+
+        Me.ViewShabad(CInt(e.Row.Cells("ShabadID").Value), -1, "")
+
+    End Sub
+
+    ''' <summary>
+    ''' When a user double clicks on one of the items in this index, the Pauri of the Vaar is shown.
+    ''' </summary>
+    ''' <remarks>The value stored in the item is the Vaar followed by the two-digit Pauri, e.g. 101.</remarks>
+    Private Sub OnVaarNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles BhaiGurdaasTree.DoubleClick
+
+        If Me.BhaiGurdaasTree.SelectedNodes.Count = 0 Then Exit Sub
+        If Me.BhaiGurdaasTree.SelectedNodes(0).Tag Is Nothing Then Exit Sub
+
+        Me.ViewShabad(SearchEngine.GetDataSet(CType(Me.BhaiGurdaasTree.SelectedNodes(0).Tag, Integer), STTMSearchEngine.IDTypeEnum.Vaar))
+
+    End Sub
+
+    ''' <summary>
+    ''' When a user double clicks on one of the items in this index, the bani is shown.
+    ''' </summary>
+    ''' <remarks>The value stored in the item is "idtype|id": Shabad with one ShabadID or "first,last", or Pannaa, Pangthee or Vaar with an ID.</remarks>
+    Private Sub OnBaniNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles CompiledBanisTree.DoubleClick
+
+        Dim Parts() As String
+        Dim IDs() As String
+
+        If Me.CompiledBanisTree.SelectedNodes.Count = 0 Then Exit Sub
+        If Me.CompiledBanisTree.SelectedNodes(0).Tag Is Nothing Then Exit Sub
+
+        Parts = Split(CType(Me.CompiledBanisTree.SelectedNodes(0).Tag, String), "|")
+        If Parts(0) = "Shabad" Then
+            IDs = Split(Parts(1), ",")
+            If IDs.Length > 1 Then
+                Me.ViewShabad(CType(IDs(0), Integer), CType(IDs(IDs.GetUpperBound(0)), Integer), "")
+            Else
+                Me.ViewShabad(CType(IDs(0), Integer), -1, "")
+            End If
+        Else
+            Me.ViewShabad(SearchEngine.GetDataSet(CType(Parts(1), Integer), CType([Enum].Parse(GetType(STTMSearchEngine.IDTypeEnum), Parts(0)), STTMSearchEngine.IDTypeEnum)))
+        End If
+
+    End Sub
+
+#End Region
 
 
 End Class

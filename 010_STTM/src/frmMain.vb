@@ -132,12 +132,10 @@ Partial Public Class frmMain
     Const TextSearch = 1
     Const FullSearch = 3
     ''' <summary>
-    ''' All seven variables are Strings, because in VB a single As clause at the end of a Dim list
-    ''' applies to every name before it. Each one holds Nothing until it is first assigned.
+    ''' The Gurmukhi text of the last keyword search (the other search fields are in frmMain.3.vb).
+    ''' It holds Nothing until it is first assigned.
     ''' </summary>
-    Dim _searchGurmukhi, _lastSearchQuery, _searchEnglish, _
-      _searchEnglishType, _searchRaag, _searchWriter, _
-      _searchSource As String
+    Dim _searchGurmukhi As String
     ''' <summary>
     ''' _currentPageIndex starts at 0 when each form instance is created.
     ''' </summary>

@@ -80,4 +80,63 @@ Public Class frmPresent
             Next
         End With
     End Sub
+    ''' <summary>
+    ''' Shows the shabads in the slide list; the first line is shown in the browser.
+    ''' </summary>
+    ''' <param name="ds">The shabads' lines</param>
+    Public Sub Present(ByVal ds As DataSet)
+
+        FillList(ShabadList, ds)
+        If ShabadList.Items.Count > 0 Then ShabadList.Items(0).Selected = True
+
+    End Sub
+
+    ''' <summary>
+    ''' The page for one line: the Gurmukhi and then the English, centred, in the sizes chosen in the Font Sizes pane.
+    ''' </summary>
+    ''' <param name="Gurmukhi">The line in Gurmukhi</param>
+    ''' <param name="English">Its English</param>
+    ''' <param name="ShowTransliteration">Also show the line in Latin letters</param>
+    Private Function HTMLForLine(ByVal Gurmukhi As String, ByVal English As String, ByVal ShowTransliteration As Boolean) As String
+
+        Dim Html As New System.Text.StringBuilder
+        Html.Append("<body bgcolor=""#000000""><center>")
+        Html.Append("<font face=""GurbaniAkharHeavy"" color=""#FFFFFF"" style=""font-size:" & GurmukhiFontCombo.Text & "pt"">" & System.Net.WebUtility.HtmlEncode(Gurmukhi) & "</font><br>")
+        If ShowTransliteration Then
+            Html.Append("<font face=""Arial"" color=""#FFFF80"" style=""font-size:" & EnglishFontCombo.Text & "pt"">" & System.Net.WebUtility.HtmlEncode(Transliterator.ShowTransliteration(Gurmukhi)) & "</font><br>")
+        End If
+        Html.Append("<font face=""Verdana"" color=""#C0C0FF"" style=""font-size:" & EnglishFontCombo.Text & "pt"">" & System.Net.WebUtility.HtmlEncode(English) & "</font>")
+        Html.Append("</center></body>")
+        Return Html.ToString
+
+    End Function
+
+    ''' <summary>
+    ''' Lists the lines whose first letters hold the letters typed.
+    ''' </summary>
+    Private Sub SearchButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        SubSearchList.Items.Clear()
+        If Len(GurmukhiSearchBox.Text) = 0 Then Exit Sub
+        For Each Row As DataRow In SearchEngine.Search(GurmukhiSearchBox.Text, "First Letters (Anywhere)", "", "", "", "", "").Tables(0).Rows
+            SubSearchList.Items.Add(CStr(Row("Gurmukhi"))).Tag = Row("English").ToString
+        Next
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows the chosen line of the sub-search.
+    ''' </summary>
+    Private Sub SubSearchList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        If SubSearchList.SelectedItems.Count = 0 Then Exit Sub
+        DisplayHTML(SubSearchList.SelectedItems(0).Text, CStr(SubSearchList.SelectedItems(0).Tag))
+
+    End Sub
+    ''' <summary>
+    ''' A new font size shows the current line again in it.
+    ''' </summary>
+    Private Sub OnFontSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GurmukhiFontCombo.ValueChanged, EnglishFontCombo.ValueChanged
+        DisplayAnItem(sender, e)
+    End Sub
 End Class

@@ -1,0 +1,78 @@
+Imports Infragistics.Win.UltraWinGrid
+
+''' <summary>
+''' The jobs through the program's forms, as the window joins them.
+''' </summary>
+Public Class FormTests
+
+    <Fact>
+    Public Sub SearchFillsTheResultsGridWithCaptionsAndTagBox()
+        Engine()
+        Using f As New frmMain
+            f.Search("ssnh", "First Letters (Start)", "", "Match All Words", "AllRaags", "AllWriters", "All")
+            Dim Grid As UltraGrid = CType(Field(f, "ResultsGrid"), UltraGrid)
+            Assert.Equal(1, Grid.Rows.Count)
+            Dim Captions As New List(Of String)
+            For Each c As UltraGridColumn In Grid.DisplayLayout.Bands(0).Columns
+                If Not c.Hidden Then Captions.Add(c.Header.Caption)
+            Next
+            Assert.Equal("Gurbani,English,Writer,Raag,Pannaa,Tag", String.Join(",", Captions))
+            Assert.Equal("socY soic n hoveI jy socI lK vwr ]", CStr(Grid.Rows(0).Cells("Gurmukhi").Value))
+
+            f.Search(CShort(917))
+            Assert.Equal(5, Grid.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ViewShabadShowsItAndRecordsTheHistory()
+        Engine().ClearHistory()
+        Using f As New frmMain
+            f.ViewShabad(3)
+            f.ViewShabad(1, 2)
+            Assert.Equal("3,1-2", Engine.GetHistory)
+            Dim Box As RichTextBox = CType(Field(f, "RichTextBox"), RichTextBox)
+            Assert.Contains("hY BI scu nwnk hosI BI scu ]1]", Box.Text)
+            Assert.Contains("True now, says Nanak", Box.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AkhandPaatReadsFromAPannaaToItsEnd()
+        Engine()
+        Using f As New frmAkhand
+            f.Show()
+            f.AkhandPaatSpeed = 100
+            f.AkhandPaat("1426", "G", STTMSearchEngine.IDTypeEnum.Pannaa)
+            Assert.Equal("khu nwnk hir Bju mnw ijh ibiD jl kau mInu ]1]", CType(Field(f, "GurmukhiLine0"), TextBox).Text)
+            Assert.Equal("", CType(Field(f, "GurmukhiLine1"), TextBox).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PresentShowsALineAndSearchesBelow()
+        Engine()
+        Using f As New frmPresent
+            Dim Html As String = CStr(CallPrivate(f, "HTMLForLine", "siqnwmu", "True Name", False))
+            Assert.Contains("siqnwmu", Html)
+            Assert.Contains("True Name", Html)
+            CType(Field(f, "GurmukhiSearchBox"), Control).Text = "nhj"
+            CallPrivate(f, "SearchButton_Click", f, EventArgs.Empty)
+            Assert.Equal(2, CType(Field(f, "SubSearchList"), ListView).Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LetterPadAppendsToTheGurmukhiBox()
+        Engine()
+        Using f As New frmMain
+            CallPrivate(f, "WireToolClickHandlers")
+            Dim Box As Infragistics.Win.UltraWinToolbars.TextBoxTool = CType(CType(Field(f, "ToolbarsManager"), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).Ribbon.Tabs(0).Groups(0).Tools("Gurmukhi"), Infragistics.Win.UltraWinToolbars.TextBoxTool)
+            Box.Text = "s"
+            Dim Letter As Label = CType(Field(f, "SecondLabel"), Label)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Letter, New Object() {EventArgs.Empty})
+            Assert.Equal("s" & Letter.Text, Box.Text)
+        End Using
+    End Sub
+
+End Class
