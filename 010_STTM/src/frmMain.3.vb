@@ -957,7 +957,7 @@ Skip:
         Dim Row As DataRow
         Dim Transliteration As String
         Dim FileName As String = Path.Combine(Path.GetTempPath(), "STTM Shabad.pdf")
-        Dim Pdf As New PDFHelper(FileName, "SikhiToTheMAX", True)
+        Dim Pdf As New PDFHelper(FileName, My.Application.Info.Title, True)
 
         For Each Row In ds.Tables(0).Rows
             Transliteration = ""
@@ -1045,7 +1045,7 @@ Skip:
                 CopyToClipBoard(PasteTypeEnum.All)
 
             Case "About"
-                MsgBox("SikhiToTheMAX II" & vbNewLine & "Version " & My.Application.Info.Version.ToString, MsgBoxStyle.Information, "About SikhiToTheMAX")
+                MsgBox(My.Application.Info.Title & vbNewLine & "Version " & My.Application.Info.Version.ToString, MsgBoxStyle.Information, "About " & My.Application.Info.Title)
 
             Case "Exit"
                 Me.Close()

@@ -84,8 +84,7 @@ Partial Public Class frmNavigator
         Lines = ds.Tables(0).Copy
         LineImages = Images
 
-        'CreateObject through the stand-ins' activator, which uses COM where the platform has it
-        appObject = Global.Windows.Stubs.ProgIdActivator.CreateObject("PowerPoint.Application")
+        appObject = CreateObject("PowerPoint.Application")
         appObject.Visible = True
         If Len(PPTFile) > 0 Then
             viewObject = appObject.Presentations.Open(PPTFile)

@@ -348,7 +348,7 @@ namespace Infragistics.Win.UltraWinDock
                         hosts.Add(tabs); heights.Add(Math.Max(1, pane.Size.Height));
                     }
                 }
-                if (hosts.Count < 2) continue;
+                if (hosts.Count == 0) continue;
                 int total = 0;
                 foreach (int h in heights) total += h;
                 area.SuspendLayout();

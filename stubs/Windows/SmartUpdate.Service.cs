@@ -22,19 +22,29 @@ namespace SmartUpdateStandIn
         /// <summary>A service over the files of folder (or of its sub-folder named after the application, when there is one).</summary>
         public UpdateService(string folder) { this.folder = Path.GetFullPath(folder); }
 
-        /// <summary>The address of the service (what the program's setting names), once started.</summary>
+        /// <summary>The server's address (http://127.0.0.1:port), once started.</summary>
+        public string ServerUrl { get; private set; }
+
+        /// <summary>The address of the web service on the server, once started.</summary>
         public string Url { get; private set; }
 
-        /// <summary>Starts listening on a free port of 127.0.0.1 and returns the service's address.</summary>
-        public string Start()
+        /// <summary>Starts listening on a free port of 127.0.0.1 and returns the web service's address.</summary>
+        public string Start() { return Start(0); }
+
+        /// <summary>Starts listening on the port of 127.0.0.1 (0: a free one) and returns the web service's address.</summary>
+        public string Start(int port)
         {
-            TcpListener probe = new TcpListener(IPAddress.Loopback, 0);
-            probe.Start();
-            int port = ((IPEndPoint)probe.LocalEndpoint).Port;
-            probe.Stop();
+            if (port == 0)
+            {
+                TcpListener probe = new TcpListener(IPAddress.Loopback, 0);
+                probe.Start();
+                port = ((IPEndPoint)probe.LocalEndpoint).Port;
+                probe.Stop();
+            }
             listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
             listener.Start();
-            Url = "http://127.0.0.1:" + port + "/SmartUpdate/SmartUpdate.asmx";
+            ServerUrl = "http://127.0.0.1:" + port;
+            Url = ServerUrl + "/SmartUpdate/SmartUpdate.asmx";
             worker = new Thread(Serve) { IsBackground = true, Name = "SmartUpdate stand-in" };
             worker.Start();
             return Url;

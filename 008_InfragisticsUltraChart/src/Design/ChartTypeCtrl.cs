@@ -98,7 +98,7 @@ namespace Infragistics.UltraChart.Design
 			ChartType.GanttChart
 		};
 		private UltraTabControl _MainTabControl = new UltraTabControl();
-		private ToolTip _MainTooltip = new ToolTip();
+		private System.Windows.Forms.ToolTip _MainTooltip = new System.Windows.Forms.ToolTip();
 
 		/// <summary>
 		/// One entry per chart type shown in the picker. Visible false keeps the type out of every

@@ -146,10 +146,9 @@ namespace Infragistics.UltraChart.Design {
 				tabPage.Text = SR.GetString( "TabTitle_" + tabPage.Name );
 
 
-			// Composite is left out of this list, so list positions do not line up with the full
-			// OrderedChartTypes sequence.
+			// Composite is left out of this list; ListedChartTypes gives the type at each position.
 			listBox1.L.Items.Clear();
-			foreach ( ChartType v in ChartTypeCtrl.OrderedChartTypes ){
+			foreach ( ChartType v in ListedChartTypes ){
 				if ( ChartType.Composite == v )
 					continue;
 				string getString = SR.GetString( "SR_" + v.ToString() );

@@ -119,7 +119,7 @@ namespace Infragistics.UltraChart.Design
 			// Each chart type has three icon variants in the skin strip: normal at SkinIndex,
 			// hot-lit at +52 and selected at +104. If the skin is rearranged, these offsets must
 			// change with it.
-			int i = ((ChartTypeCtrl.ChartIconInfo) ChartTypeCtrl.ChartIconInfoTable [ChartTypeCtrl.OrderedChartTypes[e.Index]]).SkinIndex + offset;
+			int i = ((ChartTypeCtrl.ChartIconInfo) ChartTypeCtrl.ChartIconInfoTable [ListedChartTypes[e.Index]]).SkinIndex + offset;
 			Bitmap p = this.chartImages.Elements [i].Image;
 			// The icon is made transparent here because drawing takes the bitmap straight from the
 			// skin element. The whole strip is also made transparent once in InitWizardEvents.
@@ -342,8 +342,10 @@ namespace Infragistics.UltraChart.Design
 
 		private void listBox1_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
+			// Mono reports the emptied selection while it moves the selection to another item.
+			if (listBox1.L.SelectedIndex < 0) return;
 			this.cmdUnbindFromDataSource2.Text = SR.GetString ("LD_Bind");
-			ChartType ct = ChartTypeCtrl.OrderedChartTypes[listBox1.L.SelectedIndex];
+			ChartType ct = ListedChartTypes[listBox1.L.SelectedIndex];
 			this.numericUpDown1.Enabled = this.label2.Enabled = this.checkBox1.Enabled = this.checkBox4.Enabled = true;
 			this.ultraChart1.Data.DataSource = DemoDataSourceForChartType (ct);
 			this.ultraChart1.Data.DataBind ();
@@ -452,6 +454,8 @@ namespace Infragistics.UltraChart.Design
 
 		private void listBox4_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
+			// Mono reports the emptied selection while it moves the selection to another item.
+			if (listBox4.L.SelectedItem == null) return;
 			newLabelControl12.Text1 = listBox4.L.SelectedItem.ToString ();
 			AxisSettings axis = (AxisSettings) listBox4.L.SelectedItem;
 			// The chosen axis entry names a property path, which is resolved on the chart. All the
@@ -579,17 +583,17 @@ namespace Infragistics.UltraChart.Design
 
 		private void radioButton1_CheckedChanged(object sender, System.EventArgs e)
 		{
-			this.ultraChart1.Legend.Location = LegendLocation.Top;
+			this.ultraChart1.Legend.Location = LegendLocation.Left;
 		}
 
 		private void radioButton2_CheckedChanged(object sender, System.EventArgs e)
 		{
-			this.ultraChart1.Legend.Location = LegendLocation.Bottom;
+			this.ultraChart1.Legend.Location = LegendLocation.Right;
 		}
 
 		private void radioButton3_CheckedChanged(object sender, System.EventArgs e)
 		{
-			this.ultraChart1.Legend.Location = LegendLocation.Left;
+			this.ultraChart1.Legend.Location = LegendLocation.Top;
 		}
 	}
 }

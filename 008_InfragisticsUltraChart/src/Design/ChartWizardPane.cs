@@ -25,6 +25,7 @@ using System.Text.RegularExpressions;
 namespace Infragistics.UltraChart.Design
 {
 	using UltraChart = Infragistics.Win.UltraWinChart.UltraChart;
+	using WinChartHelper = Infragistics.Win.UltraWinChart.WinChartHelper;
 
 	[ToolboxItem(false)]
 	public partial class ChartWizardPane : System.Windows.Forms.UserControl
@@ -266,7 +267,7 @@ namespace Infragistics.UltraChart.Design
 				{
 					//Select the current chart type
 					this.freezeChartType = true;
-					this.listBox1.L.SelectedIndex = Array.IndexOf(ChartTypeCtrl.OrderedChartTypes,ultraChart1.ChartType);
+					this.listBox1.L.SelectedIndex = Array.IndexOf(ListedChartTypes,ultraChart1.ChartType);
 					this.freezeChartType = false;
 				}
 
@@ -495,6 +496,8 @@ namespace Infragistics.UltraChart.Design
 		/// change from a user pick.
 		/// </summary>
 		bool freezeChartType = false;
+		/// <summary>The chart types of listBox1, in list order: OrderedChartTypes without Composite.</summary>
+		private static readonly ChartType[] ListedChartTypes = Array.FindAll(ChartTypeCtrl.OrderedChartTypes, delegate(ChartType t) { return t != ChartType.Composite; });
 		private System.Random rng;
 
         private Infragistics.UltraChart.Resources.Appearance.PaintElement _TextPropBarPE = null;

@@ -33,7 +33,7 @@ namespace Infragistics.UltraChart.Design
         /// </summary>
         protected override void PostFilterProperties(IDictionary properties)
         {
-            ArrayList aryCompInfo = ((IChartComponent)Component).GetComponentInfo();
+            ArrayList aryCompInfo = (ArrayList)((IChartComponent)Component).GetComponentInfo();
             if(aryCompInfo != null)
             {
                 foreach (object item in aryCompInfo)

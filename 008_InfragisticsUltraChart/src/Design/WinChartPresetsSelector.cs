@@ -329,7 +329,8 @@ namespace Infragistics.UltraChart.Design
 		{
 			try
 			{
-				System.IO.FileStream fStr = fi.OpenRead();
+				using (System.IO.FileStream fStr = fi.OpenRead())
+				{
 			
 				System.Xml.NameTable xn = new System.Xml.NameTable();
 				System.Xml.XmlNamespaceManager ns = new System.Xml.XmlNamespaceManager(xn);
@@ -424,6 +425,7 @@ namespace Infragistics.UltraChart.Design
 
 					return presetInfoPair;
 				}
+				}
 			}
 			catch{}
 			
@@ -502,7 +504,7 @@ namespace Infragistics.UltraChart.Design
 
 				if (subKey != null)
 				{
-					sPresetsFolderPath = (string)subKey.GetValue("");
+					sPresetsFolderPath = (string)subKey.GetValue("", "");
 				}
 
 				if (sPresetsFolderPath.Length == 0)

@@ -10,6 +10,7 @@ using System.Diagnostics;
 using Infragistics.Win.CalcEngine;
 using Infragistics.Win.UltraWinGrid;
 using Infragistics.Win.UltraWinTree;
+using Infragistics.Win.UltraWinDataSource;
 
 namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 {
@@ -666,7 +667,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 				// Last arg name for function having variable number of args
 			{
 				name = this.function.ArgList[lastArgIndex];
-				if ( name != null || name.Length > 0 && name.IndexOf("{0}") > 0 )
+				if ( name != null && name.Length > 0 && name.IndexOf("{0}") >= 0 )
 				{
 					int rep = index - lastArgIndex;
 					name = string.Format(name, rep);
@@ -691,7 +692,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 				// Last arg name for function having variable number of args
 			{
 				desc = this.function.ArgDescriptors[lastArgIndex];
-				if ( desc != null || desc.Length > 0 && desc.IndexOf("{0}") > 0 )
+				if ( desc != null && desc.Length > 0 && desc.IndexOf("{0}") >= 0 )
 				{
 					int rep = index - lastArgIndex;
 					desc = string.Format(desc, rep);

@@ -55,4 +55,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 		}
 		#endregion  // Properties
 	}
+
+	//event handler for the function initializating event
+	public delegate void FunctionInitializingEventHandler( object sender, FunctionInitializingEventArgs e);
 }

@@ -75,4 +75,6 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 		}
 		#endregion  // Properties
 	}
+
+	public delegate void OperandInitializingEventHandler( object sender, OperandInitializingEventArgs e);
 }

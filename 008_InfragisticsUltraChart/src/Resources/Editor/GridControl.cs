@@ -1,0 +1,56 @@
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+using Infragistics.UltraChart.Resources.Appearance;
+
+namespace Infragistics.UltraChart.Resources.Editor
+{
+	/// <summary>
+	/// A small picture of the chart's axes: a frame with a line for each visible X, Y, X2 and Y2
+	/// axis of the Grid it shows.
+	/// </summary>
+	[ToolboxItem(false)]
+	public class GridControl : Control
+	{
+		private ChartGridAppearance grid;
+		private PaintElement pe;
+
+		public GridControl()
+		{
+			SetStyle(ControlStyles.ResizeRedraw | ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer, true);
+		}
+
+		[Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public ChartGridAppearance Grid
+		{
+			get { return grid; }
+			set { grid = value; Invalidate(); }
+		}
+
+		[Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public PaintElement PE
+		{
+			get { return pe; }
+			set { pe = value; Invalidate(); }
+		}
+
+		protected override void OnPaint(PaintEventArgs e)
+		{
+			base.OnPaint(e);
+			Rectangle r = ClientRectangle;
+			r.Inflate(-10, -10);
+			if (r.Width <= 0 || r.Height <= 0) return;
+			if (pe != null)
+				using (Brush b = new SolidBrush(pe.Fill)) e.Graphics.FillRectangle(b, r);
+			e.Graphics.DrawRectangle(Pens.LightGray, r);
+			if (grid == null) return;
+			using (Pen p = new Pen(Color.Black, 2))
+			{
+				if (grid.X.Visible) e.Graphics.DrawLine(p, r.Left, r.Bottom, r.Right, r.Bottom);
+				if (grid.Y.Visible) e.Graphics.DrawLine(p, r.Left, r.Top, r.Left, r.Bottom);
+				if (grid.X2.Visible) e.Graphics.DrawLine(p, r.Left, r.Top, r.Right, r.Top);
+				if (grid.Y2.Visible) e.Graphics.DrawLine(p, r.Right, r.Top, r.Right, r.Bottom);
+			}
+		}
+	}
+}

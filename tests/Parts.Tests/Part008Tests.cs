@@ -1,0 +1,187 @@
+using System;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using Infragistics.UltraChart.Design;
+using Infragistics.UltraChart.Resources.Appearance;
+using Infragistics.UltraChart.Resources.Editor;
+using Infragistics.UltraChart.Shared.Styles;
+using Infragistics.Win.UltraWinChart;
+using Xunit;
+
+namespace Parts.Tests
+{
+	public class Part008Tests
+	{
+		private const BindingFlags Any = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
+
+		private static T Field<T>(object o, string name)
+		{
+			return (T)o.GetType().GetField(name, Any).GetValue(o);
+		}
+
+		private static object Call(object o, string name, params object[] args)
+		{
+			return o.GetType().GetMethod(name, Any).Invoke(o, args);
+		}
+
+		/// <summary>The wizard job: the pane edits a chart's preview and Finish writes it back.</summary>
+		[Fact]
+		public void Part008_Wizard_ApplySettings_WritesTypeTitleAndLegendToTheChart()
+		{
+			UltraChart chart = new UltraChart();
+			ChartWizardPane pane = new ChartWizardPane();
+			pane.Component = chart;
+			RoundBorderListBox types = Field<RoundBorderListBox>(pane, "listBox1");
+			types.L.SelectedIndex = types.L.Items.IndexOf("Column Chart");
+			Field<TitleWithFont>(pane, "titleWithFont1").Controls.OfType<TextBox>().First().Text = "Sales";
+			Field<RadioButton>(pane, "radioButton2").Checked = true;
+
+			pane.ApplySettings();
+
+			Assert.Equal(ChartType.ColumnChart, chart.ChartType);
+			Assert.Equal("Sales", chart.TitleTop.Text);
+			Assert.Equal(LegendLocation.Right, chart.Legend.Location);
+		}
+
+		[Fact]
+		public void Part008_LegendButtons_SetTheLocationTheyName()
+		{
+			ChartWizardPane pane = new ChartWizardPane();
+			pane.Component = new UltraChart();
+			UltraChart preview = Field<UltraChart>(pane, "ultraChart1");
+			string[] names = { "radioButton1", "radioButton2", "radioButton3", "radioButton4" };
+			LegendLocation[] expected = { LegendLocation.Left, LegendLocation.Right, LegendLocation.Top, LegendLocation.Bottom };
+			for (int i = 0; i < names.Length; i++)
+			{
+				RadioButton b = Field<RadioButton>(pane, names[i]);
+				Assert.Equal(SRText(expected[i]), b.Text);
+				b.Checked = true;
+				Assert.Equal(expected[i], preview.Legend.Location);
+			}
+		}
+
+		private static string SRText(LegendLocation l)
+		{
+			return l.ToString();
+		}
+
+		[Fact]
+		public void Part008_ChartTypeList_EachEntryGivesItsOwnType()
+		{
+			ChartWizardPane pane = new ChartWizardPane();
+			pane.Component = new UltraChart();
+			RoundBorderListBox types = Field<RoundBorderListBox>(pane, "listBox1");
+			UltraChart preview = Field<UltraChart>(pane, "ultraChart1");
+			Assert.DoesNotContain("Composite", types.L.Items.Cast<object>().Select(o => o.ToString()));
+			foreach (string name in new[] { "Pie Chart 3D", "Candle Chart", "Gantt Chart", "Column Chart" })
+			{
+				types.L.SelectedIndex = types.L.Items.IndexOf(name);
+				Assert.Equal(name.Replace(" ", ""), preview.ChartType.ToString());
+			}
+			// the pane selects the chart's own type when it is given a chart
+			UltraChart gantt = new UltraChart();
+			gantt.ChartType = ChartType.GanttChart;
+			pane.Component = gantt;
+			Assert.Equal("Gantt Chart", types.L.SelectedItem);
+		}
+
+		[Fact]
+		public void Part008_PresetFile_NameAndKindComeFromItsFirstComment()
+		{
+			WinChartPresetsSelector selector = new WinChartPresetsSelector();
+			selector.GetType().GetField("_Component", Any).SetValue(selector, new UltraChart());
+			string dir = Path.Combine(Path.GetTempPath(), "p008-" + Guid.NewGuid().ToString("N"));
+			Directory.CreateDirectory(dir);
+			try
+			{
+				Func<string, string, object> parse = (name, body) =>
+				{
+					string path = Path.Combine(dir, name);
+					File.WriteAllText(path, body);
+					object pair = Call(selector, "GetPresetInfoFromFileInfo", new FileInfo(path));
+					File.Delete(path); // the file is closed again
+					return pair == null ? null : pair.GetType().GetField("First").GetValue(pair) + "|" + pair.GetType().GetField("Second").GetValue(pair);
+				};
+				Assert.Equal("Both|2", parse("a.xml", "<!-- <Preset PresetName=\"Both\" PresetDescription=\"Look and Behavior\"/> --><Chart/>"));
+				Assert.Equal("Act|1", parse("b.xml", "<!-- <Preset PresetName=\"Act\" PresetDescription=\"behavior only\"/> --><Chart/>"));
+				Assert.Equal("Plain|0", parse("c.xml", "<!-- <Preset PresetName=\"Plain\" PresetDescription=\"colours\"/> --><Chart/>"));
+				Assert.Null(parse("d.xml", "<Chart/>"));
+				Assert.Null(parse("e.xml", "<!-- <Preset PresetName=\"NoDescription\"/> --><Chart/>"));
+			}
+			finally
+			{
+				Directory.Delete(dir, true);
+			}
+		}
+
+		[Fact]
+		public void Part008_DefaultButton_RefillsTheBehaviorCollection()
+		{
+			AxisLabelLayoutBehaviorCollection behaviors = new UltraChart().Axis.X.Labels.Layout.BehaviorCollection;
+			behaviors.Clear();
+			Type formType = typeof(ChartWizardPane).Assembly.GetType("Infragistics.UltraChart.Resources.Editor.AxisLabelLayoutBehaviorCollectionEditorForm");
+			using (Form form = (Form)Activator.CreateInstance(formType, behaviors, null))
+			{
+				Call(form, "defaultButton_Click", null, EventArgs.Empty);
+				string[] expected = AxisLabelLayoutBehaviorCollection.GetDefaultCollection().Cast<object>().Select(b => b.GetType().Name).ToArray();
+				Assert.Equal(expected, behaviors.Cast<object>().Select(b => b.GetType().Name).ToArray());
+				Assert.Equal(expected.Length, Field<RoundBorderListBox>(form, "listBox").Items.Count);
+			}
+		}
+
+		/// <summary>A text alignment the grid is set from.</summary>
+		private sealed class Alignment : ITextAlignment
+		{
+			public StringAlignment HorizontalAlign { get; set; }
+			public StringAlignment VerticalAlign { get; set; }
+		}
+
+		[Fact]
+		public void Part008_AlignmentGrid_ButtonsMapToTheirRowAndColumn()
+		{
+			StringAlignment[] values = { StringAlignment.Near, StringAlignment.Center, StringAlignment.Far };
+			using (StringAlignmentEditorControl grid = new StringAlignmentEditorControl())
+			{
+				foreach (StringAlignment h in values)
+					foreach (StringAlignment v in values)
+					{
+						grid.SetValue(new Alignment { HorizontalAlign = h, VerticalAlign = v });
+						Assert.Equal(h, grid.HorizontalAlign);
+						Assert.Equal(v, grid.VerticalAlign);
+					}
+			}
+		}
+
+		[Fact]
+		public void Part008_ShadowEditor_DragTurnsTheLabel()
+		{
+			AxisLabelAppearance labels = new UltraChart().Axis.X.Labels;
+			using (ShadowEditorCtrl editor = new ShadowEditorCtrl())
+			using (Bitmap bmp = new Bitmap(200, 200))
+			using (Graphics g = Graphics.FromImage(bmp))
+			{
+				editor.Component = labels;
+				Panel panel = Field<Panel>(editor, "panel1");
+				panel.Size = new Size(112, 104);
+				Func<int, int, int> drag = (dx, dy) =>
+				{
+					Call(editor, "panel1_Paint", panel, new PaintEventArgs(g, panel.ClientRectangle));
+					Point[] pts = Field<Point[]>(editor, "pts");
+					Call(editor, "panel1_MouseMove", panel, new MouseEventArgs(MouseButtons.None, 0, pts[2].X, pts[2].Y, 0));
+					Call(editor, "panel1_MouseDown", panel, new MouseEventArgs(MouseButtons.Left, 1, pts[2].X, pts[2].Y, 0));
+					Call(editor, "panel1_MouseMove", panel, new MouseEventArgs(MouseButtons.Left, 0, pts[1].X + dx, pts[1].Y + dy, 0));
+					Call(editor, "panel1_MouseUp", panel, new MouseEventArgs(MouseButtons.Left, 1, pts[1].X + dx, pts[1].Y + dy, 0));
+					return labels.OrientationAngle;
+				};
+				labels.HorizontalAlign = StringAlignment.Near;
+				Assert.Equal(90, drag(0, -30));   // straight up from the origin
+				Assert.Equal(180, drag(-30, 0));  // to the left
+				labels.HorizontalAlign = StringAlignment.Far;
+				Assert.Equal(-90, drag(0, -30));  // the handle sits on the other side
+			}
+		}
+	}
+}
