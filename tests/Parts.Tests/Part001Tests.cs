@@ -77,7 +77,7 @@ namespace Parts.Tests
 			Timer fill = new Timer { Interval = 200 };
 			fill.Tick += delegate
 			{
-				FunctionBuilderDialog dialog = Application.OpenForms.OfType<FunctionBuilderDialog>().FirstOrDefault();
+				FunctionBuilderDialog dialog = Application.OpenForms.OfType<FunctionBuilderDialog>().FirstOrDefault(d => d.Modal && !d.IsDisposed);
 				if (dialog == null) return;
 				fill.Stop();
 				UltraGrid grid = Find<UltraGrid>(dialog);
