@@ -69,18 +69,13 @@ namespace Infragistics.Win.UltraWinExplorerBar
         }
     }
 
-    public class UltraExplorerBarGroupsCollection : IEnumerable
+    public class UltraExplorerBarGroupsCollection : Infragistics.Win.KeyedList<UltraExplorerBarGroup>
     {
         private readonly UltraExplorerBar owner;
-        private readonly List<UltraExplorerBarGroup> items = new List<UltraExplorerBarGroup>();
         internal UltraExplorerBarGroupsCollection(UltraExplorerBar owner) { this.owner = owner; }
-        public int Count { get { return items.Count; } }
-        public UltraExplorerBarGroup this[int index] { get { return items[index]; } }
-        public UltraExplorerBarGroup this[string key] { get { foreach (UltraExplorerBarGroup g in items) if (g.Key == key) return g; throw new KeyNotFoundException(key); } }
-        public int IndexOf(UltraExplorerBarGroup group) { return items.IndexOf(group); }
+        protected override string KeyOf(UltraExplorerBarGroup item) { return item.Key; }
         public void AddRange(UltraExplorerBarGroup[] groups) { foreach (UltraExplorerBarGroup g in groups) { items.Add(g); owner.Attach(g); } owner.PerformLayout(); }
         public UltraExplorerBarGroup Add(string key, string text) { UltraExplorerBarGroup g = new UltraExplorerBarGroup(key) { Text = text }; AddRange(new[] { g }); return g; }
-        public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
     }
 
     /// <summary>The explorer bar: group headers with their containers below them.</summary>

@@ -60,23 +60,11 @@ namespace Infragistics.Win.UltraWinTabControl
         public bool Visible { get; set; }
     }
 
-    public class UltraTabsCollection : IEnumerable
+    public class UltraTabsCollection : Infragistics.Win.KeyedList<UltraTab>
     {
         private readonly UltraTabControl owner;
-        private readonly List<UltraTab> items = new List<UltraTab>();
         internal UltraTabsCollection(UltraTabControl owner) { this.owner = owner; }
-        public int Count { get { return items.Count; } }
-        public UltraTab this[int index] { get { return items[index]; } }
-        public UltraTab this[string key]
-        {
-            get
-            {
-                foreach (UltraTab t in items) if (string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase)) return t;
-                throw new KeyNotFoundException("No tab with the key '" + key + "'.");
-            }
-        }
-        public int IndexOf(UltraTab tab) { return items.IndexOf(tab); }
-        public bool Exists(string key) { foreach (UltraTab t in items) if (string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase)) return true; return false; }
+        protected override string KeyOf(UltraTab item) { return item.Key; }
         public UltraTab Add(string key, string text)
         {
             UltraTab tab = new UltraTab(key, text);
@@ -97,7 +85,6 @@ namespace Infragistics.Win.UltraWinTabControl
             t.Owner = null;
         }
         public void Clear() { while (items.Count > 0) RemoveAt(items.Count - 1); }
-        public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
     }
 
     /// <summary>The page of one tab.</summary>

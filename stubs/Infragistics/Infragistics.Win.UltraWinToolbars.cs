@@ -388,14 +388,10 @@ namespace Infragistics.Win.UltraWinToolbars
         public ToolsCollection Tools { get { return tools; } }
     }
 
-    public class RibbonGroupCollection : IEnumerable
+    public class RibbonGroupCollection : Infragistics.Win.KeyedList<RibbonGroup>
     {
-        private readonly List<RibbonGroup> items = new List<RibbonGroup>();
-        public int Count { get { return items.Count; } }
-        public RibbonGroup this[int index] { get { return items[index]; } }
-        public RibbonGroup this[string key] { get { foreach (RibbonGroup g in items) if (g.Key == key) return g; throw new KeyNotFoundException(key); } }
+        protected override string KeyOf(RibbonGroup item) { return item.Key; }
         public void AddRange(RibbonGroup[] groups) { items.AddRange(groups); }
-        public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
     }
 
     public class RibbonTab
@@ -409,14 +405,10 @@ namespace Infragistics.Win.UltraWinToolbars
         public RibbonGroupCollection Groups { get { return groups; } }
     }
 
-    public class RibbonTabCollection : IEnumerable
+    public class RibbonTabCollection : Infragistics.Win.KeyedList<RibbonTab>
     {
-        private readonly List<RibbonTab> items = new List<RibbonTab>();
-        public int Count { get { return items.Count; } }
-        public RibbonTab this[int index] { get { return items[index]; } }
-        public RibbonTab this[string key] { get { foreach (RibbonTab t in items) if (t.Key == key) return t; throw new KeyNotFoundException(key); } }
+        protected override string KeyOf(RibbonTab item) { return item.Key; }
         public void AddRange(RibbonTab[] tabs) { items.AddRange(tabs); }
-        public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
     }
 
     public class ApplicationMenu

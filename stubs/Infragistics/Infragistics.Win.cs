@@ -9,6 +9,26 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win
 {
+    /// <summary>The shape of the suite's keyed collections: items reached by index or by key (keys ignore case).</summary>
+    public abstract class KeyedList<T> : IEnumerable
+    {
+        protected readonly List<T> items = new List<T>();
+        protected abstract string KeyOf(T item);
+        public int Count { get { return items.Count; } }
+        public T this[int index] { get { return items[index]; } }
+        public T this[string key]
+        {
+            get
+            {
+                foreach (T item in items) if (string.Equals(KeyOf(item), key, StringComparison.OrdinalIgnoreCase)) return item;
+                throw new KeyNotFoundException("No item with the key '" + key + "'.");
+            }
+        }
+        public bool Exists(string key) { foreach (T item in items) if (string.Equals(KeyOf(item), key, StringComparison.OrdinalIgnoreCase)) return true; return false; }
+        public int IndexOf(T item) { return items.IndexOf(item); }
+        public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
+    }
+
     public enum DefaultableBoolean { Default, True, False }
     public enum Alpha { Default, UseAlphaLevel, Opaque, Transparent }
     public enum GradientAlignment { Default, Element, Client, Container, Form }
