@@ -162,9 +162,10 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		protected void AddItems(object[] items) { foreach (object o in items) AddItem(o); }
 		protected object GetItem(int index) { return List[index]; }
 		protected void SetItem(int index, object item) { Bind(item); List[index] = item; }
-		public bool Contains(object item) { return List.Contains(item); }
-		public int IndexOf(object item) { return List.IndexOf(item); }
-		public void Remove(object item) { List.Remove(item); }
+		// IList is implemented again here (IChartCollection), so List maps back to these members: go through InnerList.
+		public bool Contains(object item) { return InnerList.Contains(item); }
+		public int IndexOf(object item) { return InnerList.IndexOf(item); }
+		public void Remove(object item) { int i = InnerList.IndexOf(item); if (i >= 0) RemoveAt(i); }
 
 		private void Bind(object item)
 		{
