@@ -175,32 +175,70 @@ namespace DesignHost
 			hold008 = args.Contains("hold");
 			IDesigner designer;
 			UltraChart chart = DesignedChart008(out designer);
-			Type paneType = Type.GetType("Infragistics.UltraChart.Design.CompositeChartWizardPane, Infragistics.Win.UltraChart.v6.3.Design", true);
-			UserControl pane = (UserControl)Activator.CreateInstance(paneType);
-			Form form = new Form { Text = "Composite Chart Wizard", ClientSize = new System.Drawing.Size(900, 640) };
-			pane.Dock = DockStyle.Fill;
-			form.Controls.Add(pane);
-			paneType.GetMethod("SetComponent", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(pane, new object[] { chart });
-			form.Shown += (s, e) =>
+			chart.ChartType = ChartType.CompositeChart;
+			WhenShown008<Form>("ChartWizard", form =>
 			{
+				Control pane = All008(form).First(c => c.GetType().Name == "CompositeChartWizardPane");
 				Control[] all = All008(pane).ToArray();
 				Action<string> click = n => { Button b = (Button)all.First(c => c.Name == n); ShowTab008(b); b.PerformClick(); Application.DoEvents(); };
-				click("addChartAreaButton");
-				// the axis button drops down a menu of axis kinds; picking "X Axis" raises the manager's tool click
-				click("addAxisButton");
+				Func<string, ListBox> list = n => ((Infragistics.UltraChart.Design.RoundBorderListBox)all.First(c => c.Name == n)).L;
+				Action<string> pick = n => { var e = (Infragistics.Win.UltraWinEditors.UltraComboEditor)all.First(c => c.Name == n); ShowTab008(e); e.SelectedIndex = 0; Application.DoEvents(); };
+				UltraChart preview = (UltraChart)All008(pane).First(c => c is UltraChart);
+				CompositeChartAppearance composite = preview.CompositeChart;
+				Action<string> page = text => { Application.DoEvents(); Console.WriteLine("page: " + text); Hold008(); };
+				// the axis and series buttons drop down a menu of kinds; picking one raises the manager's tool click
+				Type paneType = pane.GetType();
 				object manager = paneType.GetField("ultraToolbarsManager1", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(pane);
 				var tools = (Infragistics.Win.UltraWinToolbars.ToolsCollection)manager.GetType().GetProperty("Tools").GetValue(manager, null);
-				paneType.GetMethod("ultraToolbarsManager1_ToolClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(pane,
-					new object[] { manager, new Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools["addXAxisButtonTool"], null) });
+				Action<string> tool = key => paneType.GetMethod("ultraToolbarsManager1_ToolClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(pane,
+					new object[] { manager, new Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools[key], null) });
+
+				// chart areas: add two, remove the second
+				click("addChartAreaButton"); click("addChartAreaButton");
+				Console.WriteLine("chart areas after two adds: " + composite.ChartAreas.Count);
+				click("removeChartAreaButton");
+				list("chartAreasListBox").SelectedIndex = 0;
+				page("chart areas " + composite.ChartAreas.Count);
+				// axes of the area: an X and a Y axis
+				All008(form).OfType<Button>().First(b => b.Text == "Next >").PerformClick();
+				click("addAxisButton"); tool("addXAxisButtonTool"); tool("addYAxisButtonTool");
+				page("axes " + composite.ChartAreas[0].Axes.Count);
+				// series: two numeric series with points, remove the second
+				All008(form).OfType<Button>().First(b => b.Text == "Next >").PerformClick();
+				click("addSeriesButton"); tool("addNumericSeriesButtonTool"); tool("addNumericSeriesButtonTool");
+				Console.WriteLine("series after two adds: " + composite.Series.Count);
+				click("removeSeriesButton");
+				NumericSeries series = (NumericSeries)composite.Series[0];
+				series.Label = "Sales";
+				series.Points.Add(new Infragistics.UltraChart.Resources.Appearance.NumericDataPoint(3, "Q1", false));
+				series.Points.Add(new Infragistics.UltraChart.Resources.Appearance.NumericDataPoint(5, "Q2", false));
+				series.Points.Add(new Infragistics.UltraChart.Resources.Appearance.NumericDataPoint(4, "Q3", false));
+				list("seriesListBox").SelectedIndex = -1; list("seriesListBox").SelectedIndex = 0;
+				page("series " + composite.Series.Count);
+				// chart layers: add one, put it in the area on its axes, draw the series
+				All008(form).OfType<Button>().First(b => b.Text == "Next >").PerformClick();
 				click("addChartLayerButton");
-				Hold008();
-				form.Close();
-			};
-			Application.Run(form);
-			CompositeChartAppearance composite = chart.CompositeChart;
-			Console.WriteLine("chart areas: " + composite.ChartAreas.Count);
-			Console.WriteLine("axes of the first area: " + (composite.ChartAreas.Count > 0 ? composite.ChartAreas[0].Axes.Count : 0));
-			Console.WriteLine("chart layers: " + composite.ChartLayers.Count);
+				pick("chartLayerChartAreaEditor");
+				var ax = (Infragistics.Win.UltraWinEditors.UltraComboEditor)all.First(c => c.Name == "chartLayerAxisXEditor"); ax.SelectedIndex = 0;
+				var ay = (Infragistics.Win.UltraWinEditors.UltraComboEditor)all.First(c => c.Name == "chartLayerAxisYEditor"); ay.SelectedIndex = 1;
+				page("chart layer axes");
+				ListBox layerSeries = list("chartLayerSeriesListBox"); ShowTab008(layerSeries); layerSeries.SetSelected(0, true);
+				page("chart layers " + composite.ChartLayers.Count + ", series of the layer " + composite.ChartLayers[0].Series.Count);
+				// legends: add one showing the layer
+				All008(form).OfType<Button>().First(b => b.Text == "Next >").PerformClick();
+				click("addLegendButton");
+				ListBox legendLayers = list("legendChartLayersListBox"); ShowTab008(legendLayers); legendLayers.SetSelected(0, true);
+				// the legend at the top right, in percent of the chart
+				Control bounds = all.First(c => c.Name == "legendBoundsEditor"); ShowTab008(bounds);
+				NumericUpDown[] parts = All008(bounds).OfType<NumericUpDown>().ToArray();
+				parts[0].Value = 75; parts[1].Value = 2; parts[2].Value = 22; parts[3].Value = 10;
+				page("legends " + composite.Legends.Count + ", layers of the legend " + composite.Legends[0].ChartLayers.Count);
+				All008(form).OfType<Button>().First(b => b.Text == "Finish").PerformClick();
+			});
+			RunVerb008(designer, "Chart Wizard");
+			CompositeChartAppearance result = chart.CompositeChart;
+			Console.WriteLine("chart after Finish: " + result.ChartAreas.Count + " chart areas, " + result.ChartLayers.Count + " layers, "
+				+ result.Series.Count + " series, " + result.Legends.Count + " legends");
 		}
 
 		/// <summary>Brings the tab page holding the control to the front, as a user clicking its tab would.</summary>

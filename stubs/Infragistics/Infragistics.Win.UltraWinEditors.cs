@@ -107,7 +107,13 @@ namespace Infragistics.Win.UltraWinEditors
         public event EventHandler SelectionChanged;
 
         protected override void OnTextChanged(EventArgs e) { base.OnTextChanged(e); if (ValueChanged != null) ValueChanged(this, e); }
-        protected override void OnSelectedIndexChanged(EventArgs e) { base.OnSelectedIndexChanged(e); if (SelectionChanged != null) SelectionChanged(this, e); }
+        protected override void OnSelectedIndexChanged(EventArgs e)
+        {
+            base.OnSelectedIndexChanged(e);
+            if (SelectionChanged != null) SelectionChanged(this, e);
+            // picking an item of a drop-down list changes the value (the ComboBox raises no TextChanged for it)
+            if (base.DropDownStyle == ComboBoxStyle.DropDownList && SelectedIndex >= 0 && ValueChanged != null) ValueChanged(this, e);
+        }
 
         public void BeginInit() { }
         public void EndInit() { }

@@ -43,7 +43,8 @@ namespace Infragistics.Win.UltraWinTabControl
         public string ToolTipText { get { return tabPage != null ? tabPage.ToolTipText : toolTip; } set { toolTip = value; if (tabPage != null) tabPage.ToolTipText = value; } }
         private string toolTip;
         public object Tag { get; set; }
-        public Infragistics.Win.Appearance Appearance { get; set; }
+        private Infragistics.Win.Appearance appearance;
+        public Infragistics.Win.Appearance Appearance { get { return appearance ?? (appearance = new Infragistics.Win.Appearance()); } set { appearance = value; } }
         public Infragistics.Win.Appearance ActiveAppearance { get; set; }
         public UltraTabPageControl TabPage
         {

@@ -1,7 +1,8 @@
 // Stand-in for the chart core's drawing engine (Infragistics.UltraChart.Core.ChartCore; not to be had here).
 // Builds a plain scene graph from the chart's data: background, axes and their labels (scaled by the axes'
 // SmartAxisTickmarks and laid out by the label layout behaviours in order), and one primitive per data item
-// (boxes for columns, paths for lines, areas and pies, ellipses for scatter and bubble charts).
+// (boxes for columns, paths for lines, areas and pies, ellipses for scatter and bubble charts); a composite chart's
+// areas, layers and legends.
 namespace Infragistics.UltraChart.Core
 {
 	using System;
@@ -55,23 +56,7 @@ namespace Infragistics.UltraChart.Core
 		private ArrayList ReadData()
 		{
 			ArrayList rows = new ArrayList();
-			if (chart.CompositeChart.Series.Count > 0)
-			{
-				foreach (ISeries s in chart.CompositeChart.Series)
-				{
-					if (!s.Visible) continue;
-					Row r = new Row(); r.Label = s.Label;
-					IProvideDataPoints pts = s.ProvidePoints();
-					for (int i = 0; i < pts.Count; i++)
-					{
-						SeriesDataPoint p = pts.GetDataPoint(i);
-						r.Values.Add(p.GetNumericValue()); r.Labels.Add(p.Label); r.Empty.Add(p.Empty);
-						if (p is NumericTimeDataPoint) r.Times.Add(((NumericTimeDataPoint)p).TimeValue);
-					}
-					rows.Add(r);
-				}
-				return rows;
-			}
+			if (chart.CompositeChart.Series.Count > 0) return SeriesRows(chart.CompositeChart.Series);
 			DataTable table = chart.Data.DataSource as DataTable;
 			if (chart.Data.DataSource is DataView) table = ((DataView)chart.Data.DataSource).ToTable();
 			if (chart.Data.DataSource is DataSet)
@@ -96,6 +81,26 @@ namespace Infragistics.UltraChart.Core
 			return rows;
 		}
 
+		/// <summary>One row a visible series, its points the items.</summary>
+		private static ArrayList SeriesRows(IEnumerable series)
+		{
+			ArrayList rows = new ArrayList();
+			foreach (ISeries s in series)
+			{
+				if (!s.Visible) continue;
+				Row r = new Row(); r.Label = s.Label;
+				IProvideDataPoints pts = s.ProvidePoints();
+				for (int i = 0; i < pts.Count; i++)
+				{
+					SeriesDataPoint p = pts.GetDataPoint(i);
+					r.Values.Add(p.GetNumericValue()); r.Labels.Add(p.Label); r.Empty.Add(p.Empty);
+					if (p is NumericTimeDataPoint) r.Times.Add(((NumericTimeDataPoint)p).TimeValue);
+				}
+				rows.Add(r);
+			}
+			return rows;
+		}
+
 		private static PaintElement Fill(Color c) { PaintElement pe = new PaintElement(c); pe.Stroke = Color.Black; return pe; }
 
 		/// <summary>Builds the scene graph at the current size.</summary>
@@ -114,7 +119,11 @@ namespace Infragistics.UltraChart.Core
 			Rectangle plot = new Rectangle(60, 10, Math.Max(10, width - 75), Math.Max(10, height - 50));
 			chart.AdornmentLayer.SetBounds(plot, new Rectangle(0, 0, width, height));
 
-			if (type == ChartType.PieChart || type == ChartType.PieChart3D || type == ChartType.DoughnutChart || type == ChartType.DoughnutChart3D)
+			if (type == ChartType.Composite && chart.CompositeChart.ChartAreas.Count > 0)
+			{
+				DrawComposite(s, chart.CompositeChart);
+			}
+			else if (type == ChartType.PieChart || type == ChartType.PieChart3D || type == ChartType.DoughnutChart || type == ChartType.DoughnutChart3D)
 			{
 				DrawPie(s, rows, plot);
 			}
@@ -124,6 +133,48 @@ namespace Infragistics.UltraChart.Core
 			}
 			scene = s;
 			dirty = false;
+		}
+
+		/// <summary>Bounds in pixels of the chart, or in percent of its size; empty bounds are the whole chart.</summary>
+		private Rectangle Place(Rectangle bounds, MeasureType measure)
+		{
+			if (bounds.Width <= 0 || bounds.Height <= 0) return new Rectangle(0, 0, width - 1, height - 1);
+			if (measure == MeasureType.Pixels) return bounds;
+			return new Rectangle(bounds.X * width / 100, bounds.Y * height / 100, bounds.Width * width / 100, bounds.Height * height / 100);
+		}
+
+		/// <summary>A composite chart: each chart area at its bounds with its PE, and in it the series of its layers drawn as
+		/// the layer's chart type; then each legend at its bounds, listing the series of its layers.</summary>
+		private void DrawComposite(SceneGraph s, CompositeChartAppearance composite)
+		{
+			foreach (ChartArea area in composite.ChartAreas)
+			{
+				Rectangle r = Place(area.Bounds, area.BoundsMeasureType);
+				Box box = new Box(r); box.PE = area.PE; s.Add(box);
+				Rectangle plot = new Rectangle(r.Left + 50, r.Top + 10, Math.Max(10, r.Width - 60), Math.Max(10, r.Height - 45));
+				foreach (ChartLayerAppearance layer in composite.ChartLayers)
+				{
+					if (layer.ChartArea != area) continue;
+					ArrayList rows = SeriesRows(layer.Series);
+					int items = 0;
+					foreach (Row row in rows) items = Math.Max(items, row.Values.Count);
+					if (layer.ChartType == ChartType.PieChart || layer.ChartType == ChartType.DoughnutChart) DrawPie(s, rows, plot);
+					else if (items > 0) DrawAxesAndData(s, rows, items, layer.ChartType, plot);
+				}
+			}
+			foreach (CompositeLegend legend in composite.Legends)
+			{
+				Rectangle r = Place(legend.Bounds, legend.BoundsMeasureType);
+				Box box = new Box(r); box.PE = legend.PE; s.Add(box);
+				int y = r.Top + 4, i = 0;
+				foreach (ChartLayerAppearance layer in legend.ChartLayers)
+					foreach (ISeries series in layer.Series)
+					{
+						Box swatch = new Box(new Rectangle(r.Left + 4, y + 2, 10, 10)); swatch.PE = Fill(palette[i++ % palette.Length]); s.Add(swatch);
+						s.Add(new Text(new Rectangle(r.Left + 18, y, Math.Max(10, r.Width - 22), 14), series.Label, new LabelStyle()));
+						y += 16;
+					}
+			}
 		}
 
 		private void DrawPie(SceneGraph s, ArrayList rows, Rectangle plot)

@@ -563,6 +563,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Content)] public PaintElement PE { get { return _PE; } }
 		public Rectangle Bounds { get { return _Bounds; } set { _Bounds = value; SetDirty(); } }
 		public MeasureType BoundsMeasureType { get { return _BoundsMeasureType; } set { _BoundsMeasureType = value; SetDirty(); } }
+		public override string ToString() { return "CompositeLegend"; }
 	}
 
 	public class CompositeLegendCollection : ChartCollectionBase

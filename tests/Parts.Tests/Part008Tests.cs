@@ -46,6 +46,30 @@ namespace Parts.Tests
 			Assert.Equal(LegendLocation.Right, chart.Legend.Location);
 		}
 
+		/// <summary>The composite wizard job: its Add and Remove buttons change the chart's areas, layers and series.</summary>
+		[Fact]
+		public void Part008_CompositeWizard_AddAndRemoveChangeTheChart()
+		{
+			UltraChart chart = new UltraChart();
+			using (CompositeChartWizardPane pane = new CompositeChartWizardPane())
+			{
+				Call(pane, "SetComponent", chart);
+				Action<string, string> click = (handler, button) => Call(pane, handler, Field<Control>(pane, button), EventArgs.Empty);
+				click("addButtons_Click", "addChartAreaButton");
+				click("addButtons_Click", "addChartAreaButton");
+				click("addButtons_Click", "addChartLayerButton");
+				var manager = Field<Infragistics.Win.UltraWinToolbars.UltraToolbarsManager>(pane, "ultraToolbarsManager1");
+				Call(pane, "ultraToolbarsManager1_ToolClick", manager, new Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(manager.Tools["addNumericSeriesButtonTool"], null));
+				CompositeChartAppearance composite = chart.CompositeChart;
+				Assert.Equal(new[] { 2, 1, 1 }, new[] { composite.ChartAreas.Count, composite.ChartLayers.Count, composite.Series.Count });
+
+				click("removeButtons_Click", "removeChartAreaButton");
+				click("removeButtons_Click", "removeChartLayerButton");
+				click("removeButtons_Click", "removeSeriesButton");
+				Assert.Equal(new[] { 1, 0, 0 }, new[] { composite.ChartAreas.Count, composite.ChartLayers.Count, composite.Series.Count });
+			}
+		}
+
 		[Fact]
 		public void Part008_LegendButtons_SetTheLocationTheyName()
 		{

@@ -14,6 +14,7 @@ namespace Infragistics.UltraChart.Design
 		private static DesignerSettings settings;
 
 		private readonly ChartWizardPane pane;
+		private CompositeChartWizardPane composite;
 		private readonly Panel buttonPanel = new Panel();
 		private readonly Button backButton = new Button();
 		private readonly Button nextButton = new Button();
@@ -88,8 +89,22 @@ namespace Infragistics.UltraChart.Design
 			if (settings == null) settings = DesignerSettings.Load("ChartDesignerSettings");
 			pane.Component = component;
 			pane.SelectedTab = 0;
+			// A composite chart has no place in the pane's chart types: its areas, axes, series, layers and
+			// legends are edited on the pane's preview chart in the composite wizard, which takes the preview.
+			if (pane.ultraChart1.ChartType == Infragistics.UltraChart.Shared.Styles.ChartType.CompositeChart)
+			{
+				composite = new CompositeChartWizardPane();
+				composite.Dock = DockStyle.Fill;
+				Controls.Add(composite);
+				composite.BringToFront();
+				pane.Visible = false;
+				composite.SetComponent(pane.ultraChart1);
+				composite.SelectedTabChanged += delegate { UpdateStatus(); };
+			}
 			UpdateStatus();
 			DialogResult result = ShowDialog();
+			if (composite != null)
+				pane.GiveChart(pane.ultraChart1);
 			if (result == DialogResult.OK)
 				pane.ApplySettings();
 			return result;
@@ -98,22 +113,24 @@ namespace Infragistics.UltraChart.Design
 		/// <summary>Shows the current step in the title and enables Back and Next for it.</summary>
 		public void UpdateStatus()
 		{
-			int count = pane.TabCount;
-			int index = pane.SelectedTab;
-			Text = "Chart Wizard - " + pane.SelectedTabTitle;
+			int count = composite != null ? composite.ultraTabControl1.Tabs.Count : pane.TabCount;
+			int index = composite != null ? composite.ultraTabControl1.SelectedTab.Index : pane.SelectedTab;
+			Text = "Chart Wizard - " + (composite != null ? composite.ultraTabControl1.SelectedTab.Text : pane.SelectedTabTitle);
 			backButton.Enabled = index > 0;
 			nextButton.Enabled = index < count - 1;
 		}
 
 		private void backButton_Click(object sender, EventArgs e)
 		{
-			if (pane.SelectedTab > 0) pane.SelectedTab--;
+			if (composite != null) composite.MovePrevious();
+			else if (pane.SelectedTab > 0) pane.SelectedTab--;
 			UpdateStatus();
 		}
 
 		private void nextButton_Click(object sender, EventArgs e)
 		{
-			if (pane.SelectedTab < pane.TabCount - 1) pane.SelectedTab++;
+			if (composite != null) composite.MoveNext();
+			else if (pane.SelectedTab < pane.TabCount - 1) pane.SelectedTab++;
 			UpdateStatus();
 		}
 
