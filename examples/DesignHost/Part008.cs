@@ -241,6 +241,178 @@ namespace DesignHost
 				+ result.Series.Count + " series, " + result.Legends.Count + " legends");
 		}
 
+		/// <summary>Picks an entry of a collection editor's Add menu, as a user does after clicking Add.</summary>
+		private static void AddFromMenu008(Form form, string typeName)
+		{
+			ContextMenuStrip menu = (ContextMenuStrip)typeof(Infragistics.UltraChart.Resources.Editor.ChartCollectionEditorBaseForm)
+				.GetField("addMenu", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(form);
+			menu.Items.Cast<ToolStripItem>().First(i => i.Text == typeName).PerformClick();
+			Application.DoEvents();
+		}
+
+		/// <summary>Edits a collection in its editor window: adds items of the named kinds, then OK.</summary>
+		private static void EditCollection008(object owner, string property, string formName, params string[] typeNames)
+		{
+			WhenShown008<Form>(formName, form =>
+			{
+				foreach (string t in typeNames) AddFromMenu008(form, t);
+				Console.WriteLine("page: " + formName);
+				Hold008();
+				All008(form).OfType<Button>().First(b => b.DialogResult == DialogResult.OK).PerformClick();
+			});
+			EditProperty008(owner, property, null);
+		}
+
+		[Job("composite-editors")]
+		private static void CompositeEditors008(string[] args)
+		{
+			hold008 = args.Contains("hold");
+			IDesigner designer;
+			UltraChart chart = DesignedChart008(out designer);
+			chart.ChartType = ChartType.CompositeChart;
+			CompositeChartAppearance composite = chart.CompositeChart;
+			// the composite chart's areas, an area's axes and the layers, each in its collection editor
+			EditCollection008(composite, "ChartAreas", "ChartAreaCollectionEditorForm", "Chart Area");
+			ChartArea area = composite.ChartAreas[0];
+			EditCollection008(area, "Axes", "AxisCollectionEditorForm", "Horizontal Axis", "Vertical Axis");
+			EditCollection008(composite, "ChartLayers", "ChartLayerCollectionEditorForm", "Chart Layer");
+			ChartLayerAppearance layer = composite.ChartLayers[0];
+			// the layer's area, axes and chart type, each in its drop-down
+			Action<string, int> pick = (property, index) => EditProperty008(layer, property, c =>
+			{
+				Console.WriteLine("page: " + property);
+				Hold008();
+				((ListBox)c).SelectedIndex = index;
+			});
+			pick("ChartArea", 0);
+			pick("AxisX", 0);
+			pick("AxisY", 1);
+			EditProperty008(layer, "ChartType", control =>
+			{
+				Console.WriteLine("page: ChartType");
+				Hold008();
+				PictureBox icon = All008(control).OfType<PictureBox>().First(b => b.Name == "composite_LineChart");
+				typeof(Control).GetMethod("OnMouseDown", BindingFlags.Instance | BindingFlags.NonPublic)
+					.Invoke(icon, new object[] { new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0) });
+			});
+			Console.WriteLine("chart areas: " + composite.ChartAreas.Count + ", axes of the area: " + string.Join(", ", area.Axes.Cast<AxisItem>().Select(a => a.OrientationType)));
+			Console.WriteLine("layer: area " + layer.ChartArea + ", X " + layer.AxisX + ", Y " + layer.AxisY + ", type " + layer.ChartType);
+		}
+
+		[Job("label-rotation")]
+		private static void LabelRotation008(string[] args)
+		{
+			// ShadowEditorCtrl (in RotateLabel) turns a text's OrientationAngle and Flip (ITextOrientation); its alignment box
+			// shows the StringAlignmentEditorControl for the same text's HorizontalAlign and VerticalAlign (ITextAlignment).
+			hold008 = args.Contains("hold");
+			IDesigner designer;
+			UltraChart chart = DesignedChart008(out designer);
+			AxisLabelAppearance labels = chart.Axis.X.Labels;
+			Console.WriteLine("before: angle " + labels.OrientationAngle + ", " + labels.HorizontalAlign + "/" + labels.VerticalAlign);
+			Infragistics.UltraChart.Design.RotateLabel rotate = new Infragistics.UltraChart.Design.RotateLabel { Dock = DockStyle.Fill };
+			rotate.SelectedObject = labels;
+			Form form = new Form { Text = "X axis labels", ClientSize = new System.Drawing.Size(400, 300) };
+			form.Controls.Add(rotate);
+			form.Shown += (s, e) =>
+			{
+				Application.DoEvents();
+				Control editor = rotate.Controls[0];
+				Panel panel = (Panel)editor.GetType().GetField("panel1", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(editor);
+				panel.Refresh();
+				// drag the text's handle straight up from its origin: the label turns to 90 degrees
+				System.Drawing.Point[] pts = (System.Drawing.Point[])editor.GetType().GetField("pts", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(editor);
+				Action<string, MouseButtons, int, int> mouse = (name, b, x, y) => typeof(Control).GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic)
+					.Invoke(panel, new object[] { new MouseEventArgs(b, 1, x, y, 0) });
+				mouse("OnMouseMove", MouseButtons.None, pts[2].X, pts[2].Y);
+				mouse("OnMouseDown", MouseButtons.Left, pts[2].X, pts[2].Y);
+				mouse("OnMouseMove", MouseButtons.Left, pts[1].X, pts[1].Y - 30);
+				mouse("OnMouseUp", MouseButtons.Left, pts[1].X, pts[1].Y - 30);
+				// show the alignment grid and pick its bottom right
+				All008(editor).OfType<Infragistics.Win.UltraWinEditors.UltraCheckEditor>().First(c => c.Name == "editAlignment").Checked = true;
+				Application.DoEvents();
+				Control grid = All008(editor).First(c => c is Infragistics.UltraChart.Resources.Editor.StringAlignmentEditorControl);
+				((Infragistics.Win.UltraWinEditors.UltraCheckEditor)All008(grid).First(c => c.Name == "bottomRight")).Checked = true;
+				Application.DoEvents();
+				Console.WriteLine("page: rotated and aligned");
+				Hold008();
+				form.Close();
+			};
+			Application.Run(form);
+			Console.WriteLine("after: angle " + labels.OrientationAngle + ", " + labels.HorizontalAlign + "/" + labels.VerticalAlign);
+		}
+
+		[Job("annotations")]
+		private static void Annotations008(string[] args)
+		{
+			// AnnotationCollectionEditorForm edits a chart's annotations; the chart here has no such collection,
+			// so the job hands the form a chart collection of annotations bound to the chart.
+			hold008 = args.Contains("hold");
+			IDesigner designer;
+			UltraChart chart = DesignedChart008(out designer);
+			ChartCollectionBase annotations = new ChartCollectionBase(chart);
+			Type formType = typeof(Infragistics.UltraChart.Resources.Editor.ChartCollectionEditorBaseForm).Assembly.GetType("Infragistics.UltraChart.Resources.Editor.AnnotationCollectionEditorForm");
+			using (Form form = (Form)Activator.CreateInstance(formType, annotations, null))
+			{
+				form.Shown += (s, e) =>
+				{
+					AddFromMenu008(form, "Box Annotation");
+					AddFromMenu008(form, "Callout Annotation");
+					// the callout's text, as typed in the property grid
+					PropertyGrid grid = All008(form).OfType<PropertyGrid>().First();
+					TypeDescriptor.GetProperties(grid.SelectedObject)["Text"].SetValue(grid.SelectedObject, "Peak");
+					grid.Refresh();
+					Console.WriteLine("page: annotations");
+					Hold008();
+					All008(form).OfType<Button>().First(b => b.DialogResult == DialogResult.OK).PerformClick();
+				};
+				form.ShowDialog();
+			}
+			Console.WriteLine("annotations: " + string.Join(", ", annotations.Cast<Annotation>().Select(a => a.GetType().Name + (a.Text.Length > 0 ? " \"" + a.Text + "\"" : ""))));
+		}
+
+		[Job("where-am-i")]
+		private static void WhereAmI008(string[] args)
+		{
+			// WhereAmI draws a wizard's steps as a tree and marks the current one (Select by the step's text).
+			hold008 = args.Contains("hold");
+			TreeNode steps = new TreeNode("Root", new[] { new TreeNode("Start", new[] { new TreeNode("Chart Areas"), new TreeNode("Axes"), new TreeNode("Series"), new TreeNode("Chart Layers"), new TreeNode("Legends") }), new TreeNode("Finish") });
+			Infragistics.UltraChart.Design.WhereAmI where = new Infragistics.UltraChart.Design.WhereAmI { Dock = DockStyle.Fill, Root = steps };
+			Form form = new Form { Text = "Where am I", ClientSize = new System.Drawing.Size(240, 200), BackColor = System.Drawing.Color.White };
+			form.Controls.Add(where);
+			form.Shown += (s, e) =>
+			{
+				where.Select("Series");
+				Application.DoEvents();
+				Console.WriteLine("page: where am I");
+				Hold008();
+				form.Close();
+			};
+			Application.Run(form);
+			Console.WriteLine("selected step: " + (where.SelectedNode == null ? "none" : where.SelectedNode.Text));
+		}
+
+		[Job("color-range")]
+		private static void ColorRange008(string[] args)
+		{
+			// ColorRange shows a colour range from StartColor to EndColor: here the chart's ColorModel.ColorBegin and ColorEnd.
+			hold008 = args.Contains("hold");
+			IDesigner designer;
+			UltraChart chart = DesignedChart008(out designer);
+			Infragistics.UltraChart.Design.ColorRange range = new Infragistics.UltraChart.Design.ColorRange { Dock = DockStyle.Fill };
+			range.StartColor = chart.ColorModel.ColorBegin;
+			range.EndColor = chart.ColorModel.ColorEnd;
+			Form form = new Form { Text = "Colour model", ClientSize = new System.Drawing.Size(240, 60) };
+			form.Controls.Add(range);
+			form.Shown += (s, e) =>
+			{
+				Application.DoEvents();
+				Console.WriteLine("page: colour range " + range.StartColor.Name + " to " + range.EndColor.Name);
+				Hold008();
+				form.Close();
+			};
+			Application.Run(form);
+		}
+
 		/// <summary>Brings the tab page holding the control to the front, as a user clicking its tab would.</summary>
 		private static void ShowTab008(Control c)
 		{

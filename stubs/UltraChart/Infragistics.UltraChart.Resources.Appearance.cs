@@ -175,7 +175,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		}
 
 		protected override void OnClearComplete() { if (_ChartComponent != null) _ChartComponent.Invalidate(CacheLevel.LayerLevelCache); }
-		protected override void OnInsertComplete(int index, object value) { if (_ChartComponent != null) _ChartComponent.Invalidate(CacheLevel.LayerLevelCache); }
+		// an item added through IList (as the collection editors add) is told its chart too
+		protected override void OnInsertComplete(int index, object value) { Bind(value); if (_ChartComponent != null) _ChartComponent.Invalidate(CacheLevel.LayerLevelCache); }
 		protected override void OnRemoveComplete(int index, object value) { if (_ChartComponent != null) _ChartComponent.Invalidate(CacheLevel.LayerLevelCache); }
 
 		/// <summary>A collection of the same kind holding clones of the items (items that are not ICloneable are shared).</summary>
@@ -220,7 +221,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 	}
 
 	/// <summary>Font, format and orientation of an axis's labels.</summary>
-	public class AxisLabelAppearanceBase : ChartAppearance, ITextOrientation
+	public class AxisLabelAppearanceBase : ChartAppearance, ITextOrientation, ITextAlignment
 	{
 		private Font _Font = DefaultConstants.D_TextFont;
 		private Color _FontColor = DefaultConstants.D_TextColor;
@@ -469,6 +470,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		public ChartLayerAppearance() : this(null) { }
 		public ChartLayerAppearance(IChartComponent component) : base(component) { _Series = new Infragistics.UltraChart.Data.Series.SeriesCollection(component); }
 		public string Key { get { return _Key; } set { _Key = value; } }
+		[Editor("Infragistics.UltraChart.Design.ChartTypeEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
 		public ChartType ChartType { get { return _ChartType; } set { _ChartType = value; SetDirty(); } }
 		public Infragistics.UltraChart.Data.Series.SeriesCollection Series { get { return _Series; } }
 		public override string ToString() { return _Key == "" ? "ChartLayer" : _Key; }
@@ -478,12 +480,16 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		private ChartTypeAppearance _ChartTypeAppearance;
 		private ChartType _AppearanceType;
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		[Editor("Infragistics.UltraChart.Resources.Editor.ChartAreaPickerEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
 		public ChartArea ChartArea { get { return _ChartArea; } set { _ChartArea = value; SetDirty(); } }
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		[Editor("Infragistics.UltraChart.Resources.Editor.AxisPickerEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
 		public AxisItem AxisX { get { return _AxisX; } set { _AxisX = value; SetDirty(); } }
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		[Editor("Infragistics.UltraChart.Resources.Editor.AxisPickerEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
 		public AxisItem AxisY { get { return _AxisY; } set { _AxisY = value; SetDirty(); } }
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		[Editor("Infragistics.UltraChart.Resources.Editor.AxisPickerEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
 		public AxisItem AxisY2 { get { return _AxisY2; } set { _AxisY2 = value; SetDirty(); } }
 		public string AxisXKey { get { return _AxisX == null ? "" : _AxisX.Key; } }
 		public string AxisYKey { get { return _AxisY == null ? "" : _AxisY.Key; } }
@@ -533,7 +539,9 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		public ChartArea(IChartComponent component) : base(component) { _Axes = new AxisCollection(component); }
 		private readonly AxisCollection _Axes;
 		private readonly PaintElement _PE = new PaintElement();
-		[DesignerSerializationVisibility(DesignerSerializationVisibility.Content)] public AxisCollection Axes { get { return _Axes; } }
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Content)]
+		[Editor("Infragistics.UltraChart.Resources.Editor.AxisCollectionEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
+		public AxisCollection Axes { get { return _Axes; } }
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Content)] public PaintElement PE { get { return _PE; } }
 		public override void SetComponent(IChartComponent component) { base.SetComponent(component); _Axes.SetComponent(component); }
 		public string Key { get { return _Key; } set { _Key = value; } }
@@ -542,6 +550,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		public override string ToString() { return _Key == "" ? "ChartArea" : _Key; }
 	}
 
+	/// <summary>The areas of a composite chart (CompositeChart.ChartAreas takes its editor from here).</summary>
+	[Editor("Infragistics.UltraChart.Resources.Editor.ChartAreaCollectionEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
 	public class ChartAreaCollection : ChartCollectionBase
 	{
 		public ChartAreaCollection() { }

@@ -67,6 +67,10 @@ namespace Infragistics.UltraChart.Design
 
 		private void ColorRange_Paint(object sender, System.Windows.Forms.PaintEventArgs e)
 		{
+			// the range: from the start colour at the left to the end colour at the right
+			if (ClientRectangle.Width <= 0 || ClientRectangle.Height <= 0) return;
+			using (LinearGradientBrush brush = new LinearGradientBrush(ClientRectangle, _start, _end, LinearGradientMode.Horizontal))
+				e.Graphics.FillRectangle(brush, ClientRectangle);
 		}
 
 	}
