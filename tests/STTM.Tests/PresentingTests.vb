@@ -11,24 +11,27 @@ Public Class PresentingTests
         Engine()
         Using f As New frmMain
             f.ViewShabad(4)
-            Assert.Equal(PagesPrinted(f), PagesPrinted(f))
-            Assert.True(PagesPrinted(f) > 0)
+            Dim Pages As Integer = PagesPrinted(f)
+            Assert.True(Pages > 1)
+            Assert.Equal(Pages, PagesPrinted(f))
         End Using
     End Sub
 
-    ''' <summary>Runs the form's print handlers as PrintDocument.Print does (no printer is needed), counting the pages.</summary>
+    ''' <summary>Raises the form's PrintDocument events as PrintDocument.Print does, on pages of a bitmap (Mono's Print
+    ''' wants a printer), counting the pages.</summary>
     Private Function PagesPrinted(ByVal f As frmMain) As Integer
+        Dim Document As Object = Field(f, "PrintDocument")
         Dim Pages As Integer
-        Dim Page As New Bitmap(850, 1100)
+        Dim Page As New Bitmap(850, 500)
         Using g As Graphics = Graphics.FromImage(Page)
-            CallPrivate(f, "StartPrint", f, New PrintEventArgs())
+            CallPrivate(Document, "OnBeginPrint", New PrintEventArgs())
             Dim e As PrintPageEventArgs
             Do
-                e = New PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New PageSettings(New PrinterSettings()))
-                CallPrivate(f, "PrintPage", f, e)
+                e = New PrintPageEventArgs(g, New Rectangle(100, 100, 650, 300), New Rectangle(0, 0, 850, 500), New PageSettings(New PrinterSettings()))
+                CallPrivate(Document, "OnPrintPage", e)
                 Pages += 1
             Loop While e.HasMorePages And Pages < 50
-            CallPrivate(f, "FinishPrint", f, New PrintEventArgs())
+            CallPrivate(Document, "OnEndPrint", New PrintEventArgs())
         End Using
         Return Pages
     End Function
