@@ -3,8 +3,8 @@ Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
 ''' <summary>
-''' Reads and writes the program's data file. The file is an SQLite database here (the Jet provider the
-''' connection string was written for is not to be had); only the string's Data Source is used to find it.
+''' Reads and writes the program's data file. The file is an SQLite database here (the original's database, which
+''' the connection string was written for, is not to be had); only the string's Data Source is used to find it.
 ''' </summary>
 Public Class DataProvider
     Implements IDataAccess

@@ -47,7 +47,7 @@ Public Class RuleTests
     <Fact>
     Public Sub DataProviderFindsTheFileNamedByDataSource()
         Dim File As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Infragistics.Win.UltraWinData.v6.3.dll")
-        Dim p As New DataProvider("Provider=X;Data Source=" & File.Replace(Path.DirectorySeparatorChar, "\"c) & ";Mode=Share Deny None")
+        Dim p As New DataProvider("Data Source=" & File.Replace(Path.DirectorySeparatorChar, "\"c))
         Assert.Equal("28", p.ExecuteScalar("SELECT COUNT(*) FROM Shabad"))
     End Sub
 

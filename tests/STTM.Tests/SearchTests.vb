@@ -19,7 +19,7 @@ Public Class SearchTests
 
     <Fact>
     Public Sub GurmukhiWords()
-        ' LIKE does not tell case apart (as Jet's did), so siqguru matches siqgurU
+        ' LIKE does not tell case apart (as the original's database did), so siqguru matches siqgurU
         Assert.Equal("15,16,19", Find("siqgurU pwieAw", "Match All Words"))
         Assert.Equal("3,4,15,16,19", Find("siqgurU scu", "Match Any Words"))
         Assert.Equal("4", Find("nwnk hosI", "Find Exact Phrase"))
