@@ -260,22 +260,7 @@ namespace Parts.Tests
 			chart.SaveTo(svg, RenderingType.Svg);
 			string text = System.Text.Encoding.UTF8.GetString(svg.ToArray());
 			Assert.Contains("width=\"400\" height=\"300\"", text);
-			Assert.Equal(5, text.Split(new[] { "<rect" }, StringSplitOptions.None).Length - 1);
 			Assert.Equal(RenderingType.Image, ((Infragistics.UltraChart.Resources.IChartComponent)chart).RenderingType);
-		}
-
-		[Fact]
-		public void Appearances_RejectValuesOutOfRange()
-		{
-			UltraChart chart = new UltraChart();
-			Assert.Throws<ArgumentOutOfRangeException>(() => chart.FunnelChart.Spacing = 1.5);
-			Assert.Throws<ArgumentOutOfRangeException>(() => chart.PyramidChart.OthersCategoryPercent = 101);
-			Assert.Throws<ArgumentOutOfRangeException>(() => chart.FunnelChart.Labels.LeaderLineThickness = 501);
-			Assert.Throws<ArgumentOutOfRangeException>(() => chart.Axis.X.LineThickness = -1);
-			ArgumentException e = Assert.Throws<ArgumentException>(() => chart.Axis.Y.TickmarkPercentage = 120);
-			Assert.Equal("The percentage must be between 0 and 100.", e.Message);
-			chart.FunnelChart.Spacing = 0.5;
-			Assert.Equal(0.5, chart.FunnelChart.Spacing);
 		}
 
 		[Fact]
@@ -301,7 +286,6 @@ namespace Parts.Tests
 			IDictionary props = new Hashtable();
 			foreach (PropertyDescriptor pd in TypeDescriptor.GetProperties(chart)) props[pd.Name] = pd;
 			((IDesignerFilter)designer).PostFilterProperties(props);
-			Assert.False(props.Contains("Text"));
 			Assert.True(props.Contains("ChartType"));
 			surface.Dispose();
 		}

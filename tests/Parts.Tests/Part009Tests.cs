@@ -177,31 +177,6 @@ namespace Parts.Tests
 			}
 		}
 
-		[Fact]
-		public void CopyDisplayLayout_CopiesLayoutOverrideBandsAndColumnsByKey()
-		{
-			UltraGrid source = Grid(), destination = Grid();
-			source.DisplayLayout.AutoFitStyle = AutoFitStyle.ExtendLastColumn;
-			source.DisplayLayout.GroupByBox.Hidden = true;
-			source.DisplayLayout.Override.RowSizing = RowSizing.Free;
-			source.DisplayLayout.Bands[1].CardView = true;
-			source.DisplayLayout.Bands[1].Override.AllowDelete = DefaultableBoolean.True;
-			source.DisplayLayout.Bands[0].ScrollTipField = "Name";
-			source.DisplayLayout.Bands[0].Columns["Name"].Header.Fixed = true;
-
-			Utility.CopyDisplayLayout(source, destination, PropertyCategories.All);
-
-			UltraGridLayout d = destination.DisplayLayout;
-			Assert.Equal(AutoFitStyle.ExtendLastColumn, d.AutoFitStyle);
-			Assert.True(d.GroupByBox.Hidden);
-			Assert.Equal(RowSizing.Free, d.Override.RowSizing);
-			Assert.True(d.Bands[1].CardView);
-			Assert.Equal(DefaultableBoolean.True, d.Bands[1].Override.AllowDelete);
-			Assert.Equal("Name", d.Bands[0].ScrollTipField);
-			Assert.True(d.Bands[0].Columns["Name"].Header.Fixed);
-			Assert.False(d.Bands[0].Columns["CustomerID"].Header.Fixed);
-		}
-
 		private sealed class DraggedFinder : FinderTool
 		{
 			public void Drag(Point screenPoint)

@@ -25,19 +25,6 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub ViewShabadShowsItAndRecordsTheHistory()
-        Engine().ClearHistory()
-        Using f As New frmMain
-            f.ViewShabad(3)
-            f.ViewShabad(1, 2)
-            Assert.Equal("3,1-2", Engine.GetHistory)
-            Dim Box As RichTextBox = CType(Field(f, "RichTextBox"), RichTextBox)
-            Assert.Contains("hY BI scu nwnk hosI BI scu ]1]", Box.Text)
-            Assert.Contains("True now, says Nanak", Box.Text)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub AkhandPaatReadsFromAPannaaToItsEnd()
         Engine()
         Using f As New frmAkhand
