@@ -101,11 +101,8 @@ namespace Infragistics.Shared
 
 namespace Infragistics.Shared.Serialization
 {
-	/// <summary>Names the binary form a control's settings are saved in (SaveAsBinary/LoadFromBinary).</summary>
-	public static class BinaryFormat
-	{
-		public static System.Runtime.Serialization.IFormatter CreateFormatter() { return new System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(); }
-	}
+	// The namespace the using lines of parts 005 and 008 name; nothing in it is called.
+	internal class NamespaceHolder { }
 }
 
 namespace Infragistics.Shared

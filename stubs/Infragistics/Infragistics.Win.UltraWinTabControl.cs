@@ -25,8 +25,7 @@ namespace Infragistics.Win.UltraWinTabControl
 
     public class SelectedTabChangedEventArgs : EventArgs
     {
-        public SelectedTabChangedEventArgs(UltraTab previousSelectedTab, UltraTab tab) { PreviousSelectedTab = previousSelectedTab; Tab = tab; }
-        public UltraTab PreviousSelectedTab { get; private set; }
+        public SelectedTabChangedEventArgs(UltraTab tab) { Tab = tab; }
         public UltraTab Tab { get; private set; }
     }
 
@@ -199,9 +198,8 @@ namespace Infragistics.Win.UltraWinTabControl
             ShowSharedControls();
             UltraTab now = SelectedTab;
             if (now == lastSelected) return;
-            UltraTab before = lastSelected;
             lastSelected = now;
-            if (SelectedTabChanged != null && now != null) SelectedTabChanged(this, new SelectedTabChangedEventArgs(before, now));
+            if (SelectedTabChanged != null && now != null) SelectedTabChanged(this, new SelectedTabChangedEventArgs(now));
         }
 
         private class PagesCollection : TabControl.ControlCollection

@@ -39,8 +39,6 @@ namespace Infragistics.Win.UltraWinToolbars
         private readonly KeyEventArgs keys;
         public ToolKeyEventArgs(ToolBase tool, KeyEventArgs keyEventArgs) : base(tool) { keys = keyEventArgs; }
         public Keys KeyCode { get { return keys.KeyCode; } }
-        public Keys KeyData { get { return keys.KeyData; } }
-        public Keys Modifiers { get { return keys.Modifiers; } }
         public bool Handled { get { return keys.Handled; } set { keys.Handled = value; } }
     }
 
@@ -492,7 +490,6 @@ namespace Infragistics.Win.UltraWinToolbars
         public event BeforeToolDropdownEventHandler BeforeToolDropdown;
         protected internal virtual void OnBeforeToolDropdown(BeforeToolDropdownEventArgs e) { if (BeforeToolDropdown != null && eventManager.IsEnabled(ToolbarEventIds.BeforeToolDropdown)) BeforeToolDropdown(this, e); }
         public event ToolKeyEventHandler ToolKeyUp;
-        public event ToolKeyEventHandler ToolKeyDown;
         public event ToolEventHandler ToolValueChanged;
         public event ToolDropdownEventHandler AfterToolCloseup;
         public event BeforeToolbarListDropdownEventHandler BeforeToolbarListDropdown;
@@ -536,7 +533,6 @@ namespace Infragistics.Win.UltraWinToolbars
 
         protected internal virtual void OnToolClick(ToolClickEventArgs e) { if (ToolClick != null) ToolClick(this, e); }
         protected internal virtual void OnToolKeyUp(ToolKeyEventArgs e) { if (ToolKeyUp != null) ToolKeyUp(this, e); }
-        protected internal virtual void OnToolKeyDown(ToolKeyEventArgs e) { if (ToolKeyDown != null) ToolKeyDown(this, e); }
 
         internal void RegisterDockArea(UltraToolbarsDockArea area) { if (!dockAreas.Contains(area)) dockAreas.Add(area); if (!initializing) area.Rebuild(); }
         internal void RefreshDockAreas() { if (initializing) return; foreach (UltraToolbarsDockArea a in dockAreas) a.Rebuild(); }
@@ -768,7 +764,7 @@ namespace Infragistics.Win.UltraWinToolbars
                 ((TextBoxTool)tool.Root).EditAppearance.ApplyTo(box);
             box.TextChanged += delegate { tool.Text = box.Text; };
             tool.AddStateHandler(delegate { if (box.Text != tool.Text) box.Text = tool.Text; });
-            box.KeyDown += delegate(object s, KeyEventArgs e) { m.OnToolKeyDown(new ToolKeyEventArgs(tool, e)); if (e.KeyCode == Keys.Enter) e.SuppressKeyPress = true; };
+            box.KeyDown += delegate(object s, KeyEventArgs e) { if (e.KeyCode == Keys.Enter) e.SuppressKeyPress = true; };
             box.KeyUp += delegate(object s, KeyEventArgs e) { m.OnToolKeyUp(new ToolKeyEventArgs(tool, e)); };
             return Labelled(tool, box);
         }

@@ -647,11 +647,8 @@ namespace Infragistics.Win.ThemedHeader
 
 namespace Infragistics.Win.XPThemes
 {
-    /// <summary>Whether the Windows XP themes are in use (they are not, under the stand-ins).</summary>
-    public static class XPThemeSupport
-    {
-        public static bool ThemesActive { get { return false; } }
-    }
+    // The namespace part 005's using line names; nothing in it is called.
+    internal class NamespaceHolder { }
 }
 
 // Elements that the formula builder and the AppStylist draw filters test for, and the image copy they use.

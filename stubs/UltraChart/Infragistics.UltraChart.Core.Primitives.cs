@@ -155,7 +155,6 @@ namespace Infragistics.UltraChart.Core.Primitives
 	public class GraphicsContext : Primitive
 	{
 		private Region clip;
-		public Region Clip { get { return clip; } set { clip = value; } }
 		public void ResetClip() { clip = null; }
 		public override bool HitTest(Point p) { return false; }
 		public override Point[] GetHull() { return new Point[0]; }

@@ -384,7 +384,6 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		private string _DataMember = "";
 		private bool _SwapRowsAndColumns, _UseRowLabelsColumn, _ZeroAligned;
 		private int _RowLabelsColumn = -1;
-		private EmptyAppearanceCollection _EmptyStyles;
 		public DataAppearance() { }
 		public DataAppearance(IChartComponent component) : base(component) { }
 		public object DataSource { get { return _DataSource; } set { _DataSource = value; } }
@@ -393,7 +392,6 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		public bool UseRowLabelsColumn { get { return _UseRowLabelsColumn; } set { _UseRowLabelsColumn = value; UpdateAll(true, true); } }
 		public int RowLabelsColumn { get { return _RowLabelsColumn; } set { _RowLabelsColumn = value; UpdateAll(true, true); } }
 		public bool ZeroAligned { get { return _ZeroAligned; } set { _ZeroAligned = value; UpdateAll(true, true); } }
-		public EmptyAppearanceCollection EmptyStyles { get { if (_EmptyStyles == null) _EmptyStyles = new EmptyAppearanceCollection(component); return _EmptyStyles; } }
 		/// <summary>Reads the data source again and redraws.</summary>
 		public void DataBind() { if (component != null) component.Invalidate(CacheLevel.Data); }
 		public bool ShouldSerialize() { return _SwapRowsAndColumns || _UseRowLabelsColumn || _ZeroAligned || _RowLabelsColumn != -1; }
@@ -696,14 +694,12 @@ namespace Infragistics.UltraChart.Resources.Appearance
 	public class PieChart3DAppearance : PieChartAppearance { public PieChart3DAppearance() { } public PieChart3DAppearance(IChartComponent component) : base(component) { } }
 	public class DoughnutChartAppearance : PieChartAppearance { public DoughnutChartAppearance() { } public DoughnutChartAppearance(IChartComponent component) : base(component) { } }
 
-	/// <summary>The 3D view: rotation and scale of a 3D chart.</summary>
+	/// <summary>The 3D view: scale of a 3D chart.</summary>
 	public class View3DAppearance : ChartAppearance
 	{
-		private float _XRotation = 30, _YRotation = 30, _Scale = 75;
+		private float _Scale = 75;
 		public View3DAppearance() { }
 		public View3DAppearance(IChartComponent component) : base(component) { }
-		public float XRotation { get { return _XRotation; } set { _XRotation = value; SetDirty(); } }
-		public float YRotation { get { return _YRotation; } set { _YRotation = value; SetDirty(); } }
 		public float Scale { get { return _Scale; } set { _Scale = value; SetDirty(); } }
 	}
 
