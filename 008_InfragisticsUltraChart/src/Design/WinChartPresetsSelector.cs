@@ -329,8 +329,7 @@ namespace Infragistics.UltraChart.Design
 		{
 			try
 			{
-				using (System.IO.FileStream fStr = fi.OpenRead())
-				{
+				System.IO.FileStream fStr = fi.OpenRead();
 			
 				System.Xml.NameTable xn = new System.Xml.NameTable();
 				System.Xml.XmlNamespaceManager ns = new System.Xml.XmlNamespaceManager(xn);
@@ -424,7 +423,6 @@ namespace Infragistics.UltraChart.Design
 					}
 
 					return presetInfoPair;
-				}
 				}
 			}
 			catch{}
