@@ -102,7 +102,7 @@ namespace Parts.Tests
 					string path = Path.Combine(dir, name);
 					File.WriteAllText(path, body);
 					object pair = Call(selector, "GetPresetInfoFromFileInfo", new FileInfo(path));
-					File.Delete(path); // the file is closed again
+					File.Delete(path);
 					return pair == null ? null : pair.GetType().GetField("First").GetValue(pair) + "|" + pair.GetType().GetField("Second").GetValue(pair);
 				};
 				Assert.Equal("Both|2", parse("a.xml", "<!-- <Preset PresetName=\"Both\" PresetDescription=\"Look and Behavior\"/> --><Chart/>"));
