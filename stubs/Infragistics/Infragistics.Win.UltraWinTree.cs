@@ -346,6 +346,9 @@ namespace Infragistics.Win.UltraWinTree
             base.EndUpdate();
         }
 
+        /// <summary>Enter reaches the tree's KeyDown before the form's accept button.</summary>
+        protected override bool IsInputKey(Keys keyData) { return keyData == Keys.Enter || base.IsInputKey(keyData); }
+
         /// <summary>The node under the mouse is the element entered; its tooltip item (if one is set) gives the tooltip.</summary>
         protected override void OnMouseMove(MouseEventArgs e)
         {
@@ -1125,6 +1128,8 @@ namespace Infragistics.Win.UltraWinTree
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
+            // A press takes the focus (Mono's grid loses it as its cell editor closes).
+            if (!Focused) Focus();
             if (!IsColumnView || e.Button != MouseButtons.Left) return;
             // A second press is a double-click; the view raises it where the base control does not.
             if (e.Clicks == 2 && !(GetStyle(ControlStyles.StandardClick) && GetStyle(ControlStyles.StandardDoubleClick))) { OnDoubleClick(EventArgs.Empty); return; }
