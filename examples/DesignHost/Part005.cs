@@ -146,7 +146,11 @@ namespace DesignHost
 		private static void DoubleClick005(Control c, Point p)
 		{
 			if (c is ListBox) p = ((ListBox)c).GetItemRectangle(0).Location + new Size(20, 5);
-			Cursor.Position = c.PointToScreen(p);
+			Point screen = c.PointToScreen(p);
+			Cursor.Position = screen;
+			// The click goes to what lies on top at that point, as a user's would.
+			for (Control top = c.FindForm(); top != null; top = top.GetChildAtPoint(top.PointToClient(screen), GetChildAtPointSkip.Invisible)) c = top;
+			p = c.PointToClient(screen);
 			Send005(c, 0x201, p); Send005(c, 0x202, p);
 			Send005(c, 0x203, p); Send005(c, 0x202, p);
 		}

@@ -591,6 +591,14 @@ namespace Infragistics.Win.UltraWinToolbars
         }
         public int InitialResizeAreaExtent { get; set; }
 
+        /// <summary>The areas stay the container's outermost docked controls: a control added after them (a list
+        /// with Dock Fill) takes the room they leave.</summary>
+        protected override void OnParentChanged(EventArgs e)
+        {
+            base.OnParentChanged(e);
+            if (Parent != null) Parent.ControlAdded += (s, a) => { if (!(a.Control is UltraToolbarsDockArea) && a.Control.Parent == Parent) SendToBack(); };
+        }
+
         internal void Rebuild()
         {
             if (manager == null || dockedPosition != DockedPosition.Top) return;
