@@ -447,6 +447,8 @@ namespace Infragistics.Win.UltraWinTree
         public new TreeNodesCollection Nodes { get { return nodes; } }
         public SelectedNodesCollection SelectedNodes { get { return new SelectedNodesCollection(SelectedNode as UltraTreeNode); } }
         public UltraTreeNode ActiveNode { get { return SelectedNode as UltraTreeNode; } set { SelectedNode = value; } }
+        /// <summary>The node at the point (client coordinates), or null.</summary>
+        public UltraTreeNode GetNodeFromPoint(int x, int y) { return GetNodeAt(x, y) as UltraTreeNode; }
         public Infragistics.Win.UltraWinScrollBar.ScrollBarLook ScrollBarLook { get; set; }
         public Infragistics.Win.Appearance Appearance { get; set; }
         public Infragistics.Win.UIElementBorderStyle DisplayStyle { get; set; }

@@ -111,6 +111,31 @@ namespace Parts.Tests
 		}
 
 		[Fact]
+		public void Part005_LayoutOptionsTree_ClickOnAValueSetsItOnTheColumnSet()
+		{
+			UltraTree tree = Tree("Name", "City");
+			using (Form form = new Form { ClientSize = new System.Drawing.Size(700, 400) })
+			using (ColumnSetLayoutDesigner designer = new ColumnSetLayoutDesigner { Dock = DockStyle.Fill })
+			{
+				form.Controls.Add(tree);
+				form.Controls.Add(designer);
+				form.Show();
+				designer.ColumnSet = tree.ColumnSettings.RootColumnSet;
+				UltraTree options = (UltraTree)Field(designer, "treePropertyList");
+				UltraTreeNode labelStyle = options.Nodes["LabelStyle"];
+				labelStyle.Expanded = true;
+				EnumPropertyValueNode separate = (EnumPropertyValueNode)labelStyle.Nodes["SeparateElement"];
+				System.Drawing.Point p = new System.Drawing.Point(separate.Bounds.X + 5, separate.Bounds.Y + separate.Bounds.Height / 2);
+				Mouse(options, 0x201, p);
+				Mouse(options, 0x202, p);
+				Assert.True(separate.IsCurrentValue);
+
+				designer.UpdateColumnSet();
+				Assert.Equal(NodeLayoutLabelStyle.SeparateElement, tree.ColumnSettings.RootColumnSet.LabelStyle);
+			}
+		}
+
+		[Fact]
 		public void Part005_LayoutDesigner_LabelPositionList_ParsesTheItemKeyNotItsCaption()
 		{
 			UltraTree tree = Tree("A", "B");

@@ -137,6 +137,7 @@ namespace Infragistics.Win.UltraWinTree.Design
             this.InitializePropertyTree();
 
 			this.treePropertyList.Override.TipStyleNode = TipStyleNode.Show;
+			this.treePropertyList.MouseUp += new MouseEventHandler( OnPropertyTreeMouseUp );
 
 			///////////////////////////////////////////////////////////////
 			// Initialize property grid.
@@ -1324,6 +1325,17 @@ namespace Infragistics.Win.UltraWinTree.Design
 		{
 			if (e.Element is TreeNodeUIElement)
 				e.Element.ToolTipItem = null;
+		}
+
+		/// <summary>
+		/// A click on a value node of the layout options tree sets that value on the column set.
+		/// </summary>
+		private void OnPropertyTreeMouseUp( object sender, MouseEventArgs e )
+		{
+			EnumPropertyValueNode valueNode = this.treePropertyList.GetNodeFromPoint( e.X, e.Y ) as EnumPropertyValueNode;
+			PropertyNode propertyNode = valueNode == null ? null : valueNode.Parent as PropertyNode;
+			if ( e.Button == MouseButtons.Left && propertyNode != null )
+				propertyNode.SetValue( valueNode.EnumValue );
 		}
 
 		private void OnColumnSetTreeMouseUp( object sender, MouseEventArgs e )

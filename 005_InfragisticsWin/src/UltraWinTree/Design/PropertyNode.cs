@@ -45,5 +45,14 @@ namespace Infragistics.Win.UltraWinTree.Design
 				node.IsCurrentValue = object.Equals( node.EnumValue, current );
 		}
 
+		/// <summary>
+		/// Sets the value on the column set and checks its value node.
+		/// </summary>
+		public void SetValue( object value )
+		{
+			this.property.SetValue( this.columnSet, value );
+			this.RefreshProperty();
+		}
+
 	}
 }
