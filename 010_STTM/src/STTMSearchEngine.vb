@@ -144,6 +144,9 @@ Public Class STTMSearchEngine
         Dim Conditions As New ArrayList
         Dim Values As New ArrayList
 
+        'A space at either end or a doubled space would give an empty word, which matches every line
+        Gurmukhi = String.Join(" ", Gurmukhi.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries))
+        English = String.Join(" ", English.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries))
         If Len(Gurmukhi) > 0 Then Conditions.Add("(" & CompileQuery(Gurmukhi, GurmukhiType, "Gurmukhi") & ")")
         If Len(English) > 0 Then Conditions.Add("(" & CompileQuery(English, EnglishType, "English") & ")")
 

@@ -648,9 +648,8 @@ Skip:
                 Dim Ribbon As Infragistics.Win.UltraWinToolbars.Ribbon
                 Ribbon = Me.ToolbarsManager.Ribbon
                 ' IsNumeric also accepts text such as "12.5", which CShort rounds to even: "12.5"
-                ' gives 12 and "13.5" gives 14. Text outside the Short range (-32768 to 32767)
-                ' raises an overflow here rather than showing the message.
-                If IsNumeric(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) Then
+                ' gives 12 and "13.5" gives 14. A number outside 1 to 1430 shows the message.
+                If IsNumeric(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) AndAlso CDbl(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) >= 1 AndAlso CDbl(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) <= 1430 Then
                     Search(CShort((CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text)))
                 Else
                     MsgBox("Please enter a numeric value between 1 and 1430", MsgBoxStyle.Exclamation, "Guru Granth Sahib Search")

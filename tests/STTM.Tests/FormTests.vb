@@ -25,6 +25,28 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub PannaaOutsideOneTo1430GivesTheMessage()
+        Engine()
+        Using f As New frmMain
+            Dim Pannaa As Infragistics.Win.UltraWinToolbars.TextBoxTool = CType(CType(Field(f, "ToolbarsManager"), Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool)
+            Dim Messages As New List(Of String)
+            Dim Answer As New Timer With {.Interval = 300}
+            AddHandler Answer.Tick, Sub()
+                                        For Each Box As Form In New ArrayList(Application.OpenForms)
+                                            If Not Box Is f Then Messages.Add(Box.Text) : Box.DialogResult = DialogResult.OK
+                                        Next
+                                    End Sub
+            Answer.Start()
+            For Each Text As String In New String() {"40000", "abc"}
+                Pannaa.Text = Text
+                CallPrivate(f, "HandleToolKey", Pannaa, New Infragistics.Win.UltraWinToolbars.ToolKeyEventArgs(Pannaa, New KeyEventArgs(Keys.Enter)))
+            Next
+            Answer.Stop()
+            Assert.Equal("Guru Granth Sahib Search,Guru Granth Sahib Search", String.Join(",", Messages))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ViewShabadShowsItAndRecordsTheHistory()
         Engine().ClearHistory()
         Using f As New frmMain

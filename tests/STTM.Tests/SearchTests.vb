@@ -27,6 +27,12 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub EmptyWordsAreLeftOut()
+        ' a trailing space gave an empty word, and LIKE '%%' lists every line
+        Assert.Equal(Find("scu", "Match Any Words"), Find("scu ", "Match Any Words"))
+    End Sub
+
+    <Fact>
     Public Sub EnglishWordsAndFirstLetters()
         Assert.Equal("13", Find("", "Match All Words", "mother father", "Match All Words"))
         ' k is searched as c: "Kabeer, nothing in me ..." starts c n i m
