@@ -829,6 +829,8 @@ Skip:
             End If
 
             If Not Tags And Not History Then
+                'Ctrl+C copies every String column of the results: the Bisram positions are not for the clipboard
+                ds.Tables(0).Columns.Remove("Bisram")
                 ds.Tables(0).Columns.Add("Tag", GetType(Boolean))
                 For Each Row In ds.Tables(0).Rows
                     Row("Tag") = InStr("," & SearchEngine.GetTags & ",", "," & CStr(Row("ShabadID")) & ",") > 0
