@@ -713,6 +713,13 @@ Skip:
 
         WireToolClickHandlers()
 
+        'Without GurbaniAkharHeavy the letters fall back to a font as tall as their keys or taller, and Mono's Label draws no text then
+        For Each Letters As Control In Me.GurmukhiLettersPanel.Controls
+            For Each Letter As Control In Letters.Controls
+                If Letter.Font.Name <> Letter.Font.OriginalFontName AndAlso Letter.Font.Height >= Letter.Height Then Letter.Font = New Font(Letter.Font.FontFamily, Letter.Font.Size * (Letter.Height - 1) / Letter.Font.Height, Letter.Font.Style)
+            Next
+        Next
+
         'Select the first item of each list so that a search can run straight away
         Dim Tab As Infragistics.Win.UltraWinToolbars.RibbonTab = Me.ToolbarsManager.Ribbon.Tabs(0)
         CType(Tab.Groups(1).Tools("GurmukhiType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex = 0
