@@ -1124,6 +1124,7 @@ namespace Infragistics.Win.UltraWinTree
 
         protected override void OnMouseDown(MouseEventArgs e)
         {
+            CountPress(e);
             base.OnMouseDown(e);
             if (!IsColumnView || e.Button != MouseButtons.Left) return;
             // A second press is a double-click; the view raises it where the base control does not.
@@ -1132,6 +1133,30 @@ namespace Infragistics.Win.UltraWinTree
             adjusting = UIElement.AdjustableElementFromPoint(e.Location, UIElementInputType.MouseDown);
             pressed = adjusting == null ? UIElement.ElementFromPoint(e.Location, UIElementInputType.MouseDown) : null;
             if (adjusting != null) { Capture = true; UIElement.SetMouseCapture(true); }
+        }
+
+        private DateTime lastPress;
+        private Point lastPressPoint;
+        private bool doubleClickPress;
+
+        /// <summary>A left press is the second of a double-click when it comes within the double-click time and size of the
+        /// first (Mono's TreeView keeps counting two presses while the DoubleClick handler of an earlier pair still runs).</summary>
+        private void CountPress(MouseEventArgs e)
+        {
+            doubleClickPress = e.Button == MouseButtons.Left && (DateTime.Now - lastPress).TotalMilliseconds <= SystemInformation.DoubleClickTime
+                && Math.Abs(e.X - lastPressPoint.X) <= SystemInformation.DoubleClickSize.Width && Math.Abs(e.Y - lastPressPoint.Y) <= SystemInformation.DoubleClickSize.Height;
+            lastPress = doubleClickPress ? DateTime.MinValue : DateTime.Now;
+            lastPressPoint = e.Location;
+        }
+
+        /// <summary>DoubleClick comes for a real double-click only and, in the tree view, on a node, which it selects first.</summary>
+        protected override void OnDoubleClick(EventArgs e)
+        {
+            UltraTreeNode node = IsColumnView ? null : HitTest(lastPressPoint).Node as UltraTreeNode;
+            if (!doubleClickPress || (node == null && !IsColumnView)) return;
+            doubleClickPress = false;
+            if (node != null) SelectedNode = node;
+            base.OnDoubleClick(e);
         }
 
         /// <summary>The mouse over the multi-column view: elements entered, column drags and adjustment cursors.</summary>
