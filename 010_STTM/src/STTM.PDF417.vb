@@ -182,8 +182,8 @@ Public Class Transliterator
     End Function
 
     ''' <summary>
-    ''' The function name doubles as the accumulator. It starts as Nothing, so Right() on it yields
-    ''' an empty string.
+    ''' The function name doubles as the accumulator. It starts as an empty string, so an empty line
+    ''' gives an empty transliteration.
     ''' </summary>
     Private Shared Function Conversion(ByVal Gurmukhi As String) As String
         Dim i As Integer
@@ -197,6 +197,7 @@ Public Class Transliterator
         Dim Thistwochar As String
         Dim ThisChar3 As String
 
+        Conversion = ""
         For i = 1 To Len(Gurmukhi)
             Single_Char = Mid(Gurmukhi, i, 1)
             ThisChar = Asc(Single_Char)

@@ -270,7 +270,8 @@ Public Class frmAkhand
         GurFontCombo.DataSource = Sizes
         EngFontCombo.DataSource = Sizes
         PunjFontCombo.DataSource = Sizes
-        GurFontCombo.Rows(8).Selected = True
+        'The Gurmukhi lines stand 24 pixels apart: 12 pt, the size they are designed in, keeps them from overlapping
+        GurFontCombo.Rows(2).Selected = True
         EngFontCombo.Rows(2).Selected = True
         PunjFontCombo.Rows(2).Selected = True
 
