@@ -733,7 +733,8 @@ Skip:
 
         Me.ExpandRibbonButton = New Infragistics.Win.Misc.UltraButton
         Me.ExpandRibbonButton.Text = "^"
-        Me.ExpandRibbonButton.Size = New System.Drawing.Size(22, 20)
+        'Mono draws no caption on a button lower than 22 pixels (its border and the text's height)
+        Me.ExpandRibbonButton.Size = New System.Drawing.Size(22, 22)
         Me.ExpandRibbonButton.Location = New System.Drawing.Point(Me.ClientSize.Width - Me.ExpandRibbonButton.Width - 4, 2)
         Me.ExpandRibbonButton.Anchor = AnchorStyles.Top Or AnchorStyles.Right
         Me.Controls.Add(Me.ExpandRibbonButton)
