@@ -915,6 +915,9 @@ Skip:
         If Not ds Is Nothing Then Me._resultData = ds
         If Me._resultData Is Nothing Then Exit Sub
 
+        'Mono's RichTextBox keeps the fonts and colours given to its selection only once it has its window,
+        'which it has not yet while the Shabad View tab has never been shown
+        Dim Window As IntPtr = Me.RichTextBox.Handle
         Me.RichTextBox.Clear()
         For Each Row In Me._resultData.Tables(0).Rows
             AppendShabadText(GurmukhiLine(Row), "GurbaniAkharHeavy", 20, Color.Navy)
