@@ -156,8 +156,10 @@ Partial Public Class frmMain
         ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowPDF"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
             DisplayPDF(ds)
         Else
-            DisplayShabad(ds, False)
+            ' The tab is shown first: Mono's RichTextBox keeps the fonts and colours of the text written into it only
+            ' once it has its window, which it gets when its tab is first shown.
             Me.TabControl.Tabs("Shabad View").Selected = True
+            DisplayShabad(ds, False)
         End If
     End Sub
 
@@ -915,9 +917,6 @@ Skip:
         If Not ds Is Nothing Then Me._resultData = ds
         If Me._resultData Is Nothing Then Exit Sub
 
-        'Mono's RichTextBox keeps the fonts and colours given to its selection only once it has its window,
-        'which it has not yet while the Shabad View tab has never been shown
-        Dim Window As IntPtr = Me.RichTextBox.Handle
         Me.RichTextBox.Clear()
         For Each Row In Me._resultData.Tables(0).Rows
             AppendShabadText(GurmukhiLine(Row), "GurbaniAkharHeavy", 20, Color.Navy)
