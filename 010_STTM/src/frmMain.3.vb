@@ -156,8 +156,10 @@ Partial Public Class frmMain
         ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowPDF"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
             DisplayPDF(ds)
         Else
-            DisplayShabad(ds, False)
+            ' The tab is shown first: Mono's RichTextBox keeps the fonts and colours of the text written into it only
+            ' once it has its window, which it gets when its tab is first shown.
             Me.TabControl.Tabs("Shabad View").Selected = True
+            DisplayShabad(ds, False)
         End If
     End Sub
 
@@ -648,9 +650,8 @@ Skip:
                 Dim Ribbon As Infragistics.Win.UltraWinToolbars.Ribbon
                 Ribbon = Me.ToolbarsManager.Ribbon
                 ' IsNumeric also accepts text such as "12.5", which CShort rounds to even: "12.5"
-                ' gives 12 and "13.5" gives 14. Text outside the Short range (-32768 to 32767)
-                ' raises an overflow here rather than showing the message.
-                If IsNumeric(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) Then
+                ' gives 12 and "13.5" gives 14. A number outside 1 to 1430 shows the message.
+                If IsNumeric(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) AndAlso CDbl(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) >= 1 AndAlso CDbl(CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text) <= 1430 Then
                     Search(CShort((CType(Ribbon.Tabs(1).Groups(0).Tools("Pannaa"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text)))
                 Else
                     MsgBox("Please enter a numeric value between 1 and 1430", MsgBoxStyle.Exclamation, "Guru Granth Sahib Search")
@@ -714,6 +715,13 @@ Skip:
 
         WireToolClickHandlers()
 
+        'Without GurbaniAkharHeavy the letters fall back to a font as tall as their keys or taller, and Mono's Label draws no text then
+        For Each Letters As Control In Me.GurmukhiLettersPanel.Controls
+            For Each Letter As Control In Letters.Controls
+                If Letter.Font.Name <> Letter.Font.OriginalFontName AndAlso Letter.Font.Height >= Letter.Height Then Letter.Font = New Font(Letter.Font.FontFamily, Letter.Font.Size * (Letter.Height - 1) / Letter.Font.Height, Letter.Font.Style)
+            Next
+        Next
+
         'Select the first item of each list so that a search can run straight away
         Dim Tab As Infragistics.Win.UltraWinToolbars.RibbonTab = Me.ToolbarsManager.Ribbon.Tabs(0)
         CType(Tab.Groups(1).Tools("GurmukhiType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).SelectedIndex = 0
@@ -727,7 +735,8 @@ Skip:
 
         Me.ExpandRibbonButton = New Infragistics.Win.Misc.UltraButton
         Me.ExpandRibbonButton.Text = "^"
-        Me.ExpandRibbonButton.Size = New System.Drawing.Size(22, 20)
+        'Mono draws no caption on a button lower than 22 pixels (its border and the text's height)
+        Me.ExpandRibbonButton.Size = New System.Drawing.Size(22, 22)
         Me.ExpandRibbonButton.Location = New System.Drawing.Point(Me.ClientSize.Width - Me.ExpandRibbonButton.Width - 4, 2)
         Me.ExpandRibbonButton.Anchor = AnchorStyles.Top Or AnchorStyles.Right
         Me.Controls.Add(Me.ExpandRibbonButton)
@@ -830,6 +839,8 @@ Skip:
             End If
 
             If Not Tags And Not History Then
+                'Ctrl+C copies every String column of the results: the Bisram positions are not for the clipboard
+                ds.Tables(0).Columns.Remove("Bisram")
                 ds.Tables(0).Columns.Add("Tag", GetType(Boolean))
                 For Each Row In ds.Tables(0).Rows
                     Row("Tag") = InStr("," & SearchEngine.GetTags & ",", "," & CStr(Row("ShabadID")) & ",") > 0
