@@ -910,7 +910,7 @@ namespace Infragistics.Win.UltraWinToolbars
             {
                 foreach (KeyValuePair<ToolStripItem, ToolBase> kv in shown)
                 {
-                    if (kv.Key.Available != kv.Value.SharedProps.Visible) kv.Key.Available = kv.Value.SharedProps.Visible;
+                    if (kv.Key.Available != kv.Value.SharedProps.Visible) { kv.Key.Available = kv.Value.SharedProps.Visible; kv.Key.Owner.PerformLayout(); }
                     ToolStripControlHost host = kv.Key as ToolStripControlHost;
                     if (host != null && host.Control.Visible != kv.Value.SharedProps.Visible) host.Control.Visible = kv.Value.SharedProps.Visible;
                     if (kv.Key.Enabled != kv.Value.SharedProps.Enabled) kv.Key.Enabled = kv.Value.SharedProps.Enabled;
