@@ -379,11 +379,25 @@ namespace Infragistics.Win.FormattedLinkLabel
             return true;
         }
 
-        /// <summary>Applies a css style to the selection (to its paragraph when applyToParagraph).</summary>
+        /// <summary>Applies a css style to the selection (to its paragraph when applyToParagraph); where the selection
+        /// is the whole content of such an element, the style goes into that element's style.</summary>
         public void ApplyStyle(string style, bool applyToParagraph)
         {
             if (style == null || style.Trim().Length == 0) return;
             string tag = applyToParagraph ? "p" : "span";
+            int start = textBox.SelectionStart, length = textBox.SelectionLength;
+            Match element = Regex.Match(textBox.Text.Substring(0, start), "<" + tag + " style=\"([^\"]*)\">$");
+            if (element.Success && string.CompareOrdinal(textBox.Text, start + length, "</" + tag + ">", 0, tag.Length + 3) == 0)
+            {
+                string kept = element.Groups[1].Value;
+                foreach (Match attribute in Regex.Matches(style, @"([\w-]+)\s*:"))
+                    kept = Regex.Replace(kept, @"(?<![\w-])" + Regex.Escape(attribute.Groups[1].Value) + @"\s*:[^;]*;?\s*", string.Empty);
+                string merged = string.Format("<{0} style=\"{1}\">", tag, (kept.Trim().TrimEnd(';') + "; " + style.Trim()).TrimStart(';', ' '));
+                textBox.Select(element.Index, element.Length);
+                textBox.SelectedText = merged;
+                textBox.Select(element.Index + merged.Length, length);
+                return;
+            }
             Wrap(string.Format("<{0} style=\"{1}\">", tag, style.Trim()), string.Format("</{0}>", tag));
         }
 
@@ -399,14 +413,25 @@ namespace Infragistics.Win.FormattedLinkLabel
             InsertValue(text);
         }
 
-        /// <summary>The style at the caret: bold, italic and underline from the tags still open before it.</summary>
+        /// <summary>The style at the caret: the css styles of the elements still open before it (inner ones win),
+        /// and bold, italic and underline from the tags still open before it.</summary>
         public StyleInfo GetCurrentStyle()
         {
-            StyleInfo style = new StyleInfo();
             string before = textBox.Text.Substring(0, Math.Min(textBox.SelectionStart, textBox.TextLength));
-            style.Appearance.FontData.Bold = IsOpen(before, "b") ? DefaultableBoolean.True : DefaultableBoolean.Default;
-            style.Appearance.FontData.Italic = IsOpen(before, "i") ? DefaultableBoolean.True : DefaultableBoolean.Default;
-            style.Appearance.FontData.Underline = IsOpen(before, "u") ? DefaultableBoolean.True : DefaultableBoolean.Default;
+            ArrayList open = new ArrayList();
+            foreach (Match tag in Regex.Matches(before, @"<(/?)(\w+)([^>]*?)(/?)>"))
+            {
+                if (tag.Groups[4].Value.Length > 0) continue;
+                if (tag.Groups[1].Value.Length == 0) { open.Add(tag); continue; }
+                for (int i = open.Count - 1; i >= 0; i--)
+                    if (((Match)open[i]).Groups[2].Value == tag.Groups[2].Value) { open.RemoveAt(i); break; }
+            }
+            StringBuilder css = new StringBuilder();
+            foreach (Match tag in open) css.Append(Regex.Match(tag.Groups[3].Value, "style=\"([^\"]*)\"").Groups[1].Value).Append(';');
+            StyleInfo style = new StyleInfo(css.ToString());
+            if (IsOpen(before, "b")) style.Appearance.FontData.Bold = DefaultableBoolean.True;
+            if (IsOpen(before, "i")) style.Appearance.FontData.Italic = DefaultableBoolean.True;
+            if (IsOpen(before, "u")) style.Appearance.FontData.Underline = DefaultableBoolean.True;
             return style;
         }
 
