@@ -324,8 +324,9 @@ namespace Infragistics.Win.UltraWinTree
         protected override void OnNodeMouseClick(TreeNodeMouseClickEventArgs e)
         {
             base.OnNodeMouseClick(e);
-            // A click on the check box / option button (the state image in front of the text) toggles it.
-            if (e.Button == MouseButtons.Left && e.X < e.Node.Bounds.Left && e.X >= e.Node.Bounds.Left - 18) Toggle(e.Node as UltraTreeNode);
+            // A click on the check box / option button (the state image, in front of the node's image if any) toggles it.
+            int right = e.Node.Bounds.Left - (ImageList == null ? 0 : ImageList.ImageSize.Width + 3);
+            if (e.Button == MouseButtons.Left && e.X < right && e.X >= right - 18) Toggle(e.Node as UltraTreeNode);
         }
 
         protected override void OnKeyDown(KeyEventArgs e)
