@@ -140,6 +140,8 @@ namespace Infragistics.Win.UltraWinGrid.Design
 
 		private void cmdApplyFeatures_Click(object sender, System.EventArgs e)
 		{
+			// In apply mode the features are picked on a copy; this puts them onto the designed grid.
+			Utility.CopyDisplayLayout(this.gridTemp, this.gridBeingDesigned, PropertyCategories.All);
 		}
 
 		private void FeaturePickerPageControl_Load(object sender, System.EventArgs e)

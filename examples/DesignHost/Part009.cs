@@ -13,7 +13,8 @@ namespace DesignHost
 	// bound to Customers with their Orders (two bands), opened in the grid designer dialog on its feature
 	// picker page; with "--tick" the job ticks nodes as a user would (a column's fixed header in band 0,
 	// fixed headers, the filter row, ScrollBounds "fill window"), closes with OK, prints what the grid's
-	// layout holds and reopens the dialog (the tree shows them ticked; a node's tooltip is shown).
+	// layout holds and reopens the dialog (the tree shows them ticked; a node's tooltip is shown). With "--apply"
+	// the dialog works in apply mode: on a copy of the grid, whose features reach the grid by "Apply Features" or OK.
 	// FinderTool: a form with the tool and a few controls; dragging from the tool onto a control names it.
 	internal static partial class Program
 	{
@@ -62,13 +63,14 @@ namespace DesignHost
 		private static void FeaturePicker(string[] args)
 		{
 			bool tick = Array.IndexOf(args, "--tick") >= 0;
+			bool apply = Array.IndexOf(args, "--apply") >= 0;
 			Form form = new Form { Text = "Form1 (designed)", ClientSize = new Size(500, 200) };
 			UltraGrid grid = new UltraGrid { Dock = DockStyle.Fill, Name = "ultraGrid1" };
 			form.Controls.Add(grid);
 			grid.DataSource = CustomersAndOrders009();
 			form.Show();
 
-			Form dialog = CreateDesignerDialog009(grid, false);
+			Form dialog = CreateDesignerDialog009(grid, apply);
 			if (tick)
 				dialog.Shown += delegate
 				{
@@ -92,7 +94,7 @@ namespace DesignHost
 			if (tick)
 			{
 				// Reopen: the tree reads the grid's settings again.
-				Form again = CreateDesignerDialog009(grid, false);
+				Form again = CreateDesignerDialog009(grid, apply);
 				again.Shown += delegate
 				{
 					UltraTree tree = FeatureTree009(again);

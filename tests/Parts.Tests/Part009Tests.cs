@@ -105,6 +105,21 @@ namespace Parts.Tests
 		}
 
 		[Fact]
+		public void FeaturePicker_ApplyFeatures_PutsThePickedFeaturesOnTheGrid()
+		{
+			UltraGrid grid = Grid();
+			using (UltraGridDesignerDialog dialog = new UltraGridDesignerDialog(grid, true))
+			{
+				dialog.Show();
+				Tick(dialog.FeaturePickerPage, "C1");
+				Tick(dialog.FeaturePickerPage, "E1_2");
+				((Button)typeof(FeaturePickerPageControl).GetField("cmdApplyFeatures", Any).GetValue(dialog.FeaturePickerPage)).PerformClick();
+				Assert.True(grid.DisplayLayout.UseFixedHeaders);
+				Assert.Equal(ScrollBounds.ScrollToFill, grid.DisplayLayout.ScrollBounds);
+			}
+		}
+
+		[Fact]
 		public void TreeToGridAndBack_CheckBox_OptionGroups_PerBandNode()
 		{
 			UltraGrid grid = Grid();
