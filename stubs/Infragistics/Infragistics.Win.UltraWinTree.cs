@@ -371,6 +371,15 @@ namespace Infragistics.Win.UltraWinTree
             else toolTip.Show(text, this, e.X + 12, e.Y + 20, 8000);
         }
 
+        /// <summary>The mouse leaves the node's element too (also when it goes onto the tooltip, which then makes way).</summary>
+        protected override void OnMouseLeave(EventArgs e)
+        {
+            base.OnMouseLeave(e);
+            if (elementEntered != null && MouseLeaveElement != null) MouseLeaveElement(this, new Infragistics.Win.UIElementEventArgs(elementEntered));
+            elementEntered = null;
+            toolTip.Hide(this);
+        }
+
         protected override void Dispose(bool disposing) { if (disposing) toolTip.Dispose(); base.Dispose(disposing); }
 
         public new event AfterNodeSelectEventHandler AfterSelect;
