@@ -1,7 +1,8 @@
 // Stand-in for the chart core's drawing engine (Infragistics.UltraChart.Core.ChartCore; not to be had here).
 // Builds a plain scene graph from the chart's data: background, axes and their labels (scaled by the axes'
 // SmartAxisTickmarks and laid out by the label layout behaviours in order), and one primitive per data item
-// (boxes for columns, paths for lines, areas and pies, ellipses for scatter and bubble charts).
+// (boxes for columns, paths for lines, areas and pies, ellipses for scatter and bubble charts), with the
+// data value texts of the chart type's ChartText over the items they match.
 namespace Infragistics.UltraChart.Core
 {
 	using System;
@@ -267,6 +268,8 @@ namespace Infragistics.UltraChart.Core
 							s.Add(b);
 							break;
 					}
+					ChartTextAppearance text = DataText(type, r, c);
+					if (text != null) s.Add(new Text(new Rectangle(px - 40, Math.Max(0, py - 18), 80, 16), System.Text.RegularExpressions.Regex.Replace(text.ItemFormatString, "<DATA_VALUE(:([^>]*))?>", m => v.ToString(m.Groups[2].Value)), new LabelStyle(DefaultConstants.D_TextFont, DefaultConstants.D_TextColor)));
 				}
 				if (linePoints.Count > 1)
 				{
@@ -275,6 +278,17 @@ namespace Infragistics.UltraChart.Core
 					s.Insert(s.Count - (linePoints.Count), line);
 				}
 			}
+		}
+
+		/// <summary>The visible text of the chart type's appearance (its ChartText) that matches the data item, or null.</summary>
+		private ChartTextAppearance DataText(ChartType type, int row, int column)
+		{
+			System.Reflection.PropertyInfo p = typeof(UltraChart).GetProperty(type.ToString());
+			object app = p == null ? null : p.GetValue(chart, null);
+			System.Reflection.PropertyInfo t = app == null ? null : app.GetType().GetProperty("ChartText");
+			ChartTextCollection texts = t == null ? null : t.GetValue(app, null) as ChartTextCollection;
+			if (texts != null) foreach (ChartTextAppearance a in texts) if (a.Visible && a.Match(row, column)) return a;
+			return null;
 		}
 
 		private static Text NewLabel(string text, AxisAppearance app)

@@ -1,9 +1,12 @@
 // Stand-in for the chart core's preset serialization (not to be had here): writes the chart's changed
-// simple-valued properties, and those of its appearances, as XML headed by a comment naming the preset;
-// reads them back.
+// simple-valued properties, and those of its appearances, as XML headed by a comment naming the preset,
+// with the items of its collections (series, layers, legends, chart texts, points, ...); reads them back.
+// An item that two collections hold (a layer's series) is written once and referred to by its id.
 namespace Infragistics.UltraChart.Resources
 {
 	using System;
+	using System.Collections;
+	using System.Collections.Generic;
 	using System.ComponentModel;
 	using System.IO;
 	using System.Xml;
@@ -35,13 +38,21 @@ namespace Infragistics.UltraChart.Resources
 				iw.WriteEndElement();
 			}
 			w.WriteComment(info.ToString());
-			WriteObject(w, chart, "UltraChart", 0);
+			WriteObject(w, chart, "UltraChart", 0, new System.Runtime.Serialization.ObjectIDGenerator());
 			w.Flush();
 		}
 
-		private static void WriteObject(XmlWriter w, object o, string name, int depth)
+		private static bool IsList(PropertyDescriptor pd) { return typeof(ChartCollectionBase).IsAssignableFrom(pd.PropertyType) || typeof(PaintElementCollection).IsAssignableFrom(pd.PropertyType); }
+
+		private static void WriteObject(XmlWriter w, object o, string name, int depth, System.Runtime.Serialization.ObjectIDGenerator ids)
 		{
 			w.WriteStartElement(name);
+			WriteBody(w, o, depth, ids);
+			w.WriteEndElement();
+		}
+
+		private static void WriteBody(XmlWriter w, object o, int depth, System.Runtime.Serialization.ObjectIDGenerator ids)
+		{
 			PropertyDescriptorCollection props = TypeDescriptor.GetProperties(o);
 			foreach (PropertyDescriptor pd in props)
 			{
@@ -54,11 +65,23 @@ namespace Infragistics.UltraChart.Resources
 			if (depth < MaxDepth)
 				foreach (PropertyDescriptor pd in props)
 				{
-					if (!Wanted(pd, o, depth == 0) || Simple(pd.PropertyType) || !typeof(ChartAppearance).IsAssignableFrom(pd.PropertyType)) continue;
+					if (!Wanted(pd, o, depth == 0) || Simple(pd.PropertyType) || !(IsList(pd) || typeof(ChartAppearance).IsAssignableFrom(pd.PropertyType))) continue;
 					object v = pd.GetValue(o);
-					if (v != null) WriteObject(w, v, pd.Name, depth + 1);
+					if (v == null || (v is IList && ((IList)v).Count == 0)) continue;
+					if (!(v is IList)) { WriteObject(w, v, pd.Name, depth + 1, ids); continue; }
+					w.WriteStartElement(pd.Name);
+					foreach (object item in (IList)v)
+					{
+						bool first;
+						long id = ids.GetId(item, out first);
+						w.WriteStartElement("Item");
+						w.WriteAttributeString(first ? "Preset.Id" : "Preset.Ref", id.ToString(System.Globalization.CultureInfo.InvariantCulture));
+						if (first) w.WriteAttributeString("Preset.Type", item.GetType().FullName + ", " + item.GetType().Assembly.GetName().Name);
+						if (first) WriteBody(w, item, depth + 1, ids);
+						w.WriteEndElement();
+					}
+					w.WriteEndElement();
 				}
-			w.WriteEndElement();
 		}
 
 		/// <summary>Puts the properties that have a default (and those of the appearances) back to it.</summary>
@@ -79,10 +102,10 @@ namespace Infragistics.UltraChart.Resources
 			r.XmlResolver = null;
 			doc.Load(r);
 			foreach (XmlNode n in doc.ChildNodes)
-				if (n is XmlElement) ReadObject((XmlElement)n, chart);
+				if (n is XmlElement) ReadObject((XmlElement)n, chart, new Dictionary<string, object>());
 		}
 
-		private static void ReadObject(XmlElement e, object o)
+		private static void ReadObject(XmlElement e, object o, Dictionary<string, object> items)
 		{
 			PropertyDescriptorCollection props = TypeDescriptor.GetProperties(o);
 			foreach (XmlAttribute a in e.Attributes)
@@ -96,8 +119,32 @@ namespace Infragistics.UltraChart.Resources
 				if (!(n is XmlElement)) continue;
 				PropertyDescriptor pd = props[n.Name];
 				object v = pd == null ? null : pd.GetValue(o);
-				if (v != null) ReadObject((XmlElement)n, v);
+				if (v is IList) ReadItems((XmlElement)n, (IList)v, items);
+				else if (v != null) ReadObject((XmlElement)n, v, items);
 			}
+		}
+
+		/// <summary>Puts the preset's items in place of the collection's; each item is made of its type (for the collection's chart) and read.</summary>
+		private static void ReadItems(XmlElement e, IList list, Dictionary<string, object> items)
+		{
+			IChartComponent component = list is ChartCollectionBase ? ((ChartCollectionBase)list).ChartComponent : null;
+			list.Clear();
+			foreach (XmlNode n in e.ChildNodes)
+			{
+				XmlElement i = n as XmlElement;
+				if (i == null) continue;
+				object item;
+				if (!items.TryGetValue(i.GetAttribute("Preset.Ref"), out item))
+				{
+					Type t = Type.GetType(i.GetAttribute("Preset.Type"), false);
+					if (t == null) continue;
+					item = t.GetConstructor(new Type[] { typeof(IChartComponent) }) != null ? Activator.CreateInstance(t, component) : Activator.CreateInstance(t);
+					ReadObject(i, item, items);
+					items[i.GetAttribute("Preset.Id")] = item;
+				}
+				list.Add(item);
+			}
+			if (component != null) ((ChartCollectionBase)list).SetComponent(component);
 		}
 	}
 }

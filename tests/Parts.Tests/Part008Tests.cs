@@ -46,6 +46,26 @@ namespace Parts.Tests
 			Assert.Equal(LegendLocation.Right, chart.Legend.Location);
 		}
 
+		/// <summary>Finish keeps the chart's series and shows data values when "Show data values" is ticked.</summary>
+		[Fact]
+		public void Part008_Wizard_Finish_KeepsSeriesAndDataValues()
+		{
+			UltraChart chart = new UltraChart();
+			NumericSeries sales = new NumericSeries();
+			sales.Key = "sales";
+			sales.Points.Add(new NumericDataPoint(12, "Q1", false));
+			chart.Series.Add(sales);
+			ChartWizardPane pane = new ChartWizardPane();
+			pane.Component = chart;
+			Field<CheckBox>(pane, "checkBox9").Checked = true;
+
+			pane.ApplySettings();
+
+			NumericSeries kept = (NumericSeries)chart.Series.FromKey("sales");
+			Assert.Equal(12, kept.Points[0].Value);
+			Assert.Contains(chart.ColumnChart.ChartText.Cast<ChartTextAppearance>(), t => t.Row == -2 && t.Column == -2 && t.Visible);
+		}
+
 		[Fact]
 		public void Part008_LegendButtons_SetTheLocationTheyName()
 		{
