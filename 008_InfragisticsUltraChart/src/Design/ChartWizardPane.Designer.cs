@@ -215,11 +215,15 @@ namespace Infragistics.UltraChart.Design
 			// colour model
 			//
 			this.Stack(this.roundRectGroupBox4, this.newLabelControl8, this.ultraColorPicker1, this.newLabelControl9, this.ultraColorPicker2);
-			this.roundRectGroupBox4.Height = 180;
+			this.newLabelControl8.Height = this.newLabelControl9.Height = 44;
+			this.ultraColorPicker1.Height = this.ultraColorPicker2.Height = 24;
+			this.roundRectGroupBox4.Height = 136;
 			this.listBox3.Dock = DockStyle.Fill;
 			this.panel29.Controls.Add(this.listBox3);
 			this.Stack(this.panel29, this.newLabelControl6, this.listBox2, this.newLabelControl7, this.roundRectGroupBox4);
 			this.listBox2.Height = 160;
+			this.newLabelControl6.Height = 44;
+			this.newLabelControl7.Height = 52;
 			this.AddStep(this.colormodel, "colormodel", this.panel29, this.panel36);
 			//
 			// axes: the format string page and the grid page of axisWizardTabControl (placed in
@@ -229,6 +233,7 @@ namespace Infragistics.UltraChart.Design
 			this.roundRectGroupBox2.Height = 60;
 			this.Stack(this.roundRectGroupBox3, this.newLabelControl13, this.checkBox5, this.checkBox6, this.checkBox7, this.checkBox8);
 			this.roundRectGroupBox3.Height = 150;
+			this.newLabelControl13.Height = 22;
 			this.Stack(this.ultraTabPageControl1, this.roundRectGroupBox2, this.roundRectGroupBox3);
 			this.gridControl1.Dock = DockStyle.Fill;
 			this.ultraTabPageControl2.Controls.Add(this.gridControl1);
@@ -246,6 +251,7 @@ namespace Infragistics.UltraChart.Design
 			this.panel41.Controls.Add(this.panel47);
 			this.Stack(this.panel41, this.listBox4, this.newLabelControl12, this.label5);
 			this.listBox4.Height = 120;
+			this.newLabelControl12.Height = 44;
 			this.label5.Height = 40;
 			this.AddStep(this.axes, "axes", this.panel41, this.panel44);
 			//
