@@ -86,6 +86,12 @@ namespace DesignHost
 			hold008 = args.Contains("hold");
 			IDesigner designer;
 			UltraChart chart = DesignedChart008(out designer);
+			// the user's own series
+			NumericSeries sales = new NumericSeries { Key = "sales", Label = "Sales" };
+			sales.Points.Add(new NumericDataPoint(12, "Q1", false));
+			sales.Points.Add(new NumericDataPoint(30, "Q2", false));
+			sales.Points.Add(new NumericDataPoint(21, "Q3", false));
+			chart.Series.Add(sales);
 			WhenShown008<Form>("ChartWizard", form =>
 			{
 				Control[] all = All008(form).ToArray();
@@ -93,8 +99,14 @@ namespace DesignHost
 				ListBox types = all.OfType<ListBox>().First(l => l.Items.Contains("Column Chart"));
 				types.SelectedIndex = types.Items.IndexOf("Column Chart");
 				Hold008();
-				// titles tab: type the top title
 				TabControl steps = all.OfType<TabControl>().First();
+				// with hold, each page in turn
+				if (hold008)
+					foreach (TabPage page in steps.TabPages) { steps.SelectedTab = page; Hold008(); }
+				// data labels tab: show data values
+				steps.SelectedTab = steps.TabPages["datalabels"];
+				all.OfType<CheckBox>().First(c => c.Text == "Show data values").Checked = true;
+				// titles tab: type the top title
 				steps.SelectedTab = steps.TabPages["charttitle"];
 				Control topTitle = all.Where(c => c.GetType().Name == "TitleWithFont").OrderBy(c => c.Top).First();
 				topTitle.Controls.OfType<TextBox>().First().Text = "Sales by quarter";
@@ -109,6 +121,18 @@ namespace DesignHost
 			Console.WriteLine("chart type: " + chart.ChartType);
 			Console.WriteLine("title: " + chart.TitleTop.Text);
 			Console.WriteLine("legend: " + chart.Legend.Visible + ", " + chart.Legend.Location);
+			Console.WriteLine("series: " + string.Join(", ", chart.Series.Cast<Infragistics.UltraChart.Data.Series.ISeries>().Select(x => x.Key + " (" + x.ProvidePoints().Count + " points)")));
+			Console.WriteLine("data values: " + chart.ColumnChart.ChartText.Cast<ChartTextAppearance>().Any(t => t.Row == -2 && t.Column == -2 && t.Visible));
+			if (hold008)
+			{
+				// the chart as drawn after Finish
+				Form shown = new Form { Text = "The chart after Finish", ClientSize = chart.Size };
+				MemoryStream png = new MemoryStream();
+				chart.SaveTo(png, System.Drawing.Imaging.ImageFormat.Png);
+				shown.Controls.Add(new PictureBox { Dock = DockStyle.Fill, Image = System.Drawing.Image.FromStream(png) });
+				shown.Shown += (s, e) => { Hold008(); shown.Close(); };
+				Application.Run(shown);
+			}
 		}
 
 		/// <summary>Shows a drop-down editor's control in a small window, as a property grid does.</summary>
