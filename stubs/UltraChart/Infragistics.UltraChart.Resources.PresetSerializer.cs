@@ -1,7 +1,8 @@
 // Stand-in for the chart core's preset serialization (not to be had here): writes the chart's changed
 // simple-valued properties, and those of its appearances, as XML headed by a comment naming the preset,
 // with the items of its collections (series, layers, legends, chart texts, points, ...); reads them back.
-// An item that two collections hold (a layer's series) is written once and referred to by its id.
+// An item is written once and referred to by its id where the chart holds it again (a layer's series, its
+// chart area and axes, a legend's layers).
 namespace Infragistics.UltraChart.Resources
 {
 	using System;
@@ -38,24 +39,42 @@ namespace Infragistics.UltraChart.Resources
 				iw.WriteEndElement();
 			}
 			w.WriteComment(info.ToString());
-			WriteObject(w, chart, "UltraChart", 0, new System.Runtime.Serialization.ObjectIDGenerator());
+			WriteObject(w, chart, "UltraChart", 0, new Items());
 			w.Flush();
+		}
+
+		/// <summary>The items of one save or load by id: those written, those read, and the references to set once all are read.</summary>
+		private sealed class Items
+		{
+			private readonly System.Runtime.Serialization.ObjectIDGenerator ids = new System.Runtime.Serialization.ObjectIDGenerator();
+			public readonly HashSet<string> Written = new HashSet<string>();
+			public readonly Dictionary<string, object> Read = new Dictionary<string, object>();
+			public readonly List<Action> Later = new List<Action>();
+			public string Id(object o) { bool first; return ids.GetId(o, out first).ToString(System.Globalization.CultureInfo.InvariantCulture); }
 		}
 
 		private static bool IsList(PropertyDescriptor pd) { return typeof(ChartCollectionBase).IsAssignableFrom(pd.PropertyType) || typeof(PaintElementCollection).IsAssignableFrom(pd.PropertyType); }
 
-		private static void WriteObject(XmlWriter w, object o, string name, int depth, System.Runtime.Serialization.ObjectIDGenerator ids)
+		/// <summary>A hidden property that refers to items the preset holds elsewhere (a layer's chart area and axes, a legend's layers).</summary>
+		private static bool Reference(PropertyDescriptor pd, bool root)
+		{
+			return pd.SerializationVisibility == DesignerSerializationVisibility.Hidden && pd.IsBrowsable && (!root || pd.ComponentType.Assembly == typeof(PresetSerializer).Assembly)
+				&& (typeof(ChartCollectionBase).IsAssignableFrom(pd.PropertyType) || (!pd.IsReadOnly && typeof(ChartAppearance).IsAssignableFrom(pd.PropertyType)));
+		}
+
+		private static void WriteObject(XmlWriter w, object o, string name, int depth, Items items)
 		{
 			w.WriteStartElement(name);
-			WriteBody(w, o, depth, ids);
+			WriteBody(w, o, depth, items);
 			w.WriteEndElement();
 		}
 
-		private static void WriteBody(XmlWriter w, object o, int depth, System.Runtime.Serialization.ObjectIDGenerator ids)
+		private static void WriteBody(XmlWriter w, object o, int depth, Items items)
 		{
 			PropertyDescriptorCollection props = TypeDescriptor.GetProperties(o);
 			foreach (PropertyDescriptor pd in props)
 			{
+				if (Reference(pd, depth == 0) && !IsList(pd)) { object r = pd.GetValue(o); if (r != null) w.WriteAttributeString(pd.Name + ".Ref", items.Id(r)); continue; }
 				if (!Wanted(pd, o, depth == 0) || pd.IsReadOnly || !Simple(pd.PropertyType)) continue;
 				try { if (!pd.ShouldSerializeValue(o)) continue; } catch { continue; }
 				object v = pd.GetValue(o);
@@ -65,19 +84,20 @@ namespace Infragistics.UltraChart.Resources
 			if (depth < MaxDepth)
 				foreach (PropertyDescriptor pd in props)
 				{
-					if (!Wanted(pd, o, depth == 0) || Simple(pd.PropertyType) || !(IsList(pd) || typeof(ChartAppearance).IsAssignableFrom(pd.PropertyType))) continue;
+					bool reference = Reference(pd, depth == 0) && IsList(pd);
+					if (!reference && (!Wanted(pd, o, depth == 0) || Simple(pd.PropertyType) || !(IsList(pd) || typeof(ChartAppearance).IsAssignableFrom(pd.PropertyType)))) continue;
 					object v = pd.GetValue(o);
 					if (v == null || (v is IList && ((IList)v).Count == 0)) continue;
-					if (!(v is IList)) { WriteObject(w, v, pd.Name, depth + 1, ids); continue; }
+					if (!(v is IList)) { WriteObject(w, v, pd.Name, depth + 1, items); continue; }
 					w.WriteStartElement(pd.Name);
 					foreach (object item in (IList)v)
 					{
-						bool first;
-						long id = ids.GetId(item, out first);
+						string id = items.Id(item);
+						bool first = !reference && items.Written.Add(id);
 						w.WriteStartElement("Item");
-						w.WriteAttributeString(first ? "Preset.Id" : "Preset.Ref", id.ToString(System.Globalization.CultureInfo.InvariantCulture));
+						w.WriteAttributeString(first ? "Preset.Id" : "Preset.Ref", id);
 						if (first) w.WriteAttributeString("Preset.Type", item.GetType().FullName + ", " + item.GetType().Assembly.GetName().Name);
-						if (first) WriteBody(w, item, depth + 1, ids);
+						if (first) WriteBody(w, item, depth + 1, items);
 						w.WriteEndElement();
 					}
 					w.WriteEndElement();
@@ -101,18 +121,23 @@ namespace Infragistics.UltraChart.Resources
 			XmlTextReader r = new XmlTextReader(reader.ReadToEnd(), XmlNodeType.Element, null);
 			r.XmlResolver = null;
 			doc.Load(r);
+			Items items = new Items();
 			foreach (XmlNode n in doc.ChildNodes)
-				if (n is XmlElement) ReadObject((XmlElement)n, chart, new Dictionary<string, object>());
+				if (n is XmlElement) ReadObject((XmlElement)n, chart, items);
+			foreach (Action set in items.Later) set();
 		}
 
-		private static void ReadObject(XmlElement e, object o, Dictionary<string, object> items)
+		private static void ReadObject(XmlElement e, object o, Items items)
 		{
 			PropertyDescriptorCollection props = TypeDescriptor.GetProperties(o);
 			foreach (XmlAttribute a in e.Attributes)
 			{
-				PropertyDescriptor pd = props[a.Name];
+				bool reference = a.Name.EndsWith(".Ref");
+				PropertyDescriptor pd = props[reference ? a.Name.Substring(0, a.Name.Length - 4) : a.Name];
 				if (pd == null || pd.IsReadOnly) continue;
-				try { pd.SetValue(o, TypeDescriptor.GetConverter(pd.PropertyType).ConvertFromInvariantString(a.Value)); } catch (Exception) { }
+				string id = a.Value;
+				if (reference) items.Later.Add(() => { object v; if (items.Read.TryGetValue(id, out v)) pd.SetValue(o, v); });
+				else try { pd.SetValue(o, TypeDescriptor.GetConverter(pd.PropertyType).ConvertFromInvariantString(a.Value)); } catch (Exception) { }
 			}
 			foreach (XmlNode n in e.ChildNodes)
 			{
@@ -124,8 +149,8 @@ namespace Infragistics.UltraChart.Resources
 			}
 		}
 
-		/// <summary>Puts the preset's items in place of the collection's; each item is made of its type (for the collection's chart) and read.</summary>
-		private static void ReadItems(XmlElement e, IList list, Dictionary<string, object> items)
+		/// <summary>Puts the preset's items in place of the collection's; each item is made of its type (for the collection's chart) and read, a reference is set once all are read.</summary>
+		private static void ReadItems(XmlElement e, IList list, Items items)
 		{
 			IChartComponent component = list is ChartCollectionBase ? ((ChartCollectionBase)list).ChartComponent : null;
 			list.Clear();
@@ -133,15 +158,17 @@ namespace Infragistics.UltraChart.Resources
 			{
 				XmlElement i = n as XmlElement;
 				if (i == null) continue;
-				object item;
-				if (!items.TryGetValue(i.GetAttribute("Preset.Ref"), out item))
+				if (i.HasAttribute("Preset.Ref"))
 				{
-					Type t = Type.GetType(i.GetAttribute("Preset.Type"), false);
-					if (t == null) continue;
-					item = t.GetConstructor(new Type[] { typeof(IChartComponent) }) != null ? Activator.CreateInstance(t, component) : Activator.CreateInstance(t);
-					ReadObject(i, item, items);
-					items[i.GetAttribute("Preset.Id")] = item;
+					string id = i.GetAttribute("Preset.Ref");
+					items.Later.Add(() => { object v; if (items.Read.TryGetValue(id, out v) && !list.Contains(v)) list.Add(v); });
+					continue;
 				}
+				Type t = Type.GetType(i.GetAttribute("Preset.Type"), false);
+				if (t == null) continue;
+				object item = t.GetConstructor(new Type[] { typeof(IChartComponent) }) != null ? Activator.CreateInstance(t, component) : Activator.CreateInstance(t);
+				ReadObject(i, item, items);
+				items.Read[i.GetAttribute("Preset.Id")] = item;
 				list.Add(item);
 			}
 			if (component != null) ((ChartCollectionBase)list).SetComponent(component);
