@@ -188,7 +188,7 @@ namespace Infragistics.UltraChart.Design
 			this.newLabelControl1.Text1 = SelectedTabTitle;
 			// Set the description standard.
 			if (this.tabControl1.SelectedTab.Name.Equals ("charttype"))
-				this.newLabelControl1.Text2 = Infragistics.UltraChart.Design.Properties.SR.GetString ("Description_" + (Infragistics.UltraChart.Shared.Styles.ChartType) this.listBox1.L.SelectedIndex);
+				this.newLabelControl1.Text2 = Infragistics.UltraChart.Design.Properties.SR.GetString ("Description_" + this.ultraChart1.ChartType);
 			else
 			this.newLabelControl1.Text2 = Infragistics.UltraChart.Design.Properties.SR.GetString ("Tab_Description_" + this.tabControl1.SelectedTab.Name);
 
