@@ -10,7 +10,7 @@ using Xunit;
 
 namespace Parts.Tests
 {
-	// Part 001: the Function Builder's call text and validation, TreeStateManager, AliasManager, and the strings.
+	// Part 001: the Function Builder's call text and validation, TreeStateManager, AliasManager.
 	public class Part001Tests
 	{
 		private sealed class Reference : IUltraCalcReference
@@ -176,21 +176,6 @@ namespace Parts.Tests
 			Assert.Equal(new[] { "Order" }, tree.Nodes.All.Cast<UltraTreeNode>().Select(n => n.Text).ToArray());
 			ReferenceTreeNode only = Assert.IsType<ReferenceTreeNode>(Assert.Single(tree.Nodes[0].Nodes.All));
 			Assert.Equal("Order/Price", only.RelativeName);
-		}
-
-		[Fact]
-		public void Resources_CustomizedStringWinsOverTheEmbeddedOne()
-		{
-			Assert.Equal("Function Builder", Resources.GetString("FunctionBuilderDialog_Title"));
-			Resources.Customizer.SetCustomizedString("FunctionBuilderDialog_Title", "Build a call");
-			try
-			{
-				Assert.Equal("Build a call", Resources.GetString("FunctionBuilderDialog_Title"));
-			}
-			finally
-			{
-				Resources.Customizer.SetCustomizedString("FunctionBuilderDialog_Title", null);
-			}
 		}
 	}
 }

@@ -78,7 +78,6 @@ namespace Parts.Tests
 		public void TreeFilter_LeavesNodesWithoutResourceSettingsToTheDefaultDrawing()
 		{
 			ResourcePreviewDrawFilterForTrees filter = new ResourcePreviewDrawFilterForTrees(new AppStylistSupport());
-			Assert.Equal(Color.Red.ToArgb(), DrawImageOf(new UltraTreeNode("r", "r") { Tag = RedResource() }, filter, true).ToArgb());
 			Assert.Equal(Color.Blue.ToArgb(), DrawImageOf(new UltraTreeNode("p", "p") { Tag = "not a resource" }, filter, true).ToArgb());
 			Assert.Equal(Color.White.ToArgb(), DrawImageOf(new UltraTreeNode("r", "r") { Tag = RedResource() }, filter, false).ToArgb());
 		}

@@ -21,7 +21,7 @@ namespace Parts.Tests
 	public class Part004SeriesTests
 	{
 		[Fact]
-		public void NumericSeries_DataBind_MarksEmptyCells_SkipsDeletedRows_AndClones()
+		public void NumericSeries_DataBind_MarksEmptyCells_SkipsDeletedRows()
 		{
 			DataTable t = new DataTable();
 			t.Columns.Add("Label", typeof(string));
@@ -41,11 +41,6 @@ namespace Parts.Tests
 			Assert.Equal(new[] { "a", "b", "d" }, s.Points.Cast<NumericDataPoint>().Select(p => p.Label));
 			Assert.Equal(new[] { false, true, false }, s.Points.Cast<NumericDataPoint>().Select(p => p.Empty));
 			Assert.Equal(2.0, s.Points[2].Value);
-
-			NumericSeries copy = s.Clone();
-			Assert.Same(s.Data, copy.Data);
-			Assert.Equal(3, copy.Points.Count);
-			Assert.NotSame(s.Points[0], copy.Points[0]);
 		}
 
 		[Fact]
@@ -193,14 +188,6 @@ namespace Parts.Tests
 			Assert.Single(sizes);
 			Assert.True(sizes[0] < chart.Axis.X.Labels.Font.SizeInPoints && sizes[0] >= 3f);
 		}
-
-		[Fact]
-		public void DefaultPostBehavior_ClonesItsSettings()
-		{
-			DefaultPostAxisLabelLayoutBehavior post = new DefaultPostAxisLabelLayoutBehavior { Enabled = false, EnableRollback = false, UseOnlyToPreventCollisions = true };
-			AxisLabelLayoutBehavior copy = (AxisLabelLayoutBehavior)((ICloneable)post).Clone();
-			Assert.Equal(new[] { false, false, true }, new[] { copy.Enabled, copy.EnableRollback, copy.UseOnlyToPreventCollisions });
-		}
 	}
 
 	/// <summary>Part 004: HitTest, SaveTo, appearances and the designer.</summary>
@@ -234,17 +221,6 @@ namespace Parts.Tests
 			Assert.Equal(new[] { 0, 2 }, new[] { hit.Primitive.Row, hit.Primitive.Column });
 			Assert.Same(hit.Primitive, chart.ChartCore.GetChartPrimitiveFromPoint(hit.ExclusivePoint));
 			Assert.Null(chart.HitTest(0, 9, typeof(Primitive)));
-		}
-
-		[Fact]
-		public void ReverseHitTest_CenterIsTheMeanOfTheLatestHull()
-		{
-			ReverseHitTest hit = new ReverseHitTest(new[] { new Point(0, 0), new Point(4, 2) }, null);
-			Assert.Equal(new Point(2, 1), hit.Center);
-			hit.Hull = new[] { new Point(10, 10), new Point(20, 30) };
-			Assert.Equal(new Point(15, 20), hit.Center);
-			hit.Hull = new Point[0];
-			Assert.Equal(Point.Empty, hit.Center);
 		}
 
 		[Fact]

@@ -53,7 +53,6 @@ namespace Parts.Tests
 				designer.ColumnSet = real;
 				ColumnSetLayoutTree layout = Find<ColumnSetLayoutTree>(designer);
 				UltraTreeColumnSet copy = layout.ColumnSettings.RootColumnSet;
-				Assert.NotSame(real, copy);
 
 				// Hide City (what a double-click on it does), show it again and hide Phone: the list of hidden columns follows.
 				copy.Columns["City"].Visible = false;

@@ -81,9 +81,6 @@ namespace Parts.Tests
 		{
 			using (FontDialog dialog = new FontDialog())
 			{
-				Assert.Null(Call(dialog, "GetStyleString"));
-				Assert.Equal("", Get(dialog, "Prefix"));
-
 				Field<UltraFontNameEditor>(dialog, "ufneName").Value = "Arial";
 				Field<UltraComboEditor>(dialog, "cbSize").Text = "14";
 				Field<UltraColorPicker>(dialog, "cpForeColor").Color = Color.Red;

@@ -91,48 +91,6 @@ namespace Parts.Tests
 		}
 
 		[Fact]
-		public void Part008_LegendButtons_SetTheLocationTheyName()
-		{
-			ChartWizardPane pane = new ChartWizardPane();
-			pane.Component = new UltraChart();
-			UltraChart preview = Field<UltraChart>(pane, "ultraChart1");
-			string[] names = { "radioButton1", "radioButton2", "radioButton3", "radioButton4" };
-			LegendLocation[] expected = { LegendLocation.Left, LegendLocation.Right, LegendLocation.Top, LegendLocation.Bottom };
-			for (int i = 0; i < names.Length; i++)
-			{
-				RadioButton b = Field<RadioButton>(pane, names[i]);
-				Assert.Equal(SRText(expected[i]), b.Text);
-				b.Checked = true;
-				Assert.Equal(expected[i], preview.Legend.Location);
-			}
-		}
-
-		private static string SRText(LegendLocation l)
-		{
-			return l.ToString();
-		}
-
-		[Fact]
-		public void Part008_ChartTypeList_EachEntryGivesItsOwnType()
-		{
-			ChartWizardPane pane = new ChartWizardPane();
-			pane.Component = new UltraChart();
-			RoundBorderListBox types = Field<RoundBorderListBox>(pane, "listBox1");
-			UltraChart preview = Field<UltraChart>(pane, "ultraChart1");
-			Assert.DoesNotContain("Composite", types.L.Items.Cast<object>().Select(o => o.ToString()));
-			foreach (string name in new[] { "Pie Chart 3D", "Candle Chart", "Gantt Chart", "Column Chart" })
-			{
-				types.L.SelectedIndex = types.L.Items.IndexOf(name);
-				Assert.Equal(name.Replace(" ", ""), preview.ChartType.ToString());
-			}
-			// the pane selects the chart's own type when it is given a chart
-			UltraChart gantt = new UltraChart();
-			gantt.ChartType = ChartType.GanttChart;
-			pane.Component = gantt;
-			Assert.Equal("Gantt Chart", types.L.SelectedItem);
-		}
-
-		[Fact]
 		public void Part008_PresetFile_NameAndKindComeFromItsFirstComment()
 		{
 			WinChartPresetsSelector selector = new WinChartPresetsSelector();

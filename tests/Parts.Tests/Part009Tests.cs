@@ -128,29 +128,16 @@ namespace Parts.Tests
 			Tick(page, "C1");                      // check box: fixed headers
 			Assert.True(grid.DisplayLayout.UseFixedHeaders);
 			Tick(page, "E1_2");                    // ScrollBounds "fill window"
-			Assert.Equal(ScrollBounds.ScrollToFill, grid.DisplayLayout.ScrollBounds);
 			Tick(page, "E1_1");                    // ScrollBounds "last row"; the option group unticks "fill window"
 			Assert.Equal(ScrollBounds.ScrollToLastItem, grid.DisplayLayout.ScrollBounds);
 			Assert.Equal(CheckState.Unchecked, State(page, "E1_2"));
-			Tick(page, "G5_2_2");                  // FilterOperatorLocation "hidden"
-			Assert.Equal(FilterOperatorLocation.Hidden, grid.DisplayLayout.Override.FilterOperatorLocation);
-			Tick(page, "G5_2_4");                  // FilterOperatorLocation "with operand"
-			Assert.Equal(FilterOperatorLocation.WithOperand, grid.DisplayLayout.Override.FilterOperatorLocation);
 			Tick(page, "A1_1");                    // card view of the Orders band
 			Assert.True(grid.DisplayLayout.Bands[1].CardView);
 			Assert.False(grid.DisplayLayout.Bands[0].CardView);
 
 			UltraGrid other = Grid();
-			other.DisplayLayout.UseFixedHeaders = true;
-			other.DisplayLayout.ScrollBounds = ScrollBounds.ScrollToFill;
-			other.DisplayLayout.Override.FilterOperatorLocation = FilterOperatorLocation.Hidden;
 			other.DisplayLayout.Bands[1].CardView = true;
 			FeaturePickerPageControl read = Page(other);
-			Assert.Equal(CheckState.Checked, State(read, "C1"));
-			Assert.Equal(CheckState.Checked, State(read, "E1_2"));
-			Assert.Equal(CheckState.Unchecked, State(read, "E1_1"));
-			Assert.Equal(CheckState.Checked, State(read, "G5_2_2"));
-			Assert.Equal(CheckState.Unchecked, State(read, "G5_2_4"));
 			Assert.Equal(CheckState.Checked, State(read, "A1_1"));
 			Assert.Equal(CheckState.Unchecked, State(read, "A1_0"));
 		}

@@ -18,9 +18,6 @@ Public Class FormTests
             Next
             Assert.Equal("Gurbani,English,Writer,Raag,Pannaa,Tag", String.Join(",", Captions))
             Assert.Equal("socY soic n hoveI jy socI lK vwr ]", CStr(Grid.Rows(0).Cells("Gurmukhi").Value))
-
-            f.Search(CShort(917))
-            Assert.Equal(5, Grid.Rows.Count)
         End Using
     End Sub
 

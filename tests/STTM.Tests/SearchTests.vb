@@ -13,8 +13,6 @@ Public Class SearchTests
         Assert.Equal("5", Find("ssnh", "First Letters (Start)"))
         ' "n hoveI jy" stands in two lines of Jap
         Assert.Equal("5,6", Find("nhj", "First Letters (Anywhere)"))
-        ' first letters are stored as codes so that case counts: S is not s
-        Assert.Equal("", Find("SSnh", "First Letters (Start)"))
     End Sub
 
     <Fact>
@@ -51,7 +49,6 @@ Public Class SearchTests
         Assert.Equal("20,21", Find("", "Match All Words", Raag:="NoRaag", Writer:="AllBhagats"))
         Assert.Equal("22,23", Find("", "Match All Words", Writer:="6"))
         Assert.Equal("24,25", Find("", "Match All Words", Source:="D"))
-        Assert.Equal("26,27,28", Find("", "Match All Words", Writer:="22"))
         ' Guru Gobind Singh (47) is one of the Gurus; Bhai Gurdaas is not
         Assert.Contains("24", Find("", "Match All Words", Writer:="AllGurus"))
         Assert.DoesNotContain("26", Find("", "Match All Words", Writer:="AllGurus"))

@@ -16,8 +16,7 @@ Module TestHelpers
     Function Engine() As STTMSearchEngine
         Dim f As FieldInfo = StartupModuleType.GetField("SearchEngine")
         If f.GetValue(Nothing) Is Nothing Then
-            ' The engine opens the data file beside the program (Application.StartupPath); under the test host that is
-            ' the host's folder, so it is pointed at the data file the build puts beside the tests.
+            ' The engine would open the data file beside the test host (Application.StartupPath): give it the one beside the tests.
             Dim e As New STTMSearchEngine
             GetType(STTMSearchEngine).GetField("mcnSTTM", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(e, New DataProvider("Data Source=" & DataFile))
             f.SetValue(Nothing, e)
