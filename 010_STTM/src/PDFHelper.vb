@@ -7,6 +7,7 @@ Public Class PDFHelper
     Private unicode As BaseFont
     Private Font As iTextSharp.text.Font
     Private writer As PdfWriter
+    Private stream As FileStream
 
     Public Sub New(ByVal FileName As String, ByVal FooterText As String, ByVal Portrait As Boolean)
 
@@ -15,7 +16,8 @@ Public Class PDFHelper
         Else
             document = New Document()
         End If
-        writer = PdfWriter.GetInstance(document, New FileStream(FileName, FileMode.Create))
+        stream = New FileStream(FileName, FileMode.Create)
+        writer = PdfWriter.GetInstance(document, stream)
 
         If FooterText.Length > 0 Then
             Dim pFooterText As New Phrase(FooterText)
@@ -80,5 +82,6 @@ Public Class PDFHelper
     End Sub
     Public Sub Close()
         Me.document.Close()
+        Me.stream.Close()
     End Sub
 End Class

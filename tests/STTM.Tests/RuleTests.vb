@@ -63,4 +63,15 @@ Public Class RuleTests
         Reader.Close()
     End Sub
 
+    <Fact>
+    Public Sub TwoPDFExportsInARowWriteTheSameFile()
+        Dim File As String = Path.GetTempFileName()
+        For Each Line As String In New String() {"siqnwmu", "krqw purKu"}
+            Dim Pdf As New PDFHelper(File, "footer", True)
+            Pdf.AddParagraph(Line, "", "True Name", "")
+            Pdf.Close()
+        Next
+        Assert.Equal(1, New iTextSharp.text.pdf.PdfReader(File).NumberOfPages)
+    End Sub
+
 End Class
