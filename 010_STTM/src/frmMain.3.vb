@@ -1033,12 +1033,16 @@ Skip:
                 ViewShabad(CType(SearchEngine.GetDataSet(Split(SearchEngine.GetTags, ",")), DataSet))
 
             Case "Print Tab"
-                If Me.PrintDialog.ShowDialog(Me) = DialogResult.OK Then Me.PrintDocument.Print()
+                If Me.PrintDialog.ShowDialog(Me) = DialogResult.OK Then
+                    Me.PrintDocument.PrintController = New System.Drawing.Printing.StandardPrintController
+                    Me.PrintDocument.Print()
+                End If
 
             Case "Page Setup"
                 Me.PageSetupDialog.ShowDialog(Me)
 
             Case "Print Preview"
+                Me.PrintDocument.PrintController = New System.Drawing.Printing.PreviewPrintController
                 Me.PrintPreviewDialog.ShowDialog(Me)
 
             Case "Copy"

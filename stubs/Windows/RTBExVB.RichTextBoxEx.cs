@@ -31,7 +31,10 @@ namespace RTBExVB
             if (charFrom >= charTo) return charTo;
             if (runs == null) runs = ReadRuns(text);
             Graphics g = e.Graphics;
-            Rectangle area = e.MarginBounds;
+            // laid out in points, as Mono's printer page places and measures text in points whatever its page unit; the margins are in hundredths of an inch
+            GraphicsUnit unit = g.PageUnit;
+            g.PageUnit = GraphicsUnit.Point;
+            RectangleF area = new RectangleF(e.MarginBounds.X * 0.72f, e.MarginBounds.Y * 0.72f, e.MarginBounds.Width * 0.72f, e.MarginBounds.Height * 0.72f);
             StringFormat format = new StringFormat(StringFormat.GenericTypographic);
             format.FormatFlags |= StringFormatFlags.MeasureTrailingSpaces;
             float y = area.Top;
@@ -55,7 +58,7 @@ namespace RTBExVB
                     width += w;
                     pos = end;
                 }
-                if (height == 0) height = RunAt(Math.Min(pos, text.Length - 1)).Font.GetHeight(g);
+                if (height == 0) height = g.MeasureString(" ", RunAt(Math.Min(pos, text.Length - 1)).Font, PointF.Empty, format).Height;
                 if (y + height > area.Bottom && y > area.Top) break;
                 if (!measureOnly)
                 {
@@ -65,6 +68,7 @@ namespace RTBExVB
                 y += height;
                 index = pos < charTo && text[pos] == '\n' ? pos + 1 : pos;
             }
+            g.PageUnit = unit;
             return index;
         }
 
@@ -111,8 +115,10 @@ namespace RTBExVB
                 Run r = RunAt(i);
                 int end = Math.Min(to, r.Start + r.Text.Length);
                 string part = text.Substring(i, end - i);
-                w += g.MeasureString(part, r.Font, PointF.Empty, format).Width;
-                height = Math.Max(height, r.Font.GetHeight(g));
+                // the height as measured with the text: Mono draws a printer page's text larger than the font's GetHeight
+                SizeF size = g.MeasureString(part, r.Font, PointF.Empty, format);
+                w += size.Width;
+                height = Math.Max(height, size.Height);
                 i = end;
             }
             return w;
