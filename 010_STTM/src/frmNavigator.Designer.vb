@@ -210,6 +210,7 @@ Partial Public Class frmNavigator
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.SystemColors.InactiveCaptionText
+        Me.Text = "SikhiToTheMAX - Slide Navigator"
         Me.ClientSize = New System.Drawing.Size(350, 200)
         Me.ControlBox = False
         Me.Controls.Add(Me.CloseButton)
@@ -219,7 +220,6 @@ Partial Public Class frmNavigator
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmNavigator"
-        Me.Text = "SikhiToTheMAX - Slide Navigator"
         Me.ShabadPage.ResumeLayout(False)
         CType(Me.ShabadTree, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SubSearchPage.ResumeLayout(False)

@@ -11,7 +11,9 @@ namespace Infragistics.Win.UltraWinListView
     public class UltraListView : ListView, System.ComponentModel.ISupportInitialize
     {
         private UltraListViewStyle view = UltraListViewStyle.Details;
-        public UltraListView() { base.View = System.Windows.Forms.View.Details; FullRowSelect = true; }
+        // Details shows the items' text in the main column, as wide as the list (a WinForms list in Details view without a column draws no items)
+        public UltraListView() { base.View = System.Windows.Forms.View.Details; FullRowSelect = true; Columns.Add(string.Empty, -2); }
+        protected override void OnClientSizeChanged(System.EventArgs e) { base.OnClientSizeChanged(e); Columns[0].Width = -2; }
         public new UltraListViewStyle View
         {
             get { return view; }
