@@ -74,6 +74,17 @@ namespace Parts.Tests
 			}
 		}
 
+		/// <summary>The layout designer filling a shown form beside the tree, on the tree's root column set.</summary>
+		private static ColumnSetLayoutDesigner ShownOn(Form form, UltraTree tree)
+		{
+			ColumnSetLayoutDesigner designer = new ColumnSetLayoutDesigner { Dock = DockStyle.Fill };
+			form.Controls.Add(tree);
+			form.Controls.Add(designer);
+			form.Show();
+			designer.ColumnSet = tree.ColumnSettings.RootColumnSet;
+			return designer;
+		}
+
 		private static void Mouse(Control c, int msg, System.Drawing.Point p)
 		{
 			Cursor.Position = c.PointToScreen(p);
@@ -86,12 +97,8 @@ namespace Parts.Tests
 		{
 			UltraTree tree = Tree("Name", "City");
 			using (Form form = new Form { ClientSize = new System.Drawing.Size(700, 400) })
-			using (ColumnSetLayoutDesigner designer = new ColumnSetLayoutDesigner { Dock = DockStyle.Fill })
+			using (ColumnSetLayoutDesigner designer = ShownOn(form, tree))
 			{
-				form.Controls.Add(tree);
-				form.Controls.Add(designer);
-				form.Show();
-				designer.ColumnSet = tree.ColumnSettings.RootColumnSet;
 				ColumnSetLayoutTree layout = Find<ColumnSetLayoutTree>(designer);
 				UltraTreeColumnSet copy = layout.ColumnSettings.RootColumnSet;
 				// Name's cell is 100 wide (two 50-pixel units) under an 18-pixel label; its right edge is at x 100.
@@ -114,12 +121,8 @@ namespace Parts.Tests
 		{
 			UltraTree tree = Tree("Name", "City");
 			using (Form form = new Form { ClientSize = new System.Drawing.Size(700, 400) })
-			using (ColumnSetLayoutDesigner designer = new ColumnSetLayoutDesigner { Dock = DockStyle.Fill })
+			using (ColumnSetLayoutDesigner designer = ShownOn(form, tree))
 			{
-				form.Controls.Add(tree);
-				form.Controls.Add(designer);
-				form.Show();
-				designer.ColumnSet = tree.ColumnSettings.RootColumnSet;
 				UltraTree options = (UltraTree)Field(designer, "treePropertyList");
 				UltraTreeNode labelStyle = options.Nodes["LabelStyle"];
 				labelStyle.Expanded = true;
