@@ -14,15 +14,6 @@ namespace Infragistics.Shared
 		{
 		}
 
-		/// <summary>Overrides the string of the given key; null removes the override.</summary>
-		public void SetCustomizedString(string name, string customizedText)
-		{
-			if (customizedText == null)
-				customizedStrings.Remove(name);
-			else
-				customizedStrings[name] = customizedText;
-		}
-
 		/// <summary>The override of the given key, or null when it has none.</summary>
 		public string GetCustomizedString(string name)
 		{

@@ -1010,7 +1010,7 @@ namespace Infragistics.Win.UltraWinToolbars
 // Context menus (popup menu tools shown at a point), list tools and the manager's event switches.
 namespace Infragistics.Win.UltraWinToolbars
 {
-    public enum ToolbarEventIds { ToolClick, ToolValueChanged, BeforeToolDropdown, AfterToolCloseup, ToolKeyDown, ToolKeyUp }
+    public enum ToolbarEventIds { ToolClick, ToolValueChanged, BeforeToolDropdown, AfterToolCloseup, ToolKeyUp }
 
     public delegate void BeforeToolDropdownEventHandler(object sender, BeforeToolDropdownEventArgs e);
 

@@ -221,6 +221,8 @@ namespace Parts.Tests
 			Assert.Equal(new[] { 0, 2 }, new[] { hit.Primitive.Row, hit.Primitive.Column });
 			Assert.Same(hit.Primitive, chart.ChartCore.GetChartPrimitiveFromPoint(hit.ExclusivePoint));
 			Assert.Null(chart.HitTest(0, 9, typeof(Primitive)));
+			hit.Hull = new[] { new Point(0, 0), new Point(4, 2) };
+			Assert.Equal(new Point(2, 1), hit.Center);
 		}
 
 		[Fact]

@@ -35,15 +35,17 @@ namespace Parts.Tests
 			ChartWizardPane pane = new ChartWizardPane();
 			pane.Component = chart;
 			RoundBorderListBox types = Field<RoundBorderListBox>(pane, "listBox1");
-			types.L.SelectedIndex = types.L.Items.IndexOf("Column Chart");
+			types.L.SelectedIndex = types.L.Items.IndexOf("Pie Chart 3D");
 			Field<TitleWithFont>(pane, "titleWithFont1").Controls.OfType<TextBox>().First().Text = "Sales";
-			Field<RadioButton>(pane, "radioButton2").Checked = true;
 
-			pane.ApplySettings();
-
-			Assert.Equal(ChartType.ColumnChart, chart.ChartType);
+			foreach (var legend in new[] { Tuple.Create("radioButton1", LegendLocation.Left), Tuple.Create("radioButton3", LegendLocation.Top), Tuple.Create("radioButton2", LegendLocation.Right) })
+			{
+				Field<RadioButton>(pane, legend.Item1).Checked = true;
+				pane.ApplySettings();
+				Assert.Equal(legend.Item2, chart.Legend.Location);
+			}
+			Assert.Equal(ChartType.PieChart3D, chart.ChartType);
 			Assert.Equal("Sales", chart.TitleTop.Text);
-			Assert.Equal(LegendLocation.Right, chart.Legend.Location);
 		}
 
 		/// <summary>The composite wizard job: its Add and Remove buttons change the chart's areas, layers and series.</summary>

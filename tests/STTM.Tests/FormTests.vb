@@ -34,12 +34,12 @@ Public Class FormTests
                                         Next
                                     End Sub
             Answer.Start()
-            For Each Text As String In New String() {"40000", "abc"}
+            For Each Text As String In New String() {"40000", "abc", "1431", "0"}
                 Pannaa.Text = Text
                 CallPrivate(f, "HandleToolKey", Pannaa, New Infragistics.Win.UltraWinToolbars.ToolKeyEventArgs(Pannaa, New KeyEventArgs(Keys.Enter)))
             Next
             Answer.Stop()
-            Assert.Equal("Guru Granth Sahib Search,Guru Granth Sahib Search", String.Join(",", Messages))
+            Assert.Equal(String.Join(",", Enumerable.Repeat("Guru Granth Sahib Search", 4)), String.Join(",", Messages))
         End Using
     End Sub
 

@@ -28,6 +28,7 @@ Public Class SearchTests
     Public Sub EmptyWordsAreLeftOut()
         ' a trailing space gave an empty word, and LIKE '%%' lists every line
         Assert.Equal(Find("scu", "Match Any Words"), Find("scu ", "Match Any Words"))
+        Assert.Equal(Find("", "Match All Words", "mother", "Match Any Words"), Find("", "Match All Words", "mother ", "Match Any Words"))
     End Sub
 
     <Fact>
