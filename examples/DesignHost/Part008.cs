@@ -222,10 +222,14 @@ namespace DesignHost
 				Console.WriteLine("chart areas after two adds: " + composite.ChartAreas.Count);
 				click("removeChartAreaButton");
 				list("chartAreasListBox").SelectedIndex = 0;
+				// the area at the left, in percent of the chart
+				Control areaBounds = all.First(c => c.Name == "chartAreaBoundsEditor"); ShowTab008(areaBounds);
+				NumericUpDown[] areaParts = All008(areaBounds).OfType<NumericUpDown>().ToArray();
+				areaParts[0].Value = 0; areaParts[1].Value = 0; areaParts[2].Value = 75; areaParts[3].Value = 100;
 				page("chart areas " + composite.ChartAreas.Count);
-				// axes of the area: an X and a Y axis
+				// axes of the area: an X, a Y and an X2 axis
 				All008(form).OfType<Button>().First(b => b.Text == "Next >").PerformClick();
-				click("addAxisButton"); tool("addXAxisButtonTool"); tool("addYAxisButtonTool");
+				click("addAxisButton"); tool("addXAxisButtonTool"); tool("addYAxisButtonTool"); tool("addX2AxisButtonTool");
 				page("axes " + composite.ChartAreas[0].Axes.Count);
 				// series: two numeric series with points, remove the second
 				All008(form).OfType<Button>().First(b => b.Text == "Next >").PerformClick();
@@ -246,6 +250,10 @@ namespace DesignHost
 				var ax = (Infragistics.Win.UltraWinEditors.UltraComboEditor)all.First(c => c.Name == "chartLayerAxisXEditor"); ax.SelectedIndex = 0;
 				var ay = (Infragistics.Win.UltraWinEditors.UltraComboEditor)all.First(c => c.Name == "chartLayerAxisYEditor"); ay.SelectedIndex = 1;
 				page("chart layer axes");
+				// the layer as a line chart: it keeps its area and axes
+				var type = (Infragistics.Win.UltraWinEditors.UltraComboEditor)all.First(c => c.Name == "chartLayerChartTypeEditor"); ShowTab008(type);
+				type.SelectedIndex = type.FindStringExact("LineChart"); ShowTab008(ay);
+				page("chart layer type " + composite.ChartLayers[0].ChartType + ", on " + ax.Text + " and " + ay.Text);
 				ListBox layerSeries = list("chartLayerSeriesListBox"); ShowTab008(layerSeries); layerSeries.SetSelected(0, true);
 				page("chart layers " + composite.ChartLayers.Count + ", series of the layer " + composite.ChartLayers[0].Series.Count);
 				// legends: add one showing the layer
@@ -263,6 +271,8 @@ namespace DesignHost
 			CompositeChartAppearance result = chart.CompositeChart;
 			Console.WriteLine("chart after Finish: " + result.ChartAreas.Count + " chart areas, " + result.ChartLayers.Count + " layers, "
 				+ result.Series.Count + " series, " + result.Legends.Count + " legends");
+			Console.WriteLine("layer: " + result.ChartLayers[0].ChartType + " in " + result.ChartLayers[0].ChartArea + " on " + result.ChartLayers[0].AxisX + " and " + result.ChartLayers[0].AxisY
+				+ "; legend bounds " + result.Legends[0].Bounds + ", area bounds " + result.ChartAreas[0].Bounds);
 		}
 
 		/// <summary>Picks an entry of a collection editor's Add menu, as a user does after clicking Add.</summary>

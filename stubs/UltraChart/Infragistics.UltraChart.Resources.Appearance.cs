@@ -179,6 +179,14 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		protected override void OnInsertComplete(int index, object value) { Bind(value); if (_ChartComponent != null) _ChartComponent.Invalidate(CacheLevel.LayerLevelCache); }
 		protected override void OnRemoveComplete(int index, object value) { if (_ChartComponent != null) _ChartComponent.Invalidate(CacheLevel.LayerLevelCache); }
 
+		/// <summary>The prefix and a number above that of each key of the items with the prefix.</summary>
+		protected string NextKey(string prefix, Func<object, string> keyOf)
+		{
+			int n = 0, i;
+			foreach (object o in InnerList) { string k = keyOf(o); if (k != null && k.StartsWith(prefix) && int.TryParse(k.Substring(prefix.Length), out i) && i > n) n = i; }
+			return prefix + (n + 1);
+		}
+
 		/// <summary>A collection of the same kind holding clones of the items (items that are not ICloneable are shared).</summary>
 		public virtual object Clone()
 		{
@@ -489,9 +497,10 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[Editor("Infragistics.UltraChart.Resources.Editor.AxisPickerEditor, Infragistics.Win.UltraChart.v6.3.Design, Version=6.3.20063.53, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor))]
 		public AxisItem AxisY2 { get { return _AxisY2; } set { _AxisY2 = value; SetDirty(); } }
-		public string AxisXKey { get { return _AxisX == null ? "" : _AxisX.Key; } }
-		public string AxisYKey { get { return _AxisY == null ? "" : _AxisY.Key; } }
-		public string AxisY2Key { get { return _AxisY2 == null ? "" : _AxisY2.Key; } }
+		// the keys of the layer's axes (null for an axis not set), by which the composite wizard finds them in its pickers
+		public string AxisXKey { get { return _AxisX == null ? null : _AxisX.Key; } }
+		public string AxisYKey { get { return _AxisY == null ? null : _AxisY.Key; } }
+		public string AxisY2Key { get { return _AxisY2 == null ? null : _AxisY2.Key; } }
 		/// <summary>The appearance of the layer's chart type (made again when the type changes).</summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		public ChartTypeAppearance ChartTypeAppearance
@@ -556,6 +565,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		public ChartAreaCollection(IChartComponent component) : base(component) { }
 		public ChartArea this[int index] { get { return (ChartArea)GetItem(index); } set { SetItem(index, value); } }
 		public int Add(ChartArea item) { return AddItem(item); }
+		// an area added without a key gets one of its own: the composite wizard finds a layer's area by key
+		protected override void OnInsert(int index, object value) { ChartArea a = value as ChartArea; if (a != null && string.IsNullOrEmpty(a.Key)) a.Key = NextKey("Chart Area ", o => ((ChartArea)o).Key); }
 	}
 
 	/// <summary>A legend of a composite chart.</summary>
@@ -738,6 +749,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		public AxisItem this[int index] { get { return (AxisItem)GetItem(index); } set { SetItem(index, value); } }
 		public AxisItem FromKey(string key) { foreach (AxisItem a in this) if (a.Key == key) return a; return null; }
 		public int Add(AxisItem item) { return AddItem(item); }
+		// an axis added without a key gets one of its own: the composite wizard finds a layer's axes by key
+		protected override void OnInsert(int index, object value) { AxisItem a = value as AxisItem; if (a != null && a.Key == "") a.Key = NextKey(a.OrientationType.ToString().Replace("_Axis", " Axis "), o => ((AxisItem)o).Key); }
 	}
 
 	/// <summary>Base of the annotations drawn over a chart.</summary>
@@ -764,7 +777,7 @@ namespace Infragistics.UltraChart.Resources.Editor
 {
 	using System;
 
-	/// <summary>Whether a chart type may be a layer of a composite chart.</summary>
+	/// <summary>Whether a member of an enum (a chart type, an axis) is listed for a composite chart.</summary>
 	[AttributeUsage(AttributeTargets.Field)]
 	public class CompositeChartBrowsableAttribute : Attribute
 	{

@@ -17,7 +17,7 @@ namespace Infragistics.UltraChart.Resources
 	{
 		private const int MaxDepth = 5;
 
-		private static bool Simple(Type t) { return t.IsPrimitive || t.IsEnum || t == typeof(string) || t == typeof(double) || t == typeof(System.Drawing.Color) || t == typeof(System.Drawing.Font) || t == typeof(decimal); }
+		private static bool Simple(Type t) { return t.IsPrimitive || t.IsEnum || t == typeof(string) || t == typeof(double) || t == typeof(System.Drawing.Color) || t == typeof(System.Drawing.Font) || t == typeof(System.Drawing.Rectangle) || t == typeof(decimal); }
 
 		private static bool Wanted(PropertyDescriptor pd, object owner, bool root)
 		{

@@ -25,7 +25,12 @@ namespace Infragistics.UltraChart.Shared.Styles
 
 	public enum SortStyle { None, Ascending, Descending }
 	public enum HierarchicalChartAxis { HeightWithSlopeConstant, HeightAndRadius }
-	public enum AxisNumber { X_Axis, Y_Axis, Z_Axis, X2_Axis, Y2_Axis, Z2_Axis }
+	/// <summary>The chart's axes; a composite chart's area has no Z axes, so its editors do not list them.</summary>
+	public enum AxisNumber
+	{
+		X_Axis, Y_Axis, [Infragistics.UltraChart.Resources.Editor.CompositeChartBrowsable(false)] Z_Axis, X2_Axis, Y2_Axis,
+		[Infragistics.UltraChart.Resources.Editor.CompositeChartBrowsable(false)] Z2_Axis,
+	}
 	public enum AxisRangeType { Automatic, Custom }
 	public enum NumericAxisType { Linear, Logarithmic }
 	public enum AxisTickStyle { Percentage, DataInterval, Smart }

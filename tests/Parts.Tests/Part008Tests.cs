@@ -46,7 +46,7 @@ namespace Parts.Tests
 			Assert.Equal(LegendLocation.Right, chart.Legend.Location);
 		}
 
-		/// <summary>The composite wizard job: its Add and Remove buttons change the chart's areas, layers and series.</summary>
+		/// <summary>The composite wizard job: its Add and Remove buttons change the chart's areas, layers and series; a layer keeps its area and axes, the legend and area their bounds.</summary>
 		[Fact]
 		public void Part008_CompositeWizard_AddAndRemoveChangeTheChart()
 		{
@@ -67,6 +67,34 @@ namespace Parts.Tests
 				click("removeButtons_Click", "removeChartLayerButton");
 				click("removeButtons_Click", "removeSeriesButton");
 				Assert.Equal(new[] { 1, 0, 0 }, new[] { composite.ChartAreas.Count, composite.ChartLayers.Count, composite.Series.Count });
+
+				// a layer on the area's X and Y axes: after its chart type changes the pickers still show its own area and axes
+				Call(pane, "CompositeChartWizardPane_Load", pane, EventArgs.Empty);
+				Field<RoundBorderListBox>(pane, "chartAreasListBox").L.SelectedIndex = 0;
+				foreach (string axis in new[] { "addXAxisButtonTool", "addYAxisButtonTool" })
+					Call(pane, "ultraToolbarsManager1_ToolClick", manager, new Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(manager.Tools[axis], null));
+				click("addButtons_Click", "addChartLayerButton");
+				Func<string, Infragistics.Win.UltraWinEditors.UltraComboEditor> editor = name => Field<Infragistics.Win.UltraWinEditors.UltraComboEditor>(pane, name);
+				editor("chartLayerChartAreaEditor").SelectedIndex = 0;
+				editor("chartLayerAxisXEditor").SelectedIndex = 0;
+				editor("chartLayerAxisYEditor").SelectedIndex = 1;
+				editor("chartLayerChartTypeEditor").SelectedIndex = editor("chartLayerChartTypeEditor").FindStringExact("LineChart");
+				ChartArea area = composite.ChartAreas[0];
+				Func<string, object> shown = name => editor(name).SelectedItem == null ? null : editor(name).SelectedItem.DataValue;
+				Assert.Equal(new object[] { area, area.Axes[0], area.Axes[1], null },
+					new[] { shown("chartLayerChartAreaEditor"), shown("chartLayerAxisXEditor"), shown("chartLayerAxisYEditor"), shown("chartLayerAxisY2Editor") });
+
+				// Finish keeps the layer's area and axes, and the legend's and area's bounds
+				click("addButtons_Click", "addLegendButton");
+				composite.Legends[0].Bounds = new Rectangle(75, 2, 22, 10);
+				area.Bounds = new Rectangle(0, 0, 75, 100);
+				ChartWizardPane wizard = new ChartWizardPane();
+				wizard.Component = chart;
+				wizard.ApplySettings();
+				ChartLayerAppearance layer = chart.CompositeChart.ChartLayers[0];
+				area = chart.CompositeChart.ChartAreas[0];
+				Assert.Equal(new object[] { ChartType.LineChart, area, area.Axes[0], area.Axes[1], null }, new object[] { layer.ChartType, layer.ChartArea, layer.AxisX, layer.AxisY, layer.AxisY2 });
+				Assert.Equal(new[] { new Rectangle(75, 2, 22, 10), new Rectangle(0, 0, 75, 100) }, new[] { chart.CompositeChart.Legends[0].Bounds, area.Bounds });
 			}
 		}
 

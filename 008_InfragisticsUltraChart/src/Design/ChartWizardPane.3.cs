@@ -495,6 +495,12 @@ namespace Infragistics.UltraChart.Design
 
 		}
 
+		private void checkBox6_CheckedChanged(object sender, System.EventArgs e)
+		{
+			if ( appearanceUnderobservation is Infragistics.UltraChart.Resources.Appearance.AxisAppearance )
+				((Infragistics.UltraChart.Resources.Appearance.AxisAppearance)appearanceUnderobservation).Labels.SeriesLabels.Format = this.checkBox6.Checked ? Infragistics.UltraChart.Shared.Styles.AxisSeriesLabelFormat.SeriesLabel : Infragistics.UltraChart.Shared.Styles.AxisSeriesLabelFormat.None;
+		}
+
 		private void checkBox7_CheckedChanged(object sender, System.EventArgs e)
 		{
 			if ( appearanceUnderobservation is Infragistics.UltraChart.Resources.Appearance.AxisAppearance )

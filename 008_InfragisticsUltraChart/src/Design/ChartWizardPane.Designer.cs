@@ -283,6 +283,7 @@ namespace Infragistics.UltraChart.Design
 			this.checkBox2.CheckedChanged += new System.EventHandler(this.checkBox2_CheckedChanged);
 			this.checkBox4.CheckedChanged += new System.EventHandler(this.checkBox4_CheckedChanged);
 			this.checkBox5.CheckedChanged += new System.EventHandler(this.checkBox5_CheckedChanged);
+			this.checkBox6.CheckedChanged += new System.EventHandler(this.checkBox6_CheckedChanged);
 			this.checkBox7.CheckedChanged += new System.EventHandler(this.checkBox7_CheckedChanged);
 			this.checkBox8.CheckedChanged += new System.EventHandler(this.checkBox8_CheckedChanged);
 			this.checkBox9.CheckedChanged += new System.EventHandler(this.checkBox9_CheckedChanged);

@@ -1,3 +1,4 @@
+using System;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
@@ -7,7 +8,7 @@ namespace Infragistics.UltraChart.Resources.Editor
 {
 	/// <summary>
 	/// A small picture of the chart's axes: a frame with a line for each visible X, Y, X2 and Y2
-	/// axis of the Grid it shows.
+	/// axis of the Grid it shows. A click on an axis's place in the frame shows or hides that axis.
 	/// </summary>
 	[ToolboxItem(false)]
 	public class GridControl : Control
@@ -51,6 +52,25 @@ namespace Infragistics.UltraChart.Resources.Editor
 				if (grid.X2.Visible) e.Graphics.DrawLine(p, r.Left, r.Top, r.Right, r.Top);
 				if (grid.Y2.Visible) e.Graphics.DrawLine(p, r.Right, r.Top, r.Right, r.Bottom);
 			}
+		}
+
+		protected override void OnMouseClick(MouseEventArgs e)
+		{
+			base.OnMouseClick(e);
+			if (grid == null) return;
+			Rectangle r = ClientRectangle;
+			r.Inflate(-10, -10);
+			// the axis whose line (as OnPaint draws it) is within a few pixels of the click
+			const int near = 4;
+			bool acrossX = e.X >= r.Left - near && e.X <= r.Right + near, acrossY = e.Y >= r.Top - near && e.Y <= r.Bottom + near;
+			AxisAppearance axis = acrossX && Math.Abs(e.Y - r.Bottom) <= near ? grid.X
+				: acrossY && Math.Abs(e.X - r.Left) <= near ? grid.Y
+				: acrossX && Math.Abs(e.Y - r.Top) <= near ? grid.X2
+				: acrossY && Math.Abs(e.X - r.Right) <= near ? grid.Y2 : null;
+			if (axis == null) return;
+			// the axis's labels go with it, as the Axes page's Visible box has them
+			axis.Labels.Visible = axis.Visible = !axis.Visible;
+			Invalidate();
 		}
 	}
 }
