@@ -1086,9 +1086,9 @@ namespace Infragistics.Win.UltraWinToolbars
                     foreach (ListToolItem li in list.ListToolItems)
                     {
                         ListToolItem listItem = li;
-                        ToolStripMenuItem item = new ToolStripMenuItem(li.Text) { Name = li.Key, Enabled = li.Enabled && tool.SharedProps.Enabled, Checked = list.SelectedItemIndex == li.Index };
+                        ListToolMenuItem item = new ListToolMenuItem(li.Text) { Name = li.Key, Enabled = li.Enabled && tool.SharedProps.Enabled, Checked = list.SelectedItemIndex == li.Index };
                         // The item's image area is an image element, drawn through the manager's draw filter.
-                        if (m.DrawFilter != null) item.Paint += (sender, pe) => ListToolItemUIElement.DrawImageArea(m.DrawFilter, listItem, (ToolStripItem)sender, pe.Graphics);
+                        if (m.DrawFilter != null) item.PaintImageArea = g => ListToolItemUIElement.DrawImageArea(m.DrawFilter, listItem, item, g);
                         item.Click += delegate
                         {
                             list.SelectedItemIndex = listItem.Index;
@@ -1124,6 +1124,14 @@ namespace Infragistics.Win.UltraWinToolbars
 
 namespace Infragistics.Win.UltraWinToolbars
 {
+    /// <summary>A list tool item's menu item; its image area is drawn after the item's own painting (Mono raises Paint before it paints the highlight).</summary>
+    internal class ListToolMenuItem : ToolStripMenuItem
+    {
+        internal Action<Graphics> PaintImageArea;
+        internal ListToolMenuItem(string text) : base(text) { }
+        protected override void OnPaint(PaintEventArgs e) { base.OnPaint(e); if (PaintImageArea != null) PaintImageArea(e.Graphics); }
+    }
+
     /// <summary>The element of a list tool item in a menu (context: the item); its image area is an image element.</summary>
     internal class ListToolItemUIElement : Infragistics.Win.UIElement
     {
