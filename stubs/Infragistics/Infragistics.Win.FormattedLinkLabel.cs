@@ -342,11 +342,15 @@ namespace Infragistics.Win.FormattedLinkLabel
         private const string DialogAssembly = ", Infragistics.Win.SupportDialogs.v6.3";
         private readonly UltraFormattedTextEditor owner;
         private readonly TextBox textBox;
+        private readonly Stack redo = new Stack();
+        private bool replaying;
 
         internal FormattedTextEditInfo(UltraFormattedTextEditor owner, TextBox textBox)
         {
             this.owner = owner;
             this.textBox = textBox;
+            // What Undo took away can be redone until a new edit.
+            textBox.TextChanged += delegate { if (!replaying) redo.Clear(); };
         }
 
         public int SelectionLength { get { return textBox.SelectionLength; } }
@@ -358,7 +362,7 @@ namespace Infragistics.Win.FormattedLinkLabel
                 case FormattedLinkEditorAction.Cut:
                 case FormattedLinkEditorAction.Copy: return textBox.SelectionLength > 0;
                 case FormattedLinkEditorAction.Undo: return textBox.CanUndo;
-                case FormattedLinkEditorAction.Redo: return false;
+                case FormattedLinkEditorAction.Redo: return redo.Count > 0;
                 default: return true;
             }
         }
@@ -373,7 +377,17 @@ namespace Infragistics.Win.FormattedLinkLabel
                 case FormattedLinkEditorAction.Cut: textBox.Cut(); break;
                 case FormattedLinkEditorAction.Copy: textBox.Copy(); break;
                 case FormattedLinkEditorAction.Paste: textBox.Paste(); break;
-                case FormattedLinkEditorAction.Undo: textBox.Undo(); break;
+                case FormattedLinkEditorAction.Undo:
+                    string undone = textBox.Text;
+                    replaying = true;
+                    try { textBox.Undo(); } finally { replaying = false; }
+                    if (textBox.Text != undone) redo.Push(undone);
+                    break;
+                case FormattedLinkEditorAction.Redo:
+                    if (redo.Count == 0) return false;
+                    replaying = true;
+                    try { textBox.SelectAll(); textBox.SelectedText = (string)redo.Pop(); } finally { replaying = false; }
+                    break;
                 default: return false;
             }
             return true;
