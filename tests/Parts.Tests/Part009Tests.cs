@@ -22,11 +22,12 @@ namespace Parts.Tests
 			DataTable customers = ds.Tables.Add("Customers");
 			customers.Columns.Add("CustomerID", typeof(int));
 			customers.Columns.Add("Name", typeof(string));
+			customers.Columns.Add("City", typeof(string));
 			DataTable orders = ds.Tables.Add("Orders");
 			orders.Columns.Add("OrderID", typeof(int));
 			orders.Columns.Add("CustomerID", typeof(int));
 			orders.Columns.Add("Product", typeof(string));
-			customers.Rows.Add(1, "Asha");
+			customers.Rows.Add(1, "Asha", "Amritsar");
 			orders.Rows.Add(10, 1, "Tea");
 			ds.Relations.Add("CustomerOrders", customers.Columns["CustomerID"], orders.Columns["CustomerID"]);
 			return ds;
@@ -64,6 +65,7 @@ namespace Parts.Tests
 				Assert.Equal(CheckState.Checked, State(page, "E1_1"));          // the grid's ScrollBounds (last row) as found
 				foreach (string key in new[] { "C1", "C2_0_1", "G4_2", "E1_2" }) // fixed headers, Name's fixed header, filter row, fill window
 					Tick(page, key);
+				Tick(page, "C2_0_2");                                            // City's fixed header too
 				Assert.True(dialog.IsDirty);
 
 				foreach (UltraGridBase g in new UltraGridBase[] { grid, page.PreviewGrid })
@@ -72,6 +74,8 @@ namespace Parts.Tests
 					Assert.True(g.DisplayLayout.Bands[0].Columns["Name"].Header.Fixed);
 					Assert.Equal(FilterUIType.FilterRow, g.DisplayLayout.Override.FilterUIType);
 					Assert.Equal(ScrollBounds.ScrollToFill, g.DisplayLayout.ScrollBounds);
+					DataGridViewColumnCollection columns = ((DataGridView)g).Columns;  // fixed columns first, in their order
+					Assert.Equal(new[] { 0, 1, 2 }, new[] { columns["Name"].DisplayIndex, columns["City"].DisplayIndex, columns["CustomerID"].DisplayIndex });
 				}
 				Assert.True(((DataGridView)page.PreviewGrid).Columns["Name"].Frozen);
 
