@@ -1165,12 +1165,14 @@ namespace Infragistics.Win.UltraWinTree
             lastPressPoint = e.Location;
         }
 
-        /// <summary>DoubleClick comes for a real double-click only and, in the tree view, on a node, which it selects first.</summary>
+        /// <summary>DoubleClick comes for a real double-click only and, in the tree view, on a node, which it selects first;
+        /// the tree lets the mouse go first, so the clicks in a window that DoubleClick opens reach that window.</summary>
         protected override void OnDoubleClick(EventArgs e)
         {
             UltraTreeNode node = IsColumnView ? null : HitTest(lastPressPoint).Node as UltraTreeNode;
             if (!doubleClickPress || (node == null && !IsColumnView)) return;
             doubleClickPress = false;
+            Capture = false;
             if (node != null) SelectedNode = node;
             base.OnDoubleClick(e);
         }
