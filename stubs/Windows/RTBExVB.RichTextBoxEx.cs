@@ -21,6 +21,7 @@ namespace RTBExVB
         }
 
         private List<Run> runs;
+        private float drawScale;
 
         /// <summary>Prints (or, when measureOnly, only measures) the characters from charFrom to charTo on the page
         /// inside its margins and returns the index of the first character that did not fit.</summary>
@@ -31,9 +32,12 @@ namespace RTBExVB
             if (charFrom >= charTo) return charTo;
             if (runs == null) runs = ReadRuns(text);
             Graphics g = e.Graphics;
-            // laid out in points, as Mono's printer page places and measures text in points whatever its page unit; the margins are in hundredths of an inch
+            // laid out in points, as Mono's printer page places and measures text in points whatever its page unit; the margins are in hundredths of an inch.
+            // The printer's page (it has the printer's resolution) takes points as its page unit; Print Preview's page, an image in hundredths of an
+            // inch, measures the text as the printer's does and draws it scaled from points, so it shows the printed page
             GraphicsUnit unit = g.PageUnit;
-            g.PageUnit = GraphicsUnit.Point;
+            drawScale = 1;
+            if (e.PageSettings.PrinterSettings.IsValid && g.DpiX == e.PageSettings.PrinterResolution.X) g.PageUnit = GraphicsUnit.Point; else drawScale = 100f / 72;
             RectangleF area = new RectangleF(e.MarginBounds.X * 0.72f, e.MarginBounds.Y * 0.72f, e.MarginBounds.Width * 0.72f, e.MarginBounds.Height * 0.72f);
             StringFormat format = new StringFormat(StringFormat.GenericTypographic);
             format.FormatFlags |= StringFormatFlags.MeasureTrailingSpaces;
@@ -145,7 +149,10 @@ namespace RTBExVB
                 Run r = RunAt(i);
                 int end = Math.Min(to, r.Start + r.Text.Length);
                 string part = text.Substring(i, end - i);
+                System.Drawing.Drawing2D.Matrix transform = g.Transform;
+                g.ScaleTransform(drawScale, drawScale);
                 using (Brush b = new SolidBrush(r.Color)) g.DrawString(part, r.Font, b, x, y, format);
+                g.Transform = transform;
                 x += g.MeasureString(part, r.Font, PointF.Empty, format).Width;
                 i = end;
             }
