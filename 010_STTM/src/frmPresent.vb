@@ -38,7 +38,11 @@ Public Class frmPresent
 
 #End Region
 
+    ''' <summary>The line on screen (Gurmukhi, English), shown again in a new font size.</summary>
+    Dim _shownLine As String()
+
     Private Sub DisplayHTML(ByVal Gurmukhi As String, ByVal English As String)
+        _shownLine = New String() {Gurmukhi, English}
         ' The browser Document cannot be written while it is still loading; DoEvents lets the load
         ' finish, but other handlers may run meanwhile.
         While Browser.Busy
@@ -137,6 +141,6 @@ Public Class frmPresent
     ''' A new font size shows the current line again in it.
     ''' </summary>
     Private Sub OnFontSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GurmukhiFontCombo.ValueChanged, EnglishFontCombo.ValueChanged
-        DisplayAnItem(sender, e)
+        If Not _shownLine Is Nothing Then DisplayHTML(_shownLine(0), _shownLine(1))
     End Sub
 End Class
