@@ -715,10 +715,16 @@ Skip:
 
         WireToolClickHandlers()
 
-        'Without GurbaniAkharHeavy the letters fall back to a font as tall as their keys or taller, and Mono's Label draws no text then
+        'Without GurbaniAkharHeavy the letters fall back to a font as tall as their keys or taller, and Mono's Label draws no text then;
+        'the letter is fitted to its key's width too (W), and to the height the key shows above a key in front of it (the o key covers the y key's bottom)
         For Each Letters As Control In Me.GurmukhiLettersPanel.Controls
             For Each Letter As Control In Letters.Controls
-                If Letter.Font.Name <> Letter.Font.OriginalFontName AndAlso Letter.Font.Height >= Letter.Height Then Letter.Font = New Font(Letter.Font.FontFamily, Letter.Font.Size * (Letter.Height - 1) / Letter.Font.Height, Letter.Font.Style)
+                Dim Shown As Integer = Letter.Height
+                For Each Other As Control In Letters.Controls
+                    If Letters.Controls.GetChildIndex(Other) < Letters.Controls.GetChildIndex(Letter) AndAlso Other.Top > Letter.Top AndAlso Other.Bounds.IntersectsWith(Letter.Bounds) Then Shown = Math.Min(Shown, Other.Top - Letter.Top)
+                Next
+                Dim Fit As Double = Math.Min((Shown - 1) / Letter.Font.Height, Letter.Width / TextRenderer.MeasureText(Letter.Text, Letter.Font, System.Drawing.Size.Empty, TextFormatFlags.NoPadding).Width)
+                If Letter.Font.Name <> Letter.Font.OriginalFontName AndAlso Fit < 1 Then Letter.Font = New Font(Letter.Font.FontFamily, CSng(Letter.Font.Size * Fit), Letter.Font.Style)
             Next
         Next
 
@@ -968,6 +974,8 @@ Skip:
         Dim Row As DataRow
         Dim Transliteration As String
         Dim FileName As String = Path.Combine(Path.GetTempPath(), "STTM Shabad.pdf")
+        'No lines (Quick Present with no tags): a PDF without pages cannot be closed
+        If ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim Pdf As New PDFHelper(FileName, My.Application.Info.Title, True)
 
         For Each Row In ds.Tables(0).Rows
@@ -1039,6 +1047,7 @@ Skip:
                 SearchEngine.ClearTags()
                 SearchEngine.TagFileName = ""
                 ShowTags()
+                TickTaggedResults()
 
             Case "QuickPresent"
                 ViewShabad(CType(SearchEngine.GetDataSet(Split(SearchEngine.GetTags, ",")), DataSet))
@@ -1083,6 +1092,18 @@ Skip:
             If ID <> "" Then SearchEngine.AddTag(ID)
         Next
         SearchEngine.TagFileName = FileName
+        TickTaggedResults()
+
+    End Sub
+
+    ''' <summary>
+    ''' Ticks the Tag boxes of the search results from the current tags, as a search does.
+    ''' </summary>
+    Private Sub TickTaggedResults()
+
+        For Each Row As UltraGridRow In Me.ResultsGrid.Rows
+            Row.Cells("Tag").Value = InStr("," & SearchEngine.GetTags & ",", "," & CStr(Row.Cells("ShabadID").Value) & ",") > 0
+        Next
 
     End Sub
 

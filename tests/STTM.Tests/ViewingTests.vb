@@ -15,7 +15,10 @@ Public Class ViewingTests
         Using f As New frmMain
             CallPrivate(f, "SaveTagFile", FileName)
             Engine.ClearTags()
+            f.Search(CShort(268))
             CallPrivate(f, "OpenTagFile", FileName)
+            ' the results' Tag boxes follow the file (shabad 3)
+            Assert.True(CBool(CType(Field(f, "ResultsGrid"), UltraGrid).Rows(1).Cells("Tag").Value))
         End Using
         Assert.Equal("3,5", Engine.GetTags)
         Assert.Equal(FileName, Engine.TagFileName)
