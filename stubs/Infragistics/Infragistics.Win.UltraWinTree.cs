@@ -1138,7 +1138,7 @@ namespace Infragistics.Win.UltraWinTree
 
         protected override void OnMouseDown(MouseEventArgs e)
         {
-            CountPress(e);
+            doubleClickPress = presses.Press(e, true);
             base.OnMouseDown(e);
             // A press takes the focus (Mono's grid loses it as its cell editor closes).
             if (!Focused) Focus();
@@ -1151,25 +1151,14 @@ namespace Infragistics.Win.UltraWinTree
             if (adjusting != null) { Capture = true; UIElement.SetMouseCapture(true); }
         }
 
-        private DateTime lastPress;
-        private Point lastPressPoint;
+        private readonly Infragistics.Win.DoubleClickPresses presses = new Infragistics.Win.DoubleClickPresses();
         private bool doubleClickPress;
-
-        /// <summary>A left press is the second of a double-click when it comes within the double-click time and size of the
-        /// first (Mono's TreeView keeps counting two presses while the DoubleClick handler of an earlier pair still runs).</summary>
-        private void CountPress(MouseEventArgs e)
-        {
-            doubleClickPress = e.Button == MouseButtons.Left && (DateTime.Now - lastPress).TotalMilliseconds <= SystemInformation.DoubleClickTime
-                && Math.Abs(e.X - lastPressPoint.X) <= SystemInformation.DoubleClickSize.Width && Math.Abs(e.Y - lastPressPoint.Y) <= SystemInformation.DoubleClickSize.Height;
-            lastPress = doubleClickPress ? DateTime.MinValue : DateTime.Now;
-            lastPressPoint = e.Location;
-        }
 
         /// <summary>DoubleClick comes for a real double-click only and, in the tree view, on a node, which it selects first;
         /// the tree lets the mouse go first, so the clicks in a window that DoubleClick opens reach that window.</summary>
         protected override void OnDoubleClick(EventArgs e)
         {
-            UltraTreeNode node = IsColumnView ? null : HitTest(lastPressPoint).Node as UltraTreeNode;
+            UltraTreeNode node = IsColumnView ? null : HitTest(presses.LastPoint).Node as UltraTreeNode;
             if (!doubleClickPress || (node == null && !IsColumnView)) return;
             doubleClickPress = false;
             Capture = false;

@@ -9,6 +9,27 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win
 {
+    /// <summary>Tells the second press of a double-click: a left press on the same target within the double-click time and size
+    /// of the press before (Mono's grid and tree count two presses while the double-click handler of an earlier pair still runs).</summary>
+    internal class DoubleClickPresses
+    {
+        private DateTime last;
+        private Point lastPoint;
+
+        /// <summary>Where the last press was.</summary>
+        public Point LastPoint { get { return lastPoint; } }
+
+        /// <summary>Counts a press; true when it is the second of a double-click, which ends the pair.</summary>
+        public bool Press(MouseEventArgs e, bool sameTarget)
+        {
+            bool second = sameTarget && e.Button == MouseButtons.Left && (DateTime.Now - last).TotalMilliseconds <= SystemInformation.DoubleClickTime
+                && Math.Abs(e.X - lastPoint.X) <= SystemInformation.DoubleClickSize.Width && Math.Abs(e.Y - lastPoint.Y) <= SystemInformation.DoubleClickSize.Height;
+            last = second ? DateTime.MinValue : DateTime.Now;
+            lastPoint = e.Location;
+            return second;
+        }
+    }
+
     /// <summary>The shape of the suite's keyed collections: items reached by index or by key (keys ignore case).</summary>
     public abstract class KeyedList<T> : IEnumerable
     {
