@@ -21,7 +21,6 @@ namespace RTBExVB
         }
 
         private List<Run> runs;
-        private float drawScale;
 
         /// <summary>Prints (or, when measureOnly, only measures) the characters from charFrom to charTo on the page
         /// inside its margins and returns the index of the first character that did not fit.</summary>
@@ -36,7 +35,7 @@ namespace RTBExVB
             // The printer's page (it has the printer's resolution) takes points as its page unit; Print Preview's page, an image in hundredths of an
             // inch, measures the text as the printer's does and draws it scaled from points, so it shows the printed page
             GraphicsUnit unit = g.PageUnit;
-            drawScale = 1;
+            float drawScale = 1;
             if (e.PageSettings.PrinterSettings.IsValid && g.DpiX == e.PageSettings.PrinterResolution.X) g.PageUnit = GraphicsUnit.Point; else drawScale = 100f / 72;
             RectangleF area = new RectangleF(e.MarginBounds.X * 0.72f, e.MarginBounds.Y * 0.72f, e.MarginBounds.Width * 0.72f, e.MarginBounds.Height * 0.72f);
             StringFormat format = new StringFormat(StringFormat.GenericTypographic);
@@ -67,7 +66,7 @@ namespace RTBExVB
                 if (!measureOnly)
                 {
                     float x = align == HorizontalAlignment.Center ? area.Left + (area.Width - width) / 2 : align == HorizontalAlignment.Right ? area.Right - width : area.Left;
-                    foreach (KeyValuePair<int, int> p in pieces) x = Draw(g, text, p.Key, p.Value, x, y, format);
+                    foreach (KeyValuePair<int, int> p in pieces) x = Draw(g, text, p.Key, p.Value, x, y, format, drawScale);
                 }
                 y += height;
                 index = pos < charTo && text[pos] == '\n' ? pos + 1 : pos;
@@ -142,7 +141,7 @@ namespace RTBExVB
             return end;
         }
 
-        private float Draw(Graphics g, string text, int from, int to, float x, float y, StringFormat format)
+        private float Draw(Graphics g, string text, int from, int to, float x, float y, StringFormat format, float drawScale)
         {
             for (int i = from; i < to;)
             {
