@@ -826,7 +826,6 @@ Skip:
     Private Sub SearchBani(ByVal Tags As Boolean, ByVal History As Boolean, ByVal Grid As UltraGrid, ByVal Pannaa As Short)
 
         Dim ds As DataSet
-        Dim Row As DataRow
         Dim Column As UltraGridColumn
 
         Me.SearchingPanel.Visible = True
@@ -848,12 +847,10 @@ Skip:
                 'Ctrl+C copies every String column of the results: the Bisram positions are not for the clipboard
                 ds.Tables(0).Columns.Remove("Bisram")
                 ds.Tables(0).Columns.Add("Tag", GetType(Boolean))
-                For Each Row In ds.Tables(0).Rows
-                    Row("Tag") = InStr("," & SearchEngine.GetTags & ",", "," & CStr(Row("ShabadID")) & ",") > 0
-                Next
             End If
 
             Grid.DataSource = ds
+            If Not Tags And Not History Then TickTaggedResults()
 
             'The captions are the names CopyToClipBoard looks for
             For Each Column In Grid.DisplayLayout.Bands(0).Columns
@@ -1128,6 +1125,7 @@ Skip:
         Else
             SearchEngine.RemoveTag(CStr(e.Cell.Row.Cells("ShabadID").Value))
         End If
+        TickTaggedResults()
 
     End Sub
 

@@ -210,7 +210,7 @@ Partial Public Class frmNavigator
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.SystemColors.InactiveCaptionText
-        ' Text is set before ClientSize: under Mono, setting it after shrinks the client area and cuts off Back To Search Screen
+        'Text is set before ClientSize: under Mono, setting it after shrinks the client area and cuts off Back To Search Screen
         Me.Text = "SikhiToTheMAX - Slide Navigator"
         Me.ClientSize = New System.Drawing.Size(350, 200)
         Me.ControlBox = False

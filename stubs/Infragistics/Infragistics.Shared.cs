@@ -5,19 +5,17 @@ using System.Collections;
 
 namespace Infragistics.Shared
 {
-	/// <summary>Holds run-time overrides of an assembly's resource strings (key → text).</summary>
+	/// <summary>Asked for run-time overrides of an assembly's resource strings; nothing sets any, so it has none.</summary>
 	public class ResourceCustomizer
 	{
-		private readonly Hashtable customizedStrings = new Hashtable();
-
 		public ResourceCustomizer()
 		{
 		}
 
-		/// <summary>The override of the given key, or null when it has none.</summary>
+		/// <summary>The override of the given key: always null, as no override is set.</summary>
 		public string GetCustomizedString(string name)
 		{
-			return name == null ? null : customizedStrings[name] as string;
+			return null;
 		}
 	}
 

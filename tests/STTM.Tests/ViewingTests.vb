@@ -35,9 +35,11 @@ Public Class ViewingTests
             Cell.Value = True
             CallPrivate(f, "OnResultTagChanged", Grid, New CellEventArgs(Cell))
             Assert.Equal("3", Engine.GetTags)
+            Assert.True(CBool(Grid.Rows(2).Cells("Tag").Value))
             Cell.Value = False
             CallPrivate(f, "OnResultTagChanged", Grid, New CellEventArgs(Cell))
             Assert.Equal(0, Engine.TagCount)
+            Assert.False(CBool(Grid.Rows(2).Cells("Tag").Value))
         End Using
     End Sub
 

@@ -497,7 +497,9 @@ namespace Infragistics.UltraChart.Design
 
 		private void checkBox6_CheckedChanged(object sender, System.EventArgs e)
 		{
-			if ( appearanceUnderobservation is Infragistics.UltraChart.Resources.Appearance.AxisAppearance )
+			// LoadAxesSettings sets the box from the axis: a format the box already shows (Custom too) stays
+			if ( appearanceUnderobservation is Infragistics.UltraChart.Resources.Appearance.AxisAppearance
+				&& this.checkBox6.Checked != (((Infragistics.UltraChart.Resources.Appearance.AxisAppearance)appearanceUnderobservation).Labels.SeriesLabels.Format != Infragistics.UltraChart.Shared.Styles.AxisSeriesLabelFormat.None) )
 				((Infragistics.UltraChart.Resources.Appearance.AxisAppearance)appearanceUnderobservation).Labels.SeriesLabels.Format = this.checkBox6.Checked ? Infragistics.UltraChart.Shared.Styles.AxisSeriesLabelFormat.SeriesLabel : Infragistics.UltraChart.Shared.Styles.AxisSeriesLabelFormat.None;
 		}
 
@@ -511,6 +513,12 @@ namespace Infragistics.UltraChart.Design
 		{
 			if ( appearanceUnderobservation is Infragistics.UltraChart.Resources.Appearance.AxisAppearance )
 				((Infragistics.UltraChart.Resources.Appearance.AxisAppearance)appearanceUnderobservation).MajorGridLines.Visible = this.checkBox8.Checked;
+		}
+
+		private void gridControl1_MouseClick(object sender, System.Windows.Forms.MouseEventArgs e)
+		{
+			// a click on an axis line may have shown or hidden the axis the boxes show
+			LoadAxesSettings ();
 		}
 
 		private void checkBox5_CheckedChanged(object sender, System.EventArgs e)

@@ -236,6 +236,7 @@ namespace Infragistics.UltraChart.Design
 			this.newLabelControl13.Height = 22;
 			this.Stack(this.ultraTabPageControl1, this.roundRectGroupBox2, this.roundRectGroupBox3);
 			this.gridControl1.Dock = DockStyle.Fill;
+			this.gridControl1.MouseClick += new MouseEventHandler(this.gridControl1_MouseClick);
 			this.ultraTabPageControl2.Controls.Add(this.gridControl1);
 			ultraTab1.TabPage = this.ultraTabPageControl1;
 			ultraTab2.TabPage = this.ultraTabPageControl2;

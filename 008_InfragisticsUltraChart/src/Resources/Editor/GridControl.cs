@@ -56,21 +56,26 @@ namespace Infragistics.UltraChart.Resources.Editor
 
 		protected override void OnMouseClick(MouseEventArgs e)
 		{
+			if (grid != null)
+			{
+				Rectangle r = ClientRectangle;
+				r.Inflate(-10, -10);
+				// the axis whose place (where OnPaint draws its line) is within a few pixels of the click
+				const int near = 4;
+				bool acrossX = e.X >= r.Left - near && e.X <= r.Right + near, acrossY = e.Y >= r.Top - near && e.Y <= r.Bottom + near;
+				AxisAppearance axis = acrossX && Math.Abs(e.Y - r.Bottom) <= near ? grid.X
+					: acrossY && Math.Abs(e.X - r.Left) <= near ? grid.Y
+					: acrossX && Math.Abs(e.Y - r.Top) <= near ? grid.X2
+					: acrossY && Math.Abs(e.X - r.Right) <= near ? grid.Y2 : null;
+				if (axis != null)
+				{
+					// the axis's labels go with it, as the Axes page's Visible box has them
+					axis.Labels.Visible = axis.Visible = !axis.Visible;
+					Invalidate();
+				}
+			}
+			// raised after the toggle, so MouseClick's handlers see the axis as it now is
 			base.OnMouseClick(e);
-			if (grid == null) return;
-			Rectangle r = ClientRectangle;
-			r.Inflate(-10, -10);
-			// the axis whose line (as OnPaint draws it) is within a few pixels of the click
-			const int near = 4;
-			bool acrossX = e.X >= r.Left - near && e.X <= r.Right + near, acrossY = e.Y >= r.Top - near && e.Y <= r.Bottom + near;
-			AxisAppearance axis = acrossX && Math.Abs(e.Y - r.Bottom) <= near ? grid.X
-				: acrossY && Math.Abs(e.X - r.Left) <= near ? grid.Y
-				: acrossX && Math.Abs(e.Y - r.Top) <= near ? grid.X2
-				: acrossY && Math.Abs(e.X - r.Right) <= near ? grid.Y2 : null;
-			if (axis == null) return;
-			// the axis's labels go with it, as the Axes page's Visible box has them
-			axis.Labels.Visible = axis.Visible = !axis.Visible;
-			Invalidate();
 		}
 	}
 }
