@@ -1094,7 +1094,7 @@ Skip:
     End Sub
 
     ''' <summary>
-    ''' Ticks the Tag boxes of the search results from the current tags, as a search does.
+    ''' Ticks the Tag boxes of the search results from the current tags: after a search and whenever the tags change.
     ''' </summary>
     Private Sub TickTaggedResults()
 
