@@ -1098,8 +1098,9 @@ Skip:
     ''' </summary>
     Private Sub TickTaggedResults()
 
+        Dim Tagged As String = "," & SearchEngine.GetTags & ","
         For Each Row As UltraGridRow In Me.ResultsGrid.Rows
-            Row.Cells("Tag").Value = InStr("," & SearchEngine.GetTags & ",", "," & CStr(Row.Cells("ShabadID").Value) & ",") > 0
+            Row.Cells("Tag").Value = InStr(Tagged, "," & CStr(Row.Cells("ShabadID").Value) & ",") > 0
         Next
 
     End Sub
