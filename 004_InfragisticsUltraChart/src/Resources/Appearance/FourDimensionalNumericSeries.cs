@@ -108,12 +108,17 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		/// <returns></returns>
 		public FourDimensionalNumericSeries Clone()
 		{
-			// The copy shares the same Data object with the source, so changing column names on
-			// one changes both. Points and PEs are copied one by one.
+			// The copy keeps its own Data object with the source's data settings copied in, so
+			// changing column names on one leaves the other alone. Points and PEs are copied one by one.
 			FourDimensionalNumericSeries series = 
 				new FourDimensionalNumericSeries( this.ChartComponent );
-			// This replaces the Data object the constructor just built for the copy.
-			series.Data = this.Data;
+			// This fills the Data object the constructor just built for the copy.
+			series.Data.DataSource = this.Data.DataSource;
+			series.Data.ValueWColumn = this.Data.ValueWColumn;
+			series.Data.ValueXColumn = this.Data.ValueXColumn;
+			series.Data.ValueYColumn = this.Data.ValueYColumn;
+			series.Data.ValueZColumn = this.Data.ValueZColumn;
+			series.Data.LabelColumn = this.Data.LabelColumn;
 			series.Key = this.Key;
 			series.Visible = this.Visible;
 			series.SetPEs( this.PEs.Clone() );
