@@ -223,7 +223,6 @@ namespace Infragistics.UltraChart.Resources.Appearance
 	{
 		public ChartTextCollection() { }
 		public ChartTextCollection(IChartComponent component) : base(component) { }
-		public ChartTextCollection(ChartAppearance owner) : base(owner == null ? null : owner.ChartComponent) { }
 		public ChartTextAppearance this[int index] { get { return (ChartTextAppearance)GetItem(index); } set { SetItem(index, value); } }
 		public int Add(ChartTextAppearance item) { return AddItem(item); }
 	}

@@ -64,7 +64,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			this._Labels = new HierarchicalChartLabelsAppearance( chartComponent );
 			// Labels and ChartText are created here, so their read-only getters never return null.
 			// ShouldSerializeLabels and SetComponent depend on this.
-			this._ChartText = new ChartTextCollection(this);
+			this._ChartText = new ChartTextCollection(chartComponent);
 		}
 
 		#endregion Constructor
