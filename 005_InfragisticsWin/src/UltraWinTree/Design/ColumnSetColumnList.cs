@@ -107,6 +107,11 @@ namespace Infragistics.Win.UltraWinTree.Design
 		{
 			if( disposing )
 			{
+				if (this.columnSet != null)
+					this.columnSet.SubObjectPropChanged -= this.OnSubObjectPropChanged;
+
+				this.DisposeDragTimers();
+
 				if(components != null)
 				{
 					components.Dispose();
