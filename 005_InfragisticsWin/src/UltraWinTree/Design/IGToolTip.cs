@@ -168,9 +168,10 @@ namespace Infragistics.Win.UltraWinTree.Design
 			if ( control == null )
 				return;
 			
-			// A single tooltip serves all controls. If it was last created for this control it is
+			// A single tooltip serves all controls. If it was last created for another control it is
 			// rebuilt, otherwise only its owner and text change.
-			this.DisposeToolTipIfOwned( control );
+			if ( this.tooltip != null && this.tooltip.OwningControl != control )
+				this.DisposeToolTip();
 
 			if ( this.tooltip == null )
 				this.tooltip = new Infragistics.Win.ToolTip( control );
