@@ -1,4 +1,5 @@
 using System;
+using System.Data;
 using System.Drawing;
 using System.IO;
 using System.Linq;
@@ -118,6 +119,25 @@ namespace Parts.Tests
 			NumericSeries kept = (NumericSeries)chart.Series.FromKey("sales");
 			Assert.Equal(12, kept.Points[0].Value);
 			Assert.Contains(chart.ColumnChart.ChartText.Cast<ChartTextAppearance>(), t => t.Row == -2 && t.Column == -2 && t.Visible);
+		}
+
+		/// <summary>Bind previews the table that the chart's DataMember names, not the DataSet's first table.</summary>
+		[Fact]
+		public void Part008_Wizard_Bind_PreviewsTheDataMembersTable()
+		{
+			DataSet data = new DataSet();
+			data.Tables.Add("first").Columns.Add("Other", typeof(string));
+			DataTable sales = data.Tables.Add("sales");
+			sales.Columns.Add("Region", typeof(string));
+			sales.Columns.Add("Amount", typeof(int));
+			UltraChart chart = new UltraChart { DataSource = data, DataMember = "sales" };
+			ChartWizardPane pane = new ChartWizardPane();
+			pane.Component = chart;
+
+			Call(pane, "cmdUnbindFromDataSource2_Click", null, EventArgs.Empty);
+
+			DataTable preview = (DataTable)Field<UltraChart>(pane, "ultraChart1").DataSource;
+			Assert.Equal(new[] { "Region", "Amount" }, preview.Columns.Cast<DataColumn>().Select(c => c.ColumnName));
 		}
 
 		[Fact]

@@ -339,7 +339,7 @@ namespace Infragistics.UltraChart.Design {
 		/// Builds a small DataTable with the same column names and types as the bound table, filled
 		/// with sample values so the designer can preview without live data. Returns null when the
 		/// source is neither a DataTable nor a DataSet, or when it has no columns. dataMember names
-		/// the new table; columns always come from the first table of a DataSet. cm and
+		/// the new table; columns come from the DataSet table it names, else from the first table. cm and
 		/// relationName are not read here.
 		/// </summary>
 		private object CreateSurrogateDataSource( object datasource, string dataMember, 
@@ -356,7 +356,10 @@ namespace Infragistics.UltraChart.Design {
 					dtSurrogate = new DataTable( dataMember );
 				else
 					dtSurrogate = new DataTable( ((DataSet)datasource).Tables[ 0 ].TableName );
-				dtPropertyDescriptor = ((DataSet)datasource).Tables[ 0 ];
+				if ( null != dataMember && ((DataSet)datasource).Tables.Contains( dataMember ) )
+					dtPropertyDescriptor = ((DataSet)datasource).Tables[ dataMember ];
+				else
+					dtPropertyDescriptor = ((DataSet)datasource).Tables[ 0 ];
 			}
 
 			if ( null != dtSurrogate && null != dtPropertyDescriptor ) {
