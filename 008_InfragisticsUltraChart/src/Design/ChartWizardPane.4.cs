@@ -128,8 +128,9 @@ namespace Infragistics.UltraChart.Design
             }
             else
             {
-                // Unchecking removes the label and skips the chart redraw below.
+                // Unchecking removes the label and redraws the chart.
                 if (dataLabel != null) chartTextCol.Remove(dataLabel);
+                ((IChartComponent)this.ultraChart1).Invalidate(Infragistics.UltraChart.Shared.Styles.CacheLevel.Data);
                 return;
             }
 
