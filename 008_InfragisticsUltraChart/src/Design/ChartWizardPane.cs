@@ -410,7 +410,7 @@ namespace Infragistics.UltraChart.Design
 		{
 			if (_Component == null) return;
 
-			ChartTextCollection[] charttext = new ChartTextCollection[9];
+			ChartTextCollection[] charttext = new ChartTextCollection[11];
 
 			charttext[0] = (ChartTextCollection)((IChartComponent)_Component).GetProperty("ColumnChart.ChartText");
 			charttext[1] = (ChartTextCollection)((IChartComponent)_Component).GetProperty("BarChart.ChartText");
@@ -421,6 +421,8 @@ namespace Infragistics.UltraChart.Design
 			charttext[6] = (ChartTextCollection)((IChartComponent)_Component).GetProperty("ScatterChart.ChartText");
 			charttext[7] = (ChartTextCollection)((IChartComponent)_Component).GetProperty("HeatMapChart.ChartText");
 			charttext[8] = (ChartTextCollection)((IChartComponent)_Component).GetProperty("ProbabilityChart.ChartText");
+			charttext[9] = (ChartTextCollection)((IChartComponent)_Component).GetProperty("FunnelChart.ChartText");
+			charttext[10] = (ChartTextCollection)((IChartComponent)_Component).GetProperty("PyramidChart.ChartText");
 
 			//Clear the textual collections
 			for (int i = 0; i < charttext.Length; ++i)
