@@ -86,7 +86,7 @@ namespace Infragistics.UltraChart.Design
 		/// </summary>
 		public string TitleText
 		{
-			set { this._TitleText = value; Invalidate(); }
+			set { this._TitleText = value; _Text.SetTextString ( value ); Invalidate(); }
 			get { return this._TitleText;}
 		}
 		#endregion 
