@@ -71,7 +71,7 @@ namespace Infragistics.UltraChart.Design
 
 
 		/// <summary>
-		/// Does nothing; nothing here resizes the boxes.
+		/// Does nothing; OnSizeChanged resizes the boxes.
 		/// </summary>
 		public void ResizeAll()
 		{
@@ -194,7 +194,7 @@ namespace Infragistics.UltraChart.Design
 		/// <summary>
 		/// Passes itself to ChartRender, then builds both boxes from Bounds. Here Bounds is the
 		/// size set by InitializeComponent, (0, 0, 120, 24). Rectangle is a struct, so the boxes
-		/// get a copy, and OnSizeChanged below only repaints.
+		/// get a copy, and OnSizeChanged below copies the new client area into them.
 		/// </summary>
 		public SceneGraphControl()
 		{
@@ -278,7 +278,7 @@ namespace Infragistics.UltraChart.Design
 		
 
 		/// <summary>
-		/// OnSizeChanged: Repaints the panel when its size changes.
+		/// OnSizeChanged: Resizes the boxes and repaints the panel when its size changes.
 		/// </summary>
 		/// <param name="e">event arguments</param>
 		protected override void OnSizeChanged(EventArgs e)
@@ -287,6 +287,10 @@ namespace Infragistics.UltraChart.Design
 			// ResizeRedraw is false by default, so a resize would otherwise repaint only the newly
 			// exposed areas.
 			base.OnSizeChanged(e);
+			if( this.M_Box != null )
+				this.M_Box.rect = this.ClientRectangle;
+			if( this.disableBox != null )
+				this.disableBox.rect = this.ClientRectangle;
 			this.Invalidate();
 		}
 
