@@ -280,7 +280,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
 
 			// Notify of this change.
 			FinderControlEventArgs e = new FinderControlEventArgs( control, pt );
-			// The args' DisplayRectangle starts empty. No frame is drawn unless a handler sets it.
+			// The args' DisplayRectangle starts as the control's screen rectangle. A handler may change it.
 			this.OnCapturedControl( e );
             
 			// Repaint if the DisplayRectangle changed.
@@ -466,8 +466,16 @@ namespace Infragistics.Win.UltraWinGrid.Design
 		/// <param name="pt">Point at which the mouse is currently at.</param>
 		public FinderControlEventArgs( Control control, Point pt ) : base( control )
 		{
-			// The display rectangle stays empty until a handler sets it.
+			// The display rectangle starts as the control's screen rectangle, or empty if there is no control.
 			this.pt = pt;
+
+			if ( null != control )
+			{
+				if ( null != control.Parent )
+					this.rect = control.Parent.RectangleToScreen( control.Bounds );
+				else
+					this.rect = control.Bounds;
+			}
 		}
 
 		#endregion // Constructor

@@ -129,8 +129,6 @@ namespace DesignHost
 			finder.CapturedControl += delegate(object sender, FinderControlEventArgs e)
 			{
 				captured = e.Control;
-				if (e.Control != null)
-					e.DisplayRectangle = e.Control.RectangleToScreen(e.Control.ClientRectangle);
 				info.Text = e.Control == null ? "(no control)" : "Control: " + e.Control.Name + " (" + e.Control.GetType().Name + ") at " + e.ScreenLocation;
 			};
 			finder.CaptureEnded += delegate { Console.WriteLine("captured: " + (captured == null ? "(none)" : captured.Name)); };

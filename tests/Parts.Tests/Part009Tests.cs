@@ -205,7 +205,7 @@ namespace Parts.Tests
 				form.Show();
 				Application.DoEvents();
 				FinderControlEventArgs captured = null;
-				finder.CapturedControl += delegate(object sender, FinderControlEventArgs e) { captured = e; e.DisplayRectangle = e.Control.RectangleToScreen(e.Control.ClientRectangle); };
+				finder.CapturedControl += delegate(object sender, FinderControlEventArgs e) { captured = e; };
 
 				Point target = button.PointToScreen(new Point(50, 20));
 				finder.Drag(target);
@@ -213,6 +213,7 @@ namespace Parts.Tests
 				Assert.NotNull(captured);
 				Assert.Same(button, captured.Control);
 				Assert.Equal(target, captured.ScreenLocation);
+				Assert.Equal(button.RectangleToScreen(button.ClientRectangle), captured.DisplayRectangle);
 				Assert.Equal(new Size(32, 32), finder.Size);
 			}
 		}
