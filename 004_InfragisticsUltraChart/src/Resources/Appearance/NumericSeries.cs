@@ -132,10 +132,13 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		/// <returns></returns>
 		public NumericSeries Clone()
 		{
-			// Data is shared by reference with the source, not copied. Points and PEs are copied.
+			// The copy keeps its own Data object with the source's data settings copied in.
+			// Points and PEs are copied.
 			NumericSeries series = 
 				new NumericSeries( this.ChartComponent );
-			series.Data		= this.Data;
+			series.Data.DataSource	= this.Data.DataSource;
+			series.Data.ValueColumn	= this.Data.ValueColumn;
+			series.Data.LabelColumn	= this.Data.LabelColumn;
 			series.Key		= this.Key;
 			series.Label	= this.Label;
 			series.Visible	= this.Visible;

@@ -111,8 +111,12 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		{
 			NumericTimeSeries series = 
 				new NumericTimeSeries( this.ChartComponent );
-			// Data is shared by reference with the source; points and PEs are copied.
-			series.Data		= this.Data;
+			// The copy keeps its own Data object with the source's data settings copied in;
+			// points and PEs are copied.
+			series.Data.DataSource		= this.Data.DataSource;
+			series.Data.ValueColumn		= this.Data.ValueColumn;
+			series.Data.TimeValueColumn	= this.Data.TimeValueColumn;
+			series.Data.LabelColumn		= this.Data.LabelColumn;
 			series.Key		= this.Key;
 			series.Label	= this.Label;
 			series.Visible	= this.Visible;
