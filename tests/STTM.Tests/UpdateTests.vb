@@ -1,4 +1,3 @@
-Imports System.Configuration
 Imports System.IO
 Imports System.Reflection
 
@@ -13,13 +12,28 @@ Public Class UpdateTests
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "newer.dat"), New String("x"c, 50000))
         Using Service As New SmartUpdateStandIn.UpdateService(Folder)
-            Service.Start(New Uri(ConfigurationManager.AppSettings("SmartUpdateServer")).Port)
-            Dim Args As Object() = {0.0R}
-            Dim Files As String = CStr(GetType(SmartUpdate).GetMethod("GetRecentFiles", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(New SmartUpdate, Args))
-            Assert.Equal("newer.dat", Files)
-            Assert.Equal(0.05R, CDbl(Args(0)), 6)
+            'The service takes a free port; SmartUpdate runs where the settings name it
+            Service.Start()
+            Dim ConfigFile As String = Folder & ".config"
+            File.WriteAllText(ConfigFile, "<configuration><appSettings><add key=""SmartUpdateServer"" value=""" & Service.ServerUrl & """ /></appSettings></configuration>")
+            Dim Setup As New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = ConfigFile}
+            Dim Domain As AppDomain = AppDomain.CreateDomain("update", Nothing, Setup)
+            Try
+                Domain.DoCallBack(AddressOf ListRecentFiles)
+                Assert.Equal("newer.dat", Domain.GetData("Files"))
+                Assert.Equal(0.05R, CDbl(Domain.GetData("Size")), 6)
+            Finally
+                AppDomain.Unload(Domain)
+                File.Delete(ConfigFile)
+            End Try
         End Using
         Directory.Delete(Folder, True)
+    End Sub
+
+    Private Shared Sub ListRecentFiles()
+        Dim Args As Object() = {0.0R}
+        AppDomain.CurrentDomain.SetData("Files", GetType(SmartUpdate).GetMethod("GetRecentFiles", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(New SmartUpdate, Args))
+        AppDomain.CurrentDomain.SetData("Size", Args(0))
     End Sub
 
 End Class
