@@ -132,7 +132,7 @@ Partial Public Class frmMain
     Const TextSearch = 1
     Const FullSearch = 3
     ''' <summary>
-    ''' The Gurmukhi text of the last keyword search (the other search fields are in frmMain.3.vb).
+    ''' The Gurmukhi text of the last keyword search (the other search fields are in frmMain.Handlers.vb).
     ''' It holds Nothing until it is first assigned.
     ''' </summary>
     Dim _searchGurmukhi As String
