@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' Printing the Shabad View and the Powerpoint presentation (issue 3).
+''' Printing the Shabad View and the Powerpoint presentation.
 ''' </summary>
 Public Class PresentingTests
 

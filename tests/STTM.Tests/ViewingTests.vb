@@ -2,7 +2,7 @@ Imports System.IO
 Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
-''' Viewing, history and tags as frmMain joins them (issue 3), and the rules they rest on.
+''' Viewing, history and tags as frmMain joins them, and the rules they rest on.
 ''' </summary>
 Public Class ViewingTests
 
