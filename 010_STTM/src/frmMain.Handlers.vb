@@ -30,7 +30,7 @@ Partial Public Class frmMain
     ''' Stores the value of the current search Gurbani search type.
     ''' </summary>
     ''' <remarks></remarks>
-    Private _lastSearchQuery As String
+    Private _searchGurmukhiType As String
     ''' <summary>
     ''' Stores the value of the current search English searchstring.
     ''' </summary>
@@ -74,9 +74,9 @@ Partial Public Class frmMain
     ''' </remarks>
     Public Sub Search(ByVal Gur As String, ByVal GurType As String, ByVal Eng As String, ByVal EngType As String, ByVal Raag As String, ByVal Writer As String, ByVal Source As String)
         ' The fields keep these values after the call, so they always hold the last keyword
-        ' search. Note that _lastSearchQuery receives the Gurmukhi search type.
+        ' search.
         Me._searchGurmukhi = Gur
-        Me._lastSearchQuery = GurType
+        Me._searchGurmukhiType = GurType
         Me._searchEnglish = Eng
         Me._searchEnglishType = EngType
         Me._searchRaag = Raag
@@ -537,15 +537,15 @@ Partial Public Class frmMain
 
     Private Sub StartPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
         ' Each print or preview starts again at the first character.
-        Me._currentPageIndex = 0
+        Me._nextCharToPrint = 0
     End Sub
 
     Private Sub PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
 
         ' Print the content of the RichTextBox. Store the last character printed.
-        Me._currentPageIndex = Me.RichTextBox.FormatRange(False, e, Me._currentPageIndex, Me.RichTextBox.TextLength)
+        Me._nextCharToPrint = Me.RichTextBox.FormatRange(False, e, Me._nextCharToPrint, Me.RichTextBox.TextLength)
         ' Check for more pages
-        If Me._currentPageIndex < Me.RichTextBox.TextLength Then
+        If Me._nextCharToPrint < Me.RichTextBox.TextLength Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False
@@ -840,7 +840,7 @@ Skip:
             ElseIf Pannaa <> 0 Then
                 ds = SearchEngine.Search(Pannaa)
             Else
-                ds = SearchEngine.Search(Me._searchGurmukhi, Me._lastSearchQuery, Me._searchEnglish, Me._searchEnglishType, Me._searchRaag, Me._searchWriter, Me._searchSource)
+                ds = SearchEngine.Search(Me._searchGurmukhi, Me._searchGurmukhiType, Me._searchEnglish, Me._searchEnglishType, Me._searchRaag, Me._searchWriter, Me._searchSource)
             End If
 
             If Not Tags And Not History Then
@@ -917,11 +917,11 @@ Skip:
 
         Dim Row As DataRow
 
-        If Not ds Is Nothing Then Me._resultData = ds
-        If Me._resultData Is Nothing Then Exit Sub
+        If Not ds Is Nothing Then Me._shownShabad = ds
+        If Me._shownShabad Is Nothing Then Exit Sub
 
         Me.RichTextBox.Clear()
-        For Each Row In Me._resultData.Tables(0).Rows
+        For Each Row In Me._shownShabad.Tables(0).Rows
             AppendShabadText(GurmukhiLine(Row), "GurbaniAkharHeavy", 20, Color.Navy)
             If SearchEngine.ShowTransliteration Then AppendShabadText(Transliterator.ShowTransliteration(CStr(Row("Gurmukhi"))), "Arial", 11, Color.DarkGreen)
             If Not Split Then
@@ -930,7 +930,7 @@ Skip:
         Next
         If Split Then
             AppendShabadText("", "Verdana", 11, Color.Black)
-            For Each Row In Me._resultData.Tables(0).Rows
+            For Each Row In Me._shownShabad.Tables(0).Rows
                 AppendShabadText(Row("English").ToString, "Verdana", 11, Color.Black)
             Next
         End If

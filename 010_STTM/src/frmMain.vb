@@ -137,13 +137,13 @@ Partial Public Class frmMain
     ''' </summary>
     Dim _searchGurmukhi As String
     ''' <summary>
-    ''' _currentPageIndex starts at 0 when each form instance is created.
+    ''' _nextCharToPrint starts at 0 when each form instance is created.
     ''' </summary>
-    Dim _currentPageIndex As Integer
+    Dim _nextCharToPrint As Integer
     ''' <summary>
-    ''' _resultData holds Nothing until a result set is assigned, so any code that reads it before
+    ''' _shownShabad holds Nothing until a shabad is shown, so any code that reads it before
     ''' then must check for Nothing first.
     ''' </summary>
-    Dim _resultData As DataSet
+    Dim _shownShabad As DataSet
 
 End Class
