@@ -267,7 +267,7 @@ Partial Public Class frmMain
     ''' <remarks>
     ''' When the history tab or tags tab is chosen, its list is filled.
     ''' </remarks>
-    Private Sub OnShabadTabChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles TabControl.SelectedTabChanged
+    Private Sub OnTabChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles TabControl.SelectedTabChanged
         ' Index 1 is history and index 2 is tags, so reordering the tabs changes which list loads.
         ' The list is refilled each time its tab is selected.
         Select Case Me.TabControl.SelectedTab.Index
@@ -367,7 +367,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks>The value stored in the item is used as the start of the shabad view.</remarks>
-    Private Sub OnIndexSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AmritKeertanTree.DoubleClick
+    Private Sub OnAmritKeertanNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles AmritKeertanTree.DoubleClick
 
         'Check to see if there is really a row selected (It is possible to double click a place where a row is not selected.)
         If Not Me.AmritKeertanTree.SelectedNodes Is Nothing Then
@@ -405,7 +405,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks>The value stored in the item is either a single value or something like 1234,2345 where both values are to be included in the Shabad view search.</remarks>
-    Private Sub OnSearchResultSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles HukamnamasTree.DoubleClick
+    Private Sub OnHukamnamaNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles HukamnamasTree.DoubleClick
 
         'Check to see if there is really a row selected (It is possible to double click a place where a row is not selected.)
         If Not Me.HukamnamasTree.SelectedNodes Is Nothing Then
@@ -451,7 +451,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks>The value stored in the item is used as the start of the shabad view.</remarks>
-    Private Sub OnShabadNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles DasamGranthTree.DoubleClick
+    Private Sub OnDasamGranthNodeSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles DasamGranthTree.DoubleClick
 
         'Check to see if there is really a row selected (It is possible to double click a place where a row is not selected.)
         If Not Me.DasamGranthTree.SelectedNodes Is Nothing Then
@@ -664,8 +664,8 @@ Skip:
 
     End Sub
 
-    Private Sub OnRibbonActionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpandRibbonButton.Click
-        CollapseRibbon()
+    Private Sub OnExpandRibbonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpandRibbonButton.Click
+        ToggleRibbon()
 
     End Sub
 
@@ -772,7 +772,7 @@ Skip:
     ''' Folds the ribbon away, or brings it back when it is folded.
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub CollapseRibbon()
+    Private Sub ToggleRibbon()
 
         Me.ToolbarsManager.Ribbon.Visible = Not Me.ToolbarsManager.Ribbon.Visible
         If Me.ToolbarsManager.Ribbon.Visible Then
