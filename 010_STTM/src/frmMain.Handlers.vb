@@ -150,9 +150,9 @@ Partial Public Class frmMain
             objNewForm.Show()
             objNewForm.AkhandPaat(ds)
         ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowHukamnama"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
-            Dim i As New frmAkhand
-            i.Show()
-            i.AkhandPaat(ds)
+            Dim objAkhand As New frmAkhand
+            objAkhand.Show()
+            objAkhand.AkhandPaat(ds)
         ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowPDF"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
             DisplayPDF(ds)
         Else
@@ -247,10 +247,10 @@ Partial Public Class frmMain
 
     Private Sub AppendGurmukhiCharacter(ByVal sender As Object, ByVal e As EventArgs)
 
-        Dim btn As Infragistics.Win.UltraWinToolbars.TextBoxTool = CType(Me.ToolbarsManager.Ribbon.Tabs(0).Groups(0).Tools("Gurmukhi"), Infragistics.Win.UltraWinToolbars.TextBoxTool)
+        Dim GurmukhiBox As Infragistics.Win.UltraWinToolbars.TextBoxTool = CType(Me.ToolbarsManager.Ribbon.Tabs(0).Groups(0).Tools("Gurmukhi"), Infragistics.Win.UltraWinToolbars.TextBoxTool)
         ' Every label wired above must be a Label, because sender is cast to one. Its text is
         ' appended to the end of the Gurmukhi box, not at the cursor.
-        btn.Text = btn.Text & CType(sender, Label).Text
+        GurmukhiBox.Text = GurmukhiBox.Text & CType(sender, Label).Text
 
     End Sub
 
@@ -288,50 +288,50 @@ Partial Public Class frmMain
     ''' <remarks></remarks>
     Private Sub LoadTreeFromResource(ByVal XmlFile As String, ByVal tvwControl As Infragistics.Win.UltraWinTree.UltraTree)
 
-        Dim j As Short
+        Dim HeaderCount As Short
         Dim tnMajor As Infragistics.Win.UltraWinTree.UltraTreeNode
         Dim tnMinor As Infragistics.Win.UltraWinTree.UltraTreeNode
 
         Try
 
-            Dim Xmlfilepath As XmlTextReader
+            Dim Reader As XmlTextReader
             'Accessing XmlContents from the embedded Recources
-            Xmlfilepath = New XmlTextReader(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("STTM." & XmlFile))
+            Reader = New XmlTextReader(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("STTM." & XmlFile))
 
-            While Xmlfilepath.Read
+            While Reader.Read
 
-                Select Case Xmlfilepath.NodeType
+                Select Case Reader.NodeType
 
                     Case XmlNodeType.Element
 
-                        Select Case Xmlfilepath.Name.ToLower
+                        Select Case Reader.Name.ToLower
 
                             Case "header"
 
                                 ' The counter gives each header a distinct key: header1, header2
                                 ' and so on. Items are added with an empty key.
-                                j = j + 1
-                                tnMajor = tvwControl.Nodes.Add("header" & j, Xmlfilepath.GetAttribute("description"))
+                                HeaderCount = HeaderCount + 1
+                                tnMajor = tvwControl.Nodes.Add("header" & HeaderCount, Reader.GetAttribute("description"))
                                 ' Headers use image 1 and items use image 0, so ImageList1 must
                                 ' hold at least two images.
                                 tnMajor.Override.NodeAppearance.Image = Me.ImageList1.Images.Item(1)
 
                             Case "item"
 
-                                tnMinor = tnMajor.Nodes.Add("", Xmlfilepath.GetAttribute("description"))
-                                tnMinor.Tag = Xmlfilepath.GetAttribute("id")
+                                tnMinor = tnMajor.Nodes.Add("", Reader.GetAttribute("description"))
+                                tnMinor.Tag = Reader.GetAttribute("id")
                                 ' XmlTextReader.GetAttribute returns Nothing for a missing
                                 ' attribute. When idtype is present, the tag becomes "idtype|id",
                                 ' for example "X|5".
-                                If Not IsNothing(Xmlfilepath.GetAttribute("idtype")) Then
-                                    tnMinor.Tag = Xmlfilepath.GetAttribute("idtype") & "|" & tnMinor.Tag
+                                If Not IsNothing(Reader.GetAttribute("idtype")) Then
+                                    tnMinor.Tag = Reader.GetAttribute("idtype") & "|" & tnMinor.Tag
                                 End If
 
                                 ' The page attribute is used only when neither id nor idtype is
                                 ' present, because an idtype on its own still leaves a non-Nothing
                                 ' tag like "X|".
                                 If tnMinor.Tag Is Nothing Then
-                                    tnMinor.Tag = Xmlfilepath.GetAttribute("page")
+                                    tnMinor.Tag = Reader.GetAttribute("page")
                                 End If
 
                                 tnMinor.Override.NodeAppearance.Image = Me.ImageList1.Images.Item(0)
@@ -424,9 +424,9 @@ Partial Public Class frmMain
                 ' ViewShabad overload.
                 If InStr(CType(Me.HukamnamasTree.SelectedNodes(0).Tag, String), ",") > 0 Then
 
-                    Dim Temp() As String
-                    Temp = Split(CType(Me.HukamnamasTree.SelectedNodes(0).Tag, String), ",")
-                    Me.ViewShabad(CType(Temp(0), Integer), CType(Temp(Temp.GetUpperBound(0)), Integer), "")
+                    Dim IDs() As String
+                    IDs = Split(CType(Me.HukamnamasTree.SelectedNodes(0).Tag, String), ",")
+                    Me.ViewShabad(CType(IDs(0), Integer), CType(IDs(IDs.GetUpperBound(0)), Integer), "")
 
                 Else
 
@@ -567,7 +567,7 @@ Partial Public Class frmMain
         Dim row As UltraGridRow
         Dim Cell As UltraGridCell
         Dim Value As New System.Text.StringBuilder
-        Dim tempincr As Decimal
+        Dim DecimalValue As Decimal
         Dim type As String
         Dim ColumnName As String
 
@@ -609,9 +609,9 @@ Partial Public Class frmMain
                                 ' through Decimal, so 123.0 is written as "Pannaa 123". Columns of
                                 ' any other type are dropped.
                                 Case GetType(Double).ToString
-                                    tempincr = CType(Cell.Value, Decimal)
+                                    DecimalValue = CType(Cell.Value, Decimal)
                                     If Cell.Column.Header.Caption = "Pannaa" Then
-                                        Value.Append("Pannaa " & tempincr.ToString)
+                                        Value.Append("Pannaa " & DecimalValue.ToString)
                                         Value.Append(vbCrLf)
                                     End If
                             End Select
