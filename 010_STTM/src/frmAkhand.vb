@@ -66,7 +66,7 @@ Public Class frmAkhand
 
     End Sub
 
-    Private Sub ProcessKey_Old(ByVal intKey As Integer)
+    Private Sub ProcessKey(ByVal intKey As Integer)
         'PURPOSE: Process key press and do processing cooresponding to that key
         '         This is where we see what to do for any shortcuts
 
@@ -117,7 +117,7 @@ Public Class frmAkhand
 
 #End Region
 
-    Private Sub txtSpeed_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedBox.TextChanged
+    Private Sub SpeedBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedBox.TextChanged
         If IsNumeric(SpeedBox.Text) = True Then
             ' Non-numeric text is ignored, so the speed keeps its last value. Numeric text goes
             ' through the clamp, so 150 becomes 100.
@@ -125,7 +125,7 @@ Public Class frmAkhand
         End If
     End Sub
 
-    Private Sub UltraComboEditor1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EngFontCombo.ValueChanged
+    Private Sub EngFontCombo_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EngFontCombo.ValueChanged
         ' An empty selection leaves the refresh flag untouched.
         If EngFontCombo.Text = "" Then
             Exit Sub
@@ -135,7 +135,7 @@ Public Class frmAkhand
 
     End Sub
 
-    Private Sub UltraComboEditor2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GurFontCombo.ValueChanged
+    Private Sub GurFontCombo_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GurFontCombo.ValueChanged
         If GurFontCombo.Text = "" Then
             Exit Sub
         End If
@@ -144,7 +144,7 @@ Public Class frmAkhand
 
     End Sub
 
-    Private Sub UltraComboPunj_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PunjFontCombo.ValueChanged
+    Private Sub PunjFontCombo_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PunjFontCombo.ValueChanged
         If PunjFontCombo.Text = "" Then
             Exit Sub
         End If
@@ -173,11 +173,11 @@ Public Class frmAkhand
 
     End Sub
 
-    Private Sub btnSpeedInc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedIncButton.Click
+    Private Sub SpeedIncButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedIncButton.Click
         KeyboardShortcuts(1)
     End Sub
 
-    Private Sub btnSpeedDec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedDecButton.Click
+    Private Sub SpeedDecButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedDecButton.Click
         KeyboardShortcuts(-1)
     End Sub
 
@@ -221,11 +221,11 @@ Public Class frmAkhand
         'PURPOSE: Toggle manual pause mode
         'NOTE: We simulate the space bar in this way
 
-        ProcessKey_Old(Asc(" "))
+        ProcessKey(Asc(" "))
 
     End Sub
 
-    Private Sub chkTransliteration_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransliterationCheck.CheckedChanged
+    Private Sub TransliterationCheck_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransliterationCheck.CheckedChanged
 
         Dim I As Short
 
