@@ -18,7 +18,7 @@ Public Class frmAkhand
     'scroll speed
     Dim _speedAkhandPaat As Short = 20
     Dim _AutoRefresh As Boolean
-    Dim Continueing As Boolean = True
+    Dim Continuing As Boolean = True
     Dim Stopped As Boolean
     Dim SpaceBarPause As Boolean
 
@@ -50,12 +50,12 @@ Public Class frmAkhand
 #Region " Keyboard Handling "
 
     ''' <summary>
-    ''' Index 1 speeds up. Any other value (0 or -1) slows down.
+    ''' Direction 1 speeds up. Any other value (0 or -1) slows down.
     ''' </summary>
-    Private Sub KeyboardShortcuts(ByVal Index As Integer)
+    Private Sub ChangeSpeed(ByVal Direction As Integer)
         'PURPOSE: Modify the Speed.  Increase or decrease the speed by one step
 
-        If Index = 1 Then
+        If Direction = 1 Then
             Me.AkhandPaatSpeed = _speedAkhandPaat + 1
         Else
             Me.AkhandPaatSpeed = _speedAkhandPaat - 1
@@ -73,12 +73,12 @@ Public Class frmAkhand
         If intKey = Asc("+") Then
             'Speed up scrolling 
 
-            KeyboardShortcuts(1)
+            ChangeSpeed(1)
 
         ElseIf intKey = Asc("-") Then
             'Slow down scrolling
 
-            KeyboardShortcuts(0)
+            ChangeSpeed(0)
 
         ElseIf intKey = Asc(" ") Then
 
@@ -164,9 +164,9 @@ Public Class frmAkhand
                 ' on the pause state.
                 Me.SpaceBarPause = (Me.SpaceBarPause = False)
             Case "+"c, "f"c, "F"c
-                KeyboardShortcuts(1)
+                ChangeSpeed(1)
             Case "-"c, "s"c, "S"c
-                KeyboardShortcuts(-1)
+                ChangeSpeed(-1)
             Case Else
                 e.Handled = False
         End Select
@@ -174,11 +174,11 @@ Public Class frmAkhand
     End Sub
 
     Private Sub SpeedIncButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedIncButton.Click
-        KeyboardShortcuts(1)
+        ChangeSpeed(1)
     End Sub
 
     Private Sub SpeedDecButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeedDecButton.Click
-        KeyboardShortcuts(-1)
+        ChangeSpeed(-1)
     End Sub
 
     ''' <summary>
@@ -315,7 +315,7 @@ Public Class frmAkhand
         Dim Waited As Integer
 
         lineCurrent = 0
-        Do While Continueing And Not Stopped
+        Do While Continuing And Not Stopped
 
             If lineCurrent >= ds.Tables(0).Rows.Count Then
                 If _pannaa = 0 Then Exit Do
