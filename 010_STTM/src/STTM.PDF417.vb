@@ -194,7 +194,7 @@ Public Class Transliterator
         Dim NextChar As Integer
         Dim LastChar As String
         Dim Last_Last_Char As String
-        Dim Thistwochar As String
+        Dim ThreeChars As String
         Dim ThisChar3 As String
 
         Conversion = ""
@@ -259,9 +259,9 @@ Public Class Transliterator
             End If
             ' ThisChar3 holds the character two positions ahead, or "" when fewer than three
             ' characters remain.
-            Thistwochar = Mid(Gurmukhi, i, 3)
-            If Len(Thistwochar) = 3 Then
-                ThisChar3 = Right(Thistwochar, 1)
+            ThreeChars = Mid(Gurmukhi, i, 3)
+            If Len(ThreeChars) = 3 Then
+                ThisChar3 = Right(ThreeChars, 1)
             Else
                 ThisChar3 = ""
             End If
@@ -274,25 +274,25 @@ Public Class Transliterator
     End Function
 
     ''' <summary>
-    ''' Conversion passes its current code as NextChar and the following code as ThisChar, and the
+    ''' Conversion passes its current code as ThisCode and the following code as NextCode, and the
     ''' tests below read them in that order.
     ''' </summary>
-    Private Shared Function Numeric_Correction(ByVal English_Code As String, ByVal Gurmukhi As String, ByVal NextChar As Integer, ByVal ThisChar As Integer, ByVal Hindi As String, ByVal ThreeChar As String) As String
+    Private Shared Function Numeric_Correction(ByVal LastLetter As String, ByVal Fragment As String, ByVal ThisCode As Integer, ByVal NextCode As Integer, ByVal NextFragment As String, ByVal ThreeChar As String) As String
 
         Dim Corrected_Char As String
-        ' Hindi becomes the Latin fragment of the following character; at the end of input it
+        ' NextFragment becomes the Latin fragment of the following character; at the end of input it
         ' stays "".
-        If Hindi <> "" Then
-            Hindi = SingleChar(Asc(Hindi))
+        If NextFragment <> "" Then
+            NextFragment = SingleChar(Asc(NextFragment))
         End If
-        If English_Code <> "]" And Gurmukhi <> " " And (Right(Hindi, 1) <> "]" Or ThisChar = 105) And ThisChar <> 32 And ThisChar <> 82 And ThisChar <> 174 And NextChar <> 77 And NextChar <> 93 And NextChar <> 181 And NextChar <> 65 And NextChar <> 69 And ThisChar <> 69 And ThisChar <> 97 And ThisChar <> 101 And Not IsNumeric(Chr(NextChar)) Then
+        If LastLetter <> "]" And Fragment <> " " And (Right(NextFragment, 1) <> "]" Or NextCode = 105) And NextCode <> 32 And NextCode <> 82 And NextCode <> 174 And ThisCode <> 77 And ThisCode <> 93 And ThisCode <> 181 And ThisCode <> 65 And ThisCode <> 69 And NextCode <> 69 And NextCode <> 97 And NextCode <> 101 And Not IsNumeric(Chr(ThisCode)) Then
             Corrected_Char = "a"
         End If
-        If Corrected_Char = "u" And ThisChar = 105 Then
+        If Corrected_Char = "u" And NextCode = 105 Then
             Corrected_Char = "a"
         End If
         If Corrected_Char <> "" And ThreeChar <> "" Then
-            If (ThisChar = 104 And Asc(ThreeChar) <> 117) Or (ThisChar = 105 And Asc(ThreeChar) = 104) Then
+            If (NextCode = 104 And Asc(ThreeChar) <> 117) Or (NextCode = 105 And Asc(ThreeChar) = 104) Then
                 Corrected_Char = "e"
             End If
         End If
