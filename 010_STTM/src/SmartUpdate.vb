@@ -19,7 +19,7 @@ Public Class SmartUpdate
                 Return False
             End If
 
-            Dim s As Boolean = False
+            Dim UpdaterStarted As Boolean = False
             Try
                 Dim w As New WebClient
                 'returns string containing separated filenames
@@ -42,7 +42,7 @@ Public Class SmartUpdate
                         w.DownloadFile(WebServiceAddress & "/sttmautoupdate.exe", Application.StartupPath & "\sttmautoupdate.exe")
 
                         Process.Start(Application.StartupPath & "\sttmautoupdate.exe", PassedArgs)
-                        s = True
+                        UpdaterStarted = True
                     End If
                 End If
 
@@ -50,7 +50,7 @@ Public Class SmartUpdate
                 Throw New STTMException("Error performing SmartUpdate.", "SmartUpdate", "AutoUpdate", e)
             End Try
 
-        Return s
+        Return UpdaterStarted
 
     End Function
     Private Function GetRecentFiles(ByRef AdditionalFileSize As Double) As String
@@ -64,9 +64,9 @@ Public Class SmartUpdate
         'only returns files in the directory the application is running
 
         'get list of files on this workstation
-        Dim s As SortedList = GetFileVersions(Application.StartupPath, "*.*")
+        Dim LocalFiles As SortedList = GetFileVersions(Application.StartupPath, "*.*")
 
-        Dim l As String = ""
+        Dim RecentFiles As String = ""
         'Call the SmartUpdate Webservice to get new files
         Dim w As New localhost.SmartUpdate
         w.Url = System.Configuration.ConfigurationManager.AppSettings("SmartUpdateServer") & "/SmartUpdate/SmartUpdate.asmx"
@@ -90,20 +90,20 @@ Public Class SmartUpdate
             'if not exists then add (to download)
             'if version exists then if versions not equal then add
             'if version empty then if creationdate ticks > then add
-            If Not s.ContainsKey(i.Current.Value) Then
-                l = l & i.Current.Value & "?"
+            If Not LocalFiles.ContainsKey(i.Current.Value) Then
+                RecentFiles = RecentFiles & i.Current.Value & "?"
                 AdditionalFileSize = AdditionalFileSize + (CType(i.Current.GetAttribute("FileSize", i.Current.BaseURI), Long) / 1000000)
             Else
-                f = CType(s.Item(i.Current.Value), FileInformation)
+                f = CType(LocalFiles.Item(i.Current.Value), FileInformation)
                 If Len(f.Version) > 0 Then
                     If i.Current.GetAttribute("Version", i.Current.BaseURI) <> f.Version Then
-                        l = l & i.Current.Value & "?"
+                        RecentFiles = RecentFiles & i.Current.Value & "?"
                         AdditionalFileSize = AdditionalFileSize + (CType(i.Current.GetAttribute("FileSize", i.Current.BaseURI), Long) / 1000000)
                     End If
 
                 Else
                     If CType(i.Current.GetAttribute("CreationDateTicks", i.Current.BaseURI), Long) > f.CreationDateTicks Then
-                        l = l & i.Current.Value & "?"
+                        RecentFiles = RecentFiles & i.Current.Value & "?"
                         AdditionalFileSize = AdditionalFileSize + (CType(i.Current.GetAttribute("FileSize", i.Current.BaseURI), Long) / 1000000)
                     End If
                 End If
@@ -111,21 +111,21 @@ Public Class SmartUpdate
 
         End While
 
-        GetRecentFiles = l.TrimEnd("?"c)
+        GetRecentFiles = RecentFiles.TrimEnd("?"c)
 
     End Function
     Private Function GetFileVersions(ByVal Path As String, Optional ByVal SearchPattern As String = "*.*") As SortedList
 
         Dim searchPatterns() As String = Split(SearchPattern, ",")
-        Dim s As New SortedList
-        Dim a As New ArrayList
+        Dim FileVersions As New SortedList
+        Dim Folders As New ArrayList
 
-        GetDirectories(Path, a)
+        GetDirectories(Path, Folders)
 
         Dim FileList() As String
-        For x As Integer = 0 To a.Count - 1
+        For x As Integer = 0 To Folders.Count - 1
             For SearchPatternIndex As Integer = 0 To UBound(searchPatterns)
-                FileList = Directory.GetFiles(CType(a(x), String), searchPatterns(SearchPatternIndex))
+                FileList = Directory.GetFiles(CType(Folders(x), String), searchPatterns(SearchPatternIndex))
 
 
                 Dim f As FileVersionInfo
@@ -135,12 +135,12 @@ Public Class SmartUpdate
 
                     Dim name As String
                     name = f.FileName.ToLower.Replace(Path.ToLower, "").Substring(1)
-                    s.Add(name, New FileInformation(name, f.FileVersion, File.GetLastWriteTime(FileList(i)).Ticks))
+                    FileVersions.Add(name, New FileInformation(name, f.FileVersion, File.GetLastWriteTime(FileList(i)).Ticks))
                 Next
             Next SearchPatternIndex
         Next x
 
-        Return s
+        Return FileVersions
 
     End Function
 
