@@ -4,7 +4,7 @@ Imports System.IO
 
 Public Class PDFHelper
     Private document As Document
-    Private unicode As BaseFont
+    Private gurmukhiBaseFont As BaseFont
     Private Font As iTextSharp.text.Font
     Private writer As PdfWriter
     Private stream As FileStream
@@ -20,17 +20,17 @@ Public Class PDFHelper
         writer = PdfWriter.GetInstance(document, stream)
 
         If FooterText.Length > 0 Then
-            Dim pFooterText As New Phrase(FooterText)
-            pFooterText.Font.Size = 5
-            Dim FooterText1 As New HeaderFooter(pFooterText, False)
-            FooterText1.Alignment = Element.ALIGN_RIGHT
-            FooterText1.Border = 0
-            document.Footer = FooterText1
+            Dim FooterPhrase As New Phrase(FooterText)
+            FooterPhrase.Font.Size = 5
+            Dim Footer As New HeaderFooter(FooterPhrase, False)
+            Footer.Alignment = Element.ALIGN_RIGHT
+            Footer.Border = 0
+            document.Footer = Footer
         End If
 
         document.Open()
-        unicode = BaseFont.CreateFont("gurakh_h.ttf", "Cp1252", True)
-        Font = New iTextSharp.text.Font(unicode, 12)
+        gurmukhiBaseFont = BaseFont.CreateFont("gurakh_h.ttf", "Cp1252", True)
+        Font = New iTextSharp.text.Font(gurmukhiBaseFont, 12)
     End Sub
 
     Public Sub AddParagraph(ByVal ParaText As String, ByVal Gurmukhi As Boolean)
