@@ -13,20 +13,20 @@ Public Class frmPresent
 
         'Add any initialization after the InitializeComponent() call
 
-        Dim ds As New Infragistics.Win.UltraWinDataSource.UltraDataSource
+        Dim Sizes As New Infragistics.Win.UltraWinDataSource.UltraDataSource
         ' Both combos share this source, so row changes show in both.
-        EnglishFontCombo.DataSource = ds
-        GurmukhiFontCombo.DataSource = ds
+        EnglishFontCombo.DataSource = Sizes
+        GurmukhiFontCombo.DataSource = Sizes
 
         'add the columns
-        ds.Band.ResetColumns()
-        ds.Band.Columns.Add("Font Size", GetType(String))
+        Sizes.Band.ResetColumns()
+        Sizes.Band.Columns.Add("Font Size", GetType(String))
 
         'add the rows
-        ds.Rows.SetCount(33)
+        Sizes.Rows.SetCount(33)
         For i As Int16 = 1 To 32
             ' Rows 0 to 31 hold 8, 10, ... 70 (row i-1 gets 8 + (i-1)*2).
-            ds.Rows(i - 1).Item("Font Size") = 8 + (i - 1) * 2
+            Sizes.Rows(i - 1).Item("Font Size") = 8 + (i - 1) * 2
         Next
 
         EnglishFontCombo.Rows(0).Selected = True
