@@ -10,9 +10,9 @@ Module StartupModule
 
     Public Function InsertSeparators(ByVal Gurmukhi As String, ByVal Bisrams As String) As String
         If Bisrams <> "" And Bisrams <> "0" Then
-            Dim s() As String = Split(Bisrams, ",")
-            For i As Integer = 0 To UBound(s)
-                Gurmukhi = Left(Gurmukhi, CInt(s(i) - 1)) & "," & Mid(Gurmukhi, CInt(s(i)))
+            Dim Positions() As String = Split(Bisrams, ",")
+            For i As Integer = 0 To UBound(Positions)
+                Gurmukhi = Left(Gurmukhi, CInt(Positions(i) - 1)) & "," & Mid(Gurmukhi, CInt(Positions(i)))
             Next
         End If
         Return Gurmukhi
