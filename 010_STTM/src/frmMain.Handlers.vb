@@ -141,7 +141,7 @@ Partial Public Class frmMain
             ' The main form is maximized while the modal presentation is open. Afterwards it is
             ' always set to Normal, even if it was maximized before.
             Me.WindowState = FormWindowState.Maximized
-            frmNav.CreatePresentation(ds, Me.ImageList1, CType(CType(Me.ToolbarsManager.Ribbon.Tabs(3).Groups(2).Tools.Item("PPTFile"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text)
+            frmNav.CreatePresentation(ds, Me.ImageList1, CType(Me.ToolbarsManager.Ribbon.Tabs(3).Groups(2).Tools.Item("PPTFile"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Text)
             frmNav.TopMost = True
             frmNav.ShowDialog()
             Me.WindowState = FormWindowState.Normal
