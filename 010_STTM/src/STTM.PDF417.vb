@@ -5,8 +5,6 @@ Public Class Transliterator
 
     Public Shared Function ShowTransliteration(ByVal Gurmukhi As String) As String
 
-        Dim ifirst As Integer = InStr(1, Gurmukhi, ")")
-
         Dim English As String = Conversion(Gurmukhi)
 
         ' Brackets mark vowel-sign fragments so the merge steps in Conversion can find them; they

@@ -32,10 +32,8 @@ Public Class SmartUpdate
                         'if yes pressed
 
                         'pass the current process full path, the web service url, the app name and the files to download
-                        Dim CurrentProcess As String
-                        CurrentProcess = Application.ExecutablePath
                         Dim PassedArgs As String
-                        PassedArgs = CurrentProcess & "|" & WebServiceAddress & "/Apps/" & AppName & "|" & RecentFiles
+                        PassedArgs = Application.ExecutablePath & "|" & WebServiceAddress & "/Apps/" & AppName & "|" & RecentFiles
                         PassedArgs = PassedArgs & "|**!SMARTUPDATE!**|" & CommandLine
 
                         'Launch Autoupdater
@@ -56,7 +54,6 @@ Public Class SmartUpdate
     Private Function GetRecentFiles(ByRef AdditionalFileSize As Double) As String
 
         Dim x As New XmlDocument
-        Dim a As New ArrayList
 
         'get separated string of the files (filename?filename?...)
         'if there is no version attribute then it is a data file, in which case compare the creation tick date
