@@ -146,9 +146,9 @@ Partial Public Class frmMain
             frmNav.ShowDialog()
             Me.WindowState = FormWindowState.Normal
         ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowAkhandPaat"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
-            Dim objNewForm As New frmAkhand()
-            objNewForm.Show()
-            objNewForm.AkhandPaat(ds)
+            Dim objAkhand As New frmAkhand()
+            objAkhand.Show()
+            objAkhand.AkhandPaat(ds)
         ElseIf CType(Me.ToolbarsManager.Ribbon.Tabs(2).Groups(0).Tools.Item("ShowHukamnama"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
             Dim objAkhand As New frmAkhand
             objAkhand.Show()
