@@ -13,7 +13,7 @@ namespace Infragistics.UltraChart.Design
 
 	partial class CompositeChartWizardPane
 	{
-		private void InitializeComponentPart4()
+		private void InitializeAxesSeriesAndLayersPages()
 		{
 			System.Resources.ResourceManager resources = new System.Resources.ResourceManager(typeof(CompositeChartWizardPane));
 			Infragistics.Win.Appearance appearance1 = new Infragistics.Win.Appearance();

@@ -12,7 +12,7 @@ namespace Infragistics.UltraChart.Design
 		/// <summary>
 		/// Resource keys follow control names, so renaming a control breaks these lookups.
 		/// </summary>
-		private void InitializeComponentPart3()
+		private void InitializeLegendTabsAreasAndAxes()
 		{
 			System.Resources.ResourceManager resources = new System.Resources.ResourceManager(typeof(CompositeChartWizardPane));
 			Infragistics.Win.Appearance appearance1 = new Infragistics.Win.Appearance();

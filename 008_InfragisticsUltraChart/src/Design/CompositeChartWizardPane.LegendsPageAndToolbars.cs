@@ -22,7 +22,7 @@ namespace Infragistics.UltraChart.Design
 		/// Ends with EndInit and ResumeLayout for each control, so it must run after all other
 		/// control setup.
 		/// </summary>
-		private void InitializeComponentPart5()
+		private void InitializeLegendsPageAndToolbars()
 		{
 			System.Resources.ResourceManager resources = new System.Resources.ResourceManager(typeof(CompositeChartWizardPane));
 			Infragistics.Win.UltraWinTabControl.UltraTab ultraTab12 = new Infragistics.Win.UltraWinTabControl.UltraTab();

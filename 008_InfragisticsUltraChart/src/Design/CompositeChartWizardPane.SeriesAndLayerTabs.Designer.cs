@@ -6,7 +6,7 @@ namespace Infragistics.UltraChart.Design {
         /// <summary>
         /// Initialize all the child controls in this Wizard Pane.
         /// </summary>
-        private void InitializeComponentPart2() {
+        private void InitializeSeriesAndLayerTabs() {
 			System.Resources.ResourceManager resources = new System.Resources.ResourceManager(typeof(CompositeChartWizardPane));
 			Infragistics.Win.Appearance appearance19 = new Infragistics.Win.Appearance();
 			Infragistics.Win.Appearance appearance1 = new Infragistics.Win.Appearance();

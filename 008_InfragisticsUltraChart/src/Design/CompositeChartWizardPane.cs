@@ -25,7 +25,7 @@ namespace Infragistics.UltraChart.Design
 		
 		/// <summary>
 		/// Layout is suspended and editors begin init before any property is set; most values load
-		/// from resources, and the four InitializeComponentPart calls must stay last.
+		/// from resources, and the four layout calls at its end must stay last.
 		/// </summary>
 		private void InitializeComponent()
 		{
@@ -597,10 +597,10 @@ namespace Infragistics.UltraChart.Design
 			this.ultraLabel2.AutoSize = ((bool)(resources.GetObject("ultraLabel2.AutoSize")));
 			this.ultraLabel2.BackColor = System.Drawing.Color.Transparent;
 			this.ultraLabel2.BackgroundImage = ((System.Drawing.Image)(resources.GetObject("ultraLabel2.BackgroundImage")));
-			this.InitializeComponentPart2();
-			this.InitializeComponentPart3();
-			this.InitializeComponentPart4();
-			this.InitializeComponentPart5();
+			this.InitializeSeriesAndLayerTabs();
+			this.InitializeLegendTabsAreasAndAxes();
+			this.InitializeAxesSeriesAndLayersPages();
+			this.InitializeLegendsPageAndToolbars();
 		}
 	}
 }
