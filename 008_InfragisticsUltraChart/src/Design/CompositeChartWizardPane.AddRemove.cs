@@ -329,8 +329,8 @@ namespace Infragistics.UltraChart.Design
 
 			// Updated is raised after every click, even when nothing was added, such as when a
 			// button only opens a popup menu.
-			if ( m != null )
-				m( this, EventArgs.Empty );
+			if ( updated != null )
+				updated( this, EventArgs.Empty );
 		}
 
 		/// <summary>
@@ -427,8 +427,8 @@ namespace Infragistics.UltraChart.Design
 					}
 				}
 			}
-			if ( m != null )
-				m( this, EventArgs.Empty );
+			if ( updated != null )
+				updated( this, EventArgs.Empty );
 		}
 
 		#endregion Initially from Old control
@@ -497,8 +497,8 @@ namespace Infragistics.UltraChart.Design
 				this.OnSeriesCollectionChanged( );
 			}
 
-			if ( m != null )
-				m( this, EventArgs.Empty );
+			if ( updated != null )
+				updated( this, EventArgs.Empty );
 		}
 
 		private void legendBoundsEditor_ValueChanged( object sender, System.EventArgs e )
@@ -538,12 +538,12 @@ namespace Infragistics.UltraChart.Design
 			[System.Runtime.CompilerServices.MethodImpl( System.Runtime.CompilerServices.MethodImplOptions.Synchronized )]
 			add
 			{
-				m += value;
+				updated += value;
 			}
 			[System.Runtime.CompilerServices.MethodImpl( System.Runtime.CompilerServices.MethodImplOptions.Synchronized )]
 			remove
 			{
-				m -= value;
+				updated -= value;
 			}
 		}
 

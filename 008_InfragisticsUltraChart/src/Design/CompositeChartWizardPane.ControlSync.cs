@@ -203,9 +203,9 @@ namespace Infragistics.UltraChart.Design
 				peToBlink.FillOpacity = 150;
 				this.ultraChart1.InvalidateLayers();								
 				this.Invalidate();
-				if (this.selectasd != null)
+				if (this.highlightChanged != null)
 				{
-					this.selectasd(this, EventArgs.Empty);
+					this.highlightChanged(this, EventArgs.Empty);
 				}
 				// DoEvents lets the pending paint run before Sleep blocks the UI thread, so the
 				// yellow state is actually drawn. One blink holds the UI for about 200 ms: 100 ms
@@ -217,9 +217,9 @@ namespace Infragistics.UltraChart.Design
 				peToBlink.FillOpacity = fillOpacity;
 				this.ultraChart1.InvalidateLayers();
 				this.Invalidate();
-				if (this.selectasd != null)
+				if (this.highlightChanged != null)
 				{
-					this.selectasd(this, EventArgs.Empty);
+					this.highlightChanged(this, EventArgs.Empty);
 				}
 				Application.DoEvents();
 				Thread.Sleep(100);

@@ -5,9 +5,9 @@ namespace Infragistics.UltraChart.Design
 	public partial class CompositeChartWizardPane : System.Windows.Forms.UserControl
 	{
 		/// <summary>Raised each time BlinkPE changes the highlighted paint element.</summary>
-		private event EventHandler selectasd;
+		private event EventHandler highlightChanged;
 
 		/// <summary>The handlers of the Updated event.</summary>
-		private EventHandler m;
+		private EventHandler updated;
 	}
 }
