@@ -157,11 +157,11 @@ namespace Infragistics.UltraChart.Design
 			bool savedNoUpdateChart = this.noUpdateChart;
 			this.noUpdateChart = true;
 
-			System.Object obj = this.chartAreasListBox.L.SelectedItem;
-			if ( obj is ChartArea )
+			System.Object selectedArea = this.chartAreasListBox.L.SelectedItem;
+			if ( selectedArea is ChartArea )
 			{
 
-				ChartArea chartArea = (ChartArea)obj;
+				ChartArea chartArea = (ChartArea)selectedArea;
 
 				// The axis editors list the axes of the area selected in chartAreasListBox, which
 				// need not be the selected layer's own area.
@@ -169,10 +169,10 @@ namespace Infragistics.UltraChart.Design
 				Util.PopulateItems( this.chartLayerAxisYEditor.Items, chartArea.Axes );
 				Util.PopulateItems( this.chartLayerAxisY2Editor.Items, chartArea.Axes );
 
-				System.Object obj1 = this.chartLayersListBox.L.SelectedItem;
-				if ( obj1 is ChartLayerAppearance )
+				System.Object selectedLayer = this.chartLayersListBox.L.SelectedItem;
+				if ( selectedLayer is ChartLayerAppearance )
 				{
-					ChartLayerAppearance chartLayer = (ChartLayerAppearance)obj1;
+					ChartLayerAppearance chartLayer = (ChartLayerAppearance)selectedLayer;
 
 					// Null or empty keys are skipped, so that editor keeps whatever selection the
 					// refill left.
@@ -210,11 +210,11 @@ namespace Infragistics.UltraChart.Design
 
 			Util.PopulateItems( this.legendChartLayersListBox.L.Items, this.ultraChart1.CompositeChart.ChartLayers );
 
-			System.Object obj = this.legendsListbox.L.SelectedItem;
+			System.Object selectedLegend = this.legendsListbox.L.SelectedItem;
 
-			if ( obj is CompositeLegend )
+			if ( selectedLegend is CompositeLegend )
 			{
-				CompositeLegend incLegend = (CompositeLegend)obj;
+				CompositeLegend legend = (CompositeLegend)selectedLegend;
 
 				// Walks the list, not the legend's collection, so every row gets an explicit
 				// selected state; rows that are not layers are deselected.
@@ -224,7 +224,7 @@ namespace Infragistics.UltraChart.Design
 					bool isItemSelected = false;
 
 					if ( layer != null )
-						isItemSelected = incLegend.ChartLayers.Contains( layer );
+						isItemSelected = legend.ChartLayers.Contains( layer );
 
 					this.legendChartLayersListBox.L.SetSelected( i, isItemSelected );
 				}
@@ -438,61 +438,61 @@ namespace Infragistics.UltraChart.Design
 		/// </summary>
 		private void ultraToolbarsManager1_ToolClick( object sender, Infragistics.Win.UltraWinToolbars.ToolClickEventArgs e )
 		{
-			SeriesBase added = null;
-			AxisItem added2 = null;
+			SeriesBase addedSeries = null;
+			AxisItem addedAxis = null;
 			switch ( e.Tool.Key )
 			{
 				case "addNumericSeriesButtonTool":
-					added = new NumericSeries( ultraChart1 as IChartComponent );
+					addedSeries = new NumericSeries( ultraChart1 as IChartComponent );
 					break;
 				case "addXYSeriesButtonTool":
-					added = new XYSeries( ultraChart1 as IChartComponent );
+					addedSeries = new XYSeries( ultraChart1 as IChartComponent );
 					break;
 				case "addXYZSeriesButtonTool":
-					added = new XYZSeries( ultraChart1 as IChartComponent );
+					addedSeries = new XYZSeries( ultraChart1 as IChartComponent );
 					break;
 				case "addNumericTimeSeriesButtonTool":
-					added = new NumericTimeSeries( ultraChart1 as IChartComponent );
+					addedSeries = new NumericTimeSeries( ultraChart1 as IChartComponent );
 					break;
 				case "addCandleSeriesButtonTool":
-					added = new CandleSeries( ultraChart1 as IChartComponent );
+					addedSeries = new CandleSeries( ultraChart1 as IChartComponent );
 					break;
 				case "addGanttSeriesButtonTool":
-					added = new GanttSeries( ultraChart1 as IChartComponent );
+					addedSeries = new GanttSeries( ultraChart1 as IChartComponent );
 					break;
 				case "addBoxSetSeriesButtonTool":
-					added = new BoxSetSeries( ultraChart1 as IChartComponent );
+					addedSeries = new BoxSetSeries( ultraChart1 as IChartComponent );
 					break;
 				case "addXAxisButtonTool":
-					added2 = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.X_Axis );
+					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.X_Axis );
 					break;
 				case "addYAxisButtonTool":
-					added2 = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.Y_Axis );
+					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.Y_Axis );
 					break;
 				case "addX2AxisButtonTool":
-					added2 = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.X2_Axis );
+					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.X2_Axis );
 					break;
 				case "addY2AxisButtonTool":
-					added2 = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.Y2_Axis );
+					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.Y2_Axis );
 					break;
 			}
 			// With no chart area selected, the new axis is dropped and not added anywhere.
-			if ( added2 != null )
+			if ( addedAxis != null )
 			{
 				ChartArea selectedChartArea = this.chartAreasListBox.L.SelectedItem as ChartArea;
 				if ( selectedChartArea != null )
 				{
-					selectedChartArea.Axes.Add( added2 );
-					this.axesListBox.L.SelectedIndex = this.axesListBox.L.Items.Add( added2 );
+					selectedChartArea.Axes.Add( addedAxis );
+					this.axesListBox.L.SelectedIndex = this.axesListBox.L.Items.Add( addedAxis );
 
 					this.OnAxesCollectionChanged( );
 				}
 			}
 
-			if ( added != null )
+			if ( addedSeries != null )
 			{
-				this.ultraChart1.CompositeChart.Series.Add( added );
-				this.seriesListBox.L.SelectedIndex = this.seriesListBox.L.Items.Add( added );
+				this.ultraChart1.CompositeChart.Series.Add( addedSeries );
+				this.seriesListBox.L.SelectedIndex = this.seriesListBox.L.Items.Add( addedSeries );
 
 				this.OnSeriesCollectionChanged( );
 			}
@@ -591,14 +591,14 @@ namespace Infragistics.UltraChart.Design
 
 		private void editors_MouseWheel( object sender, System.Windows.Forms.MouseEventArgs e )
 		{
-			Infragistics.Win.UltraWinEditors.UltraNumericEditor num2 = sender as Infragistics.Win.UltraWinEditors.UltraNumericEditor;
+			Infragistics.Win.UltraWinEditors.UltraNumericEditor numeric = sender as Infragistics.Win.UltraWinEditors.UltraNumericEditor;
 			// Only int values are stepped. Wheel up adds 1 and wheel down subtracts 1, but not
 			// below 0: 3 goes to 2, and 0 stays 0. A delta of 0 counts as down.
-			if ( ( num2 != null ) && ( num2.Value is int ) )
+			if ( ( numeric != null ) && ( numeric.Value is int ) )
 				if ( e.Delta > 0 )
-					num2.Value = ( ( int ) num2.Value ) + 1;
+					numeric.Value = ( ( int ) numeric.Value ) + 1;
 				else
-					num2.Value = Math.Max( 0, ( ( int ) num2.Value ) - 1 );
+					numeric.Value = Math.Max( 0, ( ( int ) numeric.Value ) - 1 );
 		}
 
 		#endregion Event - editors_MouseWheel
