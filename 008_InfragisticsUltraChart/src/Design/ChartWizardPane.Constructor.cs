@@ -100,41 +100,41 @@ namespace Infragistics.UltraChart.Design {
 			// load settings
 			LoadSettings();
 
-			b1 = new Box( new Rectangle( 0, 0, 0, 0 ) );
-			b2 = new Box( new Rectangle( 0, 0, 0, 0 ) );
-			b3 = new Box( new Rectangle( 0, 0, 0, 0 ) );
-			b1.Roundness = 5;
-			b2.Roundness = 5;
-			b3.Roundness = 5;
+			listItemBox = new Box( new Rectangle( 0, 0, 0, 0 ) );
+			tabNormalBox = new Box( new Rectangle( 0, 0, 0, 0 ) );
+			tabOverBox = new Box( new Rectangle( 0, 0, 0, 0 ) );
+			listItemBox.Roundness = 5;
+			tabNormalBox.Roundness = 5;
+			tabOverBox.Roundness = 5;
 
 			//setting the fill properties of the labels;
-			b1.PE.Fill = Color.FromArgb(10,62,152);
-			b1.PE.FillStopColor = Color.FromArgb(88,134,213);
-			b1.PE.FillOpacity = 255;
-			b1.PE.FillStopOpacity = 255;
-			b1.PE.FillGradientStyle = GradientStyle.Vertical;
-			b1.PE.ElementType = PaintElementType.Gradient;
-			b1.PE.Stroke = Color.White;
+			listItemBox.PE.Fill = Color.FromArgb(10,62,152);
+			listItemBox.PE.FillStopColor = Color.FromArgb(88,134,213);
+			listItemBox.PE.FillOpacity = 255;
+			listItemBox.PE.FillStopOpacity = 255;
+			listItemBox.PE.FillGradientStyle = GradientStyle.Vertical;
+			listItemBox.PE.ElementType = PaintElementType.Gradient;
+			listItemBox.PE.Stroke = Color.White;
 			//setting the tab normal color
-			b2.PE.StrokeWidth = 0;
-			b2.PE.FillStopColor = Color.White;
-			b2.PE.Stroke = b2.PE.Fill = Color.FromArgb(12,64,153);
-			b2.PE.FillOpacity = 255;
-			b2.PE.FillStopOpacity = 255;
-			b2.PE.FillGradientStyle = GradientStyle.Vertical;
-			b2.PE.ElementType = PaintElementType.Gradient;
+			tabNormalBox.PE.StrokeWidth = 0;
+			tabNormalBox.PE.FillStopColor = Color.White;
+			tabNormalBox.PE.Stroke = tabNormalBox.PE.Fill = Color.FromArgb(12,64,153);
+			tabNormalBox.PE.FillOpacity = 255;
+			tabNormalBox.PE.FillStopOpacity = 255;
+			tabNormalBox.PE.FillGradientStyle = GradientStyle.Vertical;
+			tabNormalBox.PE.ElementType = PaintElementType.Gradient;
 			// setting the tab mouse over appearance
-			b3.PE.StrokeWidth = 0;
-			b3.PE.FillStopColor = Color.FromArgb( 4, 101, 241 );
-			b3.PE.Stroke = b3.PE.Fill = Color.FromArgb(12,64,153);
-			b3.PE.FillOpacity = 255;
-			b3.PE.FillStopOpacity = 255;
-			b3.PE.FillGradientStyle = GradientStyle.Vertical;
-			b3.PE.ElementType = PaintElementType.Gradient;
+			tabOverBox.PE.StrokeWidth = 0;
+			tabOverBox.PE.FillStopColor = Color.FromArgb( 4, 101, 241 );
+			tabOverBox.PE.Stroke = tabOverBox.PE.Fill = Color.FromArgb(12,64,153);
+			tabOverBox.PE.FillOpacity = 255;
+			tabOverBox.PE.FillStopOpacity = 255;
+			tabOverBox.PE.FillGradientStyle = GradientStyle.Vertical;
+			tabOverBox.PE.ElementType = PaintElementType.Gradient;
 
-			// All four title bars share b3's paint element object, so later edits to TabOverPE
+			// All four title bars share tabOverBox's paint element object, so later edits to TabOverPE
 			// also show up on them unless TextPropBarPE replaces it.
-			titleWithFont1.PE = titleWithFont2.PE = titleWithFont3.PE = titleWithFont4.PE = b3.PE;
+			titleWithFont1.PE = titleWithFont2.PE = titleWithFont3.PE = titleWithFont4.PE = tabOverBox.PE;
 
 			// Button Text set
 			cmdUnbindFromDataSource2.Text = SR.GetString( "LD_Bind" );
@@ -403,22 +403,22 @@ namespace Infragistics.UltraChart.Design {
 
 		#region ListBox
 		public IG.PaintElement ListBoxPE {
-			get { return b1.PE;	}
-			set { b1.PE = value; }
+			get { return listItemBox.PE;	}
+			set { listItemBox.PE = value; }
 		}
 		#endregion ListBox
 
 		#region TabPageNormal
 		public IG.PaintElement TabNormalPE {
-			get { return b2.PE;	}
-			set { b2.PE = value; }
+			get { return tabNormalBox.PE;	}
+			set { tabNormalBox.PE = value; }
 		}
 		#endregion TabPageNormal		
 
 		#region TabPageOver
 		public IG.PaintElement TabOverPE {
-			get { return b3.PE;	}
-			set { b3.PE = value; }
+			get { return tabOverBox.PE;	}
+			set { tabOverBox.PE = value; }
 		}
 		#endregion TabPageOver		
 

@@ -167,9 +167,9 @@ namespace Infragistics.UltraChart.Design
 			this.rng = new System.Random();
 			this.formatString = new string[7];
 			this.render = new Infragistics.UltraChart.Render.GDIRenderer();
-			this.br1 = Brushes.Black;
-			this.br2 = Brushes.White;
-			this.br3 = Brushes.Gray;
+			this.textBrush = Brushes.Black;
+			this.selectedTextBrush = Brushes.White;
+			this.disabledTextBrush = Brushes.Gray;
 			this.DatApp = new ChartTextAppearance();
 
 			this.SuspendLayout();

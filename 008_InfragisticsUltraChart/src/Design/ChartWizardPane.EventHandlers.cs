@@ -80,7 +80,7 @@ namespace Infragistics.UltraChart.Design
 
 		private void listBox1_DrawItem (object sender, System.Windows.Forms.DrawItemEventArgs e)
 		{
-			// The shared renderer is pointed at this call's Graphics before b1 is drawn, so it
+			// The shared renderer is pointed at this call's Graphics before listItemBox is drawn, so it
 			// never paints onto a surface from an earlier event.
 			render.G = e.Graphics;
 
@@ -89,26 +89,26 @@ namespace Infragistics.UltraChart.Design
 			Rectangle r = e.Bounds;
 			r.Width -= 5;
 
-			b1.rect = r;
-			b2.rect = r;
+			listItemBox.rect = r;
+			tabNormalBox.rect = r;
 
-			// b2 is squared to the row height so it covers only the icon cell, while b1 spans the
+			// tabNormalBox is squared to the row height so it covers only the icon cell, while listItemBox spans the
 			// whole row apart from the 5-pixel margin.
-			b2.rect.Width = b2.rect.Height;
+			tabNormalBox.rect.Width = tabNormalBox.rect.Height;
 			
 			Brush b = new SolidBrush (lb.BackColor);
 			e.Graphics.FillRectangle (b, e.Bounds);
 			b.Dispose ();
 
 			int offset = 0;
-			// br1 is the normal text brush and br2 is used on the selected, highlighted row. Both
+			// textBrush is the normal text brush and selectedTextBrush is used on the selected, highlighted row. Both
 			// draw handlers reassign the field on every call.
-			this.br = br1;
+			this.itemTextBrush = textBrush;
 			if (((e.State & DrawItemState.Selected )) > 0)
 			{
-				render.Draw (b1);
+				render.Draw (listItemBox);
 				offset = 104;
-				br = br2;
+				itemTextBrush = selectedTextBrush;
 			} // offset between normal and dark icons.
 			else if ((e.State & DrawItemState.HotLight) > 0)
 			{
@@ -134,12 +134,12 @@ namespace Infragistics.UltraChart.Design
 			int w = (int) ((r.Height - size.Height) / 2 );
 			// The text starts one row-height to the right of the row's left edge, plus 4, so it
 			// clears the square icon. With r.X = 0, text starts at x = 52.
-			e.Graphics.DrawString (st, this.listBox1.Font, br, r.Height + r.X + 4, r.Y + w);
+			e.Graphics.DrawString (st, this.listBox1.Font, itemTextBrush, r.Height + r.X + 4, r.Y + w);
 		}
 
 		/// <summary>
 		/// Shared owner-draw handler for the colour model, scaling and axis lists. Only the
-		/// selected row gets the highlight box, and disabled rows use br3.
+		/// selected row gets the highlight box, and disabled rows use disabledTextBrush.
 		/// </summary>
 		private void Gradient_DrawItem (object sender, System.Windows.Forms.DrawItemEventArgs e)
 		{
@@ -148,26 +148,26 @@ namespace Infragistics.UltraChart.Design
 
 			Rectangle r = e.Bounds;
 			
-			b1.rect = r;
+			listItemBox.rect = r;
 
 			Brush b = new SolidBrush (lb.BackColor);
 			e.Graphics.FillRectangle (b, e.Bounds);
 			b.Dispose ();
 
-			br = br1;
+			itemTextBrush = textBrush;
 			if (((e.State & DrawItemState.Selected )) > 0)
 			{
-				render.Draw (b1);
-				br = br2;
+				render.Draw (listItemBox);
+				itemTextBrush = selectedTextBrush;
 			}
 			else if ((e.State & DrawItemState.Disabled) > 0)
-				br = br3;
+				itemTextBrush = disabledTextBrush;
 
 			string st = lb.Items[e.Index].ToString();
 			SizeF size = e.Graphics.MeasureString (st, lb.Font);
 			int w = (int) ((r.Height - size.Height) / 2 );
 			// There is no icon in these lists, so text starts 4 pixels in from the left edge.
-			e.Graphics.DrawString (st, lb.Font, br, r.X + 4, r.Y + w);
+			e.Graphics.DrawString (st, lb.Font, itemTextBrush, r.X + 4, r.Y + w);
 		}
 
 		public int SelectedTab

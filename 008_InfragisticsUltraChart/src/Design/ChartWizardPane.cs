@@ -506,10 +506,10 @@ namespace Infragistics.UltraChart.Design
 		private Infragistics.UltraChart.Resources.Editor.GridControl gridControl1;
 		private ChartWizard _WizardForm;
 
-        Infragistics.UltraChart.Core.Primitives.Box b1,b2,b3;
+        Infragistics.UltraChart.Core.Primitives.Box listItemBox,tabNormalBox,tabOverBox;
         Infragistics.UltraChart.Render.IFGGraphics2D render;
         AxisSettings[][] mAxesName;
-		System.Drawing.Brush br1,br2,br3, br;
+		System.Drawing.Brush textBrush,selectedTextBrush,disabledTextBrush, itemTextBrush;
 		TileSkin chartImages;
 		private string[] formatString;
 
