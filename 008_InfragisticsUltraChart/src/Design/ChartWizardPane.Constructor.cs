@@ -218,22 +218,22 @@ namespace Infragistics.UltraChart.Design {
 				new AxisSettings(SR.GetString("X_Text"), "Axis.X"), new AxisSettings(SR.GetString("Y_Text"), "Axis.Y"), new AxisSettings(SR.GetString("X2_Text"), "Axis.X2"), new AxisSettings(SR.GetString("Y2_Text"), "Axis.Y2")
 			};
 
-			AxisSettings[] l4  = new AxisSettings[4] { 
+			AxisSettings[] yzAxes  = new AxisSettings[4] { 
 				new AxisSettings(SR.GetString("Y_Text"), "Axis.Y"), new AxisSettings(SR.GetString("Z_Text"), "Axis.Z"), new AxisSettings(SR.GetString("Y2_Text"), "Axis.Y2"), new AxisSettings(SR.GetString("Z2_Text"), "Axis.Z2")
 			};
 
-			AxisSettings[] l44  = new AxisSettings[4] { 
+			AxisSettings[] xzAxes  = new AxisSettings[4] { 
 				new AxisSettings(SR.GetString("X_Text"), "Axis.X"), new AxisSettings(SR.GetString("Z_Text"), "Axis.Z"), new AxisSettings(SR.GetString("X2_Text"), "Axis.X2"), new AxisSettings(SR.GetString("Z2_Text"), "Axis.Z2")
 			};
 
-			AxisSettings[] all22  = new AxisSettings[2] { 
+			AxisSettings[] radialAxes  = new AxisSettings[2] { 
 				new AxisSettings(SR.GetString("Radial_Text"), "Axis.X"), new AxisSettings(SR.GetString("Y_Text"), "Axis.Y")
 			};
 
-			AxisSettings[] single  = new AxisSettings[1] { 
+			AxisSettings[] pie3DLabels  = new AxisSettings[1] { 
 				new AxisSettings(SR.GetString("Pie_Text"), "PieChart3D.Labels")
 			};
-			AxisSettings[] single2  = new AxisSettings[1] { 
+			AxisSettings[] doughnutLabels  = new AxisSettings[1] { 
 				new AxisSettings(SR.GetString("Pie_Text"), "DoughnutChart.Labels")
 			};
 
@@ -246,7 +246,7 @@ namespace Infragistics.UltraChart.Design {
 												 all2,
 												 all2,
 												 all2,
-												 single,
+												 pie3DLabels,
 												 all2,
 												 all2,
 												 all2,
@@ -255,14 +255,14 @@ namespace Infragistics.UltraChart.Design {
 												 all3,
 												 all3,
 												 all3,
-												 single,
+												 pie3DLabels,
 												 all2,
 												 all2,
 												 all2,
-												 l4,
-												 l44,
+												 yzAxes,
+												 xzAxes,
 												 new AxisSettings[1] { new AxisSettings(SR.GetString("Y_Text"), "Axis.Y") },
-												 single2,
+												 doughnutLabels,
 												 all2,
 												 all2,
 												 all4,
@@ -270,16 +270,16 @@ namespace Infragistics.UltraChart.Design {
 												 all2,
 												 all2,
 												 all2,
-												 all22,
+												 radialAxes,
 												 all4,
 												 all4,
 												 all4,
 												 all4,
 												 all4,
 												 null,
-												 single2,
-												 l4,
-												 l44,
+												 doughnutLabels,
+												 yzAxes,
+												 xzAxes,
 												 all3,
 												 all3,
 												 all2,
