@@ -333,8 +333,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
         { 
             WrapTextAxisLabelLayoutBehavior wrapText = new WrapTextAxisLabelLayoutBehavior();
             StaggerAxisLabelLayoutBehavior stagger = new StaggerAxisLabelLayoutBehavior();
-            RotateAxisLabelLayoutBehavior rotate1 = new RotateAxisLabelLayoutBehavior();
-            return new AxisLabelLayoutBehavior[] { wrapText, stagger, rotate1 };
+            RotateAxisLabelLayoutBehavior rotate = new RotateAxisLabelLayoutBehavior();
+            return new AxisLabelLayoutBehavior[] { wrapText, stagger, rotate };
         }
         public static AxisLabelLayoutBehaviorCollection GetDefaultCollection()
         { 
@@ -347,14 +347,14 @@ namespace Infragistics.UltraChart.Resources.Appearance
         public static AxisLabelLayoutBehaviorCollection GetDefaultCollection(AxisLabelAppearanceBase labelsApp)
         { 
             AxisLabelLayoutBehaviorCollection behaviors = new AxisLabelLayoutBehaviorCollection();
-            FontScalingAxisLabelLayoutBehavior fsz00 = new FontScalingAxisLabelLayoutBehavior();
-            fsz00.EnableRollback = false;
-            behaviors.Add(fsz00);
+            FontScalingAxisLabelLayoutBehavior fontScaling = new FontScalingAxisLabelLayoutBehavior();
+            fontScaling.EnableRollback = false;
+            behaviors.Add(fontScaling);
             behaviors.AddRange(GetRepeatingDefaultEffectsPart());
-            FontScalingAxisLabelLayoutBehavior fsz5perc = new FontScalingAxisLabelLayoutBehavior();
-            fsz5perc.EnableRollback = false;
-            fsz5perc.MinimumSize = 5.9f;
-            behaviors.Add(fsz5perc);
+            FontScalingAxisLabelLayoutBehavior smallerFontScaling = new FontScalingAxisLabelLayoutBehavior();
+            smallerFontScaling.EnableRollback = false;
+            smallerFontScaling.MinimumSize = 5.9f;
+            behaviors.Add(smallerFontScaling);
             behaviors.AddRange(GetRepeatingDefaultEffectsPart());
             ClipTextAxisLabelLayoutBehavior clipText = new ClipTextAxisLabelLayoutBehavior();
             // Clipping stays on unless the labels use a custom angle that is not a multiple of 90.
