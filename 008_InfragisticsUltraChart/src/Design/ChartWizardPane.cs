@@ -236,9 +236,7 @@ namespace Infragistics.UltraChart.Design
 				{
 					((UltraChart)_Component).SavePreset(writer,"saved","saved",WinChartHelper.PresetType.All);
 				}
-				string Text = "";
-				Text = writer.GetStringBuilder().ToString();
-				StringReader reader = new StringReader(Text);
+				StringReader reader = new StringReader(writer.GetStringBuilder().ToString());
 
 				//Load chart preset onto the local ultraChart1
 				ultraChart1.LoadPreset(reader,true);
@@ -435,9 +433,7 @@ namespace Infragistics.UltraChart.Design
 			//Get chart preset
 			System.IO.StringWriter writer = new StringWriter();
 			ultraChart1.SavePreset(writer,"DesignerGenerated","Designer Generated Preset",WinChartHelper.PresetType.All);
-			string Text = "";
-			Text = writer.GetStringBuilder().ToString();
-			StringReader reader = new StringReader(Text);
+			StringReader reader = new StringReader(writer.GetStringBuilder().ToString());
 
 			IChartComponent newChart = (IChartComponent)_Component;
 

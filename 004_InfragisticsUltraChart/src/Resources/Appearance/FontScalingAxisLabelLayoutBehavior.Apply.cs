@@ -26,8 +26,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 
             if ( this.SameFontForAllLabels )
             {
-                AxisLabelInfoCollection all = labels;
-                return this.Scale( all, room, vertical );
+                return this.Scale( labels, room, vertical );
             }
 
             bool allFit = true;
