@@ -121,7 +121,7 @@ namespace Infragistics.UltraChart.Design
                 if (dataLabel == null)
                 {
                     dataLabel = new ChartTextAppearance();
-                    ((ChartAppearance)dataLabel).SetComponent(this.ultraChart1);
+                    dataLabel.SetComponent(this.ultraChart1);
                     dataLabel.Row = -2;
                     dataLabel.Column = -2;
                 }
@@ -208,7 +208,7 @@ namespace Infragistics.UltraChart.Design
                         }
                     }
                     if (dataLabel != null)
-                        ((ChartAppearance)dataLabel).SetComponent(this.ultraChart1);
+                        dataLabel.SetComponent(this.ultraChart1);
                 }
                 return dataLabel;
             }

@@ -208,9 +208,9 @@ namespace Infragistics.UltraChart.Design
 				ultraChart1.BubbleChart.ChartText.Clear();
 				ultraChart1.ScatterChart.ChartText.Clear();
 				ultraChart1.HeatMapChart.ChartText.Clear();
-				((ScatterChartAppearance)ultraChart1.ProbabilityChart).ChartText.Clear();
-				((HierarchicalChartAppearance)ultraChart1.FunnelChart).ChartText.Clear();
-				((HierarchicalChartAppearance)ultraChart1.PyramidChart).ChartText.Clear();
+				ultraChart1.ProbabilityChart.ChartText.Clear();
+				ultraChart1.FunnelChart.ChartText.Clear();
+				ultraChart1.PyramidChart.ChartText.Clear();
 
 				//Data sources are not picked up by the LoadPreset, so handle it separately
 				//The equivalent of DataSource & DataMember for the property pack are null
@@ -285,7 +285,7 @@ namespace Infragistics.UltraChart.Design
 				checkBox4.Checked = ultraChart1.Data.UseRowLabelsColumn;
 				// NumericUpDown.Value throws ArgumentOutOfRangeException when RowLabelsColumn
 				// falls outside the control's Minimum and Maximum.
-				numericUpDown1.Value = (decimal) ultraChart1.Data.RowLabelsColumn;
+				numericUpDown1.Value = ultraChart1.Data.RowLabelsColumn;
 
 				//Set Datalabels visibility
 				DatApp.SetComponent((IChartComponent)_Component);
