@@ -72,7 +72,7 @@ namespace Infragistics.UltraChart.Design
 			else
 				if ( sender == seriesPEsListBox.L )
 			{
-				( (System.Windows.Forms.PropertyGrid)this.seriesPEPropertyGrid ).SelectedObject = seriesPEsListBox.L.SelectedItem;
+				this.seriesPEPropertyGrid.SelectedObject = seriesPEsListBox.L.SelectedItem;
 			}
 			else
 				if ( sender == chartLayerSeriesListBox.L )
@@ -271,7 +271,7 @@ namespace Infragistics.UltraChart.Design
 		{
 			if ( sender == addChartAreaButton )
 			{
-				ChartArea added = new ChartArea( ultraChart1 as IChartComponent );
+				ChartArea added = new ChartArea( ultraChart1 );
 
 				this.ultraChart1.CompositeChart.ChartAreas.Add( added );
 				// Setting SelectedIndex raises SelectedIndexChanged, so the area's controls are
@@ -288,7 +288,7 @@ namespace Infragistics.UltraChart.Design
 			else
 				if ( sender == addChartLayerButton )
 			{
-				ChartLayerAppearance added = new ChartLayerAppearance( ultraChart1 as IChartComponent );
+				ChartLayerAppearance added = new ChartLayerAppearance( ultraChart1 );
 
 				this.ultraChart1.CompositeChart.ChartLayers.Add( added );
 				this.chartLayersListBox.L.SelectedIndex = this.chartLayersListBox.L.Items.Add( added );
@@ -303,7 +303,7 @@ namespace Infragistics.UltraChart.Design
 			else
 				if ( sender == addLegendButton )
 			{
-				CompositeLegend added = new CompositeLegend( ultraChart1 as IChartComponent );
+				CompositeLegend added = new CompositeLegend( ultraChart1 );
 
 				this.ultraChart1.CompositeChart.Legends.Add( added );
 				this.legendsListbox.L.SelectedIndex = this.legendsListbox.L.Items.Add( added );
@@ -443,37 +443,37 @@ namespace Infragistics.UltraChart.Design
 			switch ( e.Tool.Key )
 			{
 				case "addNumericSeriesButtonTool":
-					addedSeries = new NumericSeries( ultraChart1 as IChartComponent );
+					addedSeries = new NumericSeries( ultraChart1 );
 					break;
 				case "addXYSeriesButtonTool":
-					addedSeries = new XYSeries( ultraChart1 as IChartComponent );
+					addedSeries = new XYSeries( ultraChart1 );
 					break;
 				case "addXYZSeriesButtonTool":
-					addedSeries = new XYZSeries( ultraChart1 as IChartComponent );
+					addedSeries = new XYZSeries( ultraChart1 );
 					break;
 				case "addNumericTimeSeriesButtonTool":
-					addedSeries = new NumericTimeSeries( ultraChart1 as IChartComponent );
+					addedSeries = new NumericTimeSeries( ultraChart1 );
 					break;
 				case "addCandleSeriesButtonTool":
-					addedSeries = new CandleSeries( ultraChart1 as IChartComponent );
+					addedSeries = new CandleSeries( ultraChart1 );
 					break;
 				case "addGanttSeriesButtonTool":
-					addedSeries = new GanttSeries( ultraChart1 as IChartComponent );
+					addedSeries = new GanttSeries( ultraChart1 );
 					break;
 				case "addBoxSetSeriesButtonTool":
-					addedSeries = new BoxSetSeries( ultraChart1 as IChartComponent );
+					addedSeries = new BoxSetSeries( ultraChart1 );
 					break;
 				case "addXAxisButtonTool":
-					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.X_Axis );
+					addedAxis = new AxisItem( ultraChart1, AxisNumber.X_Axis );
 					break;
 				case "addYAxisButtonTool":
-					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.Y_Axis );
+					addedAxis = new AxisItem( ultraChart1, AxisNumber.Y_Axis );
 					break;
 				case "addX2AxisButtonTool":
-					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.X2_Axis );
+					addedAxis = new AxisItem( ultraChart1, AxisNumber.X2_Axis );
 					break;
 				case "addY2AxisButtonTool":
-					addedAxis = new AxisItem( ultraChart1 as IChartComponent, AxisNumber.Y2_Axis );
+					addedAxis = new AxisItem( ultraChart1, AxisNumber.Y2_Axis );
 					break;
 			}
 			// With no chart area selected, the new axis is dropped and not added anywhere.
