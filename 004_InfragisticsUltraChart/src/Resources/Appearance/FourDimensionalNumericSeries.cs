@@ -200,13 +200,12 @@ namespace Infragistics.UltraChart.Resources.Appearance
 						new FourDimensionalNumericDataPoint();
 					
 
-					// obj_z is read from ValueWColumn and obj_t from ValueZColumn. The variable
-					// letters do not match the column letters, so keep this mapping when editing.
+					// obj_w is read from ValueWColumn and obj_z from ValueZColumn.
 					// W is optional: no DataBind sets ValueWColumn, so an unset W reads as 0.
-					Object obj_z = this.Data.ValueWColumn != null && this.Data.ValueWColumn.Length > 0 ? table.Rows[ i ][ this.Data.ValueWColumn ] : (object)0.0d;
+					Object obj_w = this.Data.ValueWColumn != null && this.Data.ValueWColumn.Length > 0 ? table.Rows[ i ][ this.Data.ValueWColumn ] : (object)0.0d;
 					Object obj_x = table.Rows[ i ][ this.Data.ValueXColumn ];
 					Object obj_y = table.Rows[ i ][ this.Data.ValueYColumn ];
-					Object obj_t = table.Rows[ i ][ this.Data.ValueZColumn ];
+					Object obj_z = table.Rows[ i ][ this.Data.ValueZColumn ];
 
 					// A null or missing label column gives every point an empty label.
 					String obj_l = labelColumnUsable ? table.Rows[ i ][ this.Data.LabelColumn ].ToString() : "";
@@ -224,20 +223,20 @@ namespace Infragistics.UltraChart.Resources.Appearance
 						|| 
 						obj_y == null
 						||
-						obj_t is System.DBNull 
+						obj_z is System.DBNull 
 						|| 
-						obj_t == null;
+						obj_z == null;
 
 					// Each value stays 0 when parsing fails, since TryParse also writes 0 on
 					// failure. DBNull becomes "" and so gives 0, and empty points are still added
 					// with zeros.
-					double double_z = 0.0d;
+					double double_w = 0.0d;
 					double double_x = 0.0d;
 					double double_y = 0.0d;
-					double double_t = 0.0d;
+					double double_z = 0.0d;
 
 					// used double.TryParse to handle number already in local format
-					double.TryParse( obj_z.ToString(), System.Globalization.NumberStyles.Any, null, out double_z );
+					double.TryParse( obj_w.ToString(), System.Globalization.NumberStyles.Any, null, out double_w );
 
 					// used double.TryParse to handle number already in local format
 					double.TryParse( obj_x.ToString(), System.Globalization.NumberStyles.Any, null, out double_x );
@@ -246,14 +245,14 @@ namespace Infragistics.UltraChart.Resources.Appearance
 					double.TryParse( obj_y.ToString(), System.Globalization.NumberStyles.Any, null, out double_y );
 
 					// used double.TryParse to handle number already in local format
-					double.TryParse( obj_t.ToString(), System.Globalization.NumberStyles.Any, null, out double_t );
+					double.TryParse( obj_z.ToString(), System.Globalization.NumberStyles.Any, null, out double_z );
 
 					// ValueW takes the ValueWColumn number and ValueZ takes the ValueZColumn
 					// number, matching the column reads above.
-					item.ValueW	= double_z;
+					item.ValueW	= double_w;
 					item.ValueX	= double_x;
 					item.ValueY	= double_y;
-					item.ValueZ	= double_t;
+					item.ValueZ	= double_z;
 					item.DataBound = true;
 					this.Points.Add( item );
 				}
