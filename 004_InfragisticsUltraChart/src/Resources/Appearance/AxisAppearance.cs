@@ -105,16 +105,16 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		{
 			// component and axisNumber are still unset when this runs from the parameterless
 			// constructor.
-			labelAppearance		= new AxisLabelAppearance((ChartAppearance)this, "Labels", this.axisNumber, component);
+			labelAppearance		= new AxisLabelAppearance(this, "Labels", this.axisNumber, component);
 
-			majorGridLines		= new GridlinesAppearance((ChartAppearance)this, "MajorGridLines", GridlinesAppearance.GridlinesType.Major);
-			minorGridLines		= new GridlinesAppearance((ChartAppearance)this, "MinorGridLines", GridlinesAppearance.GridlinesType.Minor);
-			stripLineAppearance = new StripLineAppearance((ChartAppearance)this, "StripLines");
+			majorGridLines		= new GridlinesAppearance(this, "MajorGridLines", GridlinesAppearance.GridlinesType.Major);
+			minorGridLines		= new GridlinesAppearance(this, "MinorGridLines", GridlinesAppearance.GridlinesType.Minor);
+			stripLineAppearance = new StripLineAppearance(this, "StripLines");
 
-			_ScrollScale = new ScrollScaleAppearance((ChartAppearance)this, "ScrollScale");
+			_ScrollScale = new ScrollScaleAppearance(this, "ScrollScale");
 			cafs = new ChartAxisFormatSource();
 
-			_Margin = new AxisMarginAppearance((ChartAppearance)this, "Margin", component);
+			_Margin = new AxisMarginAppearance(this, "Margin", component);
 		}
 
 		/// <summary>
@@ -306,7 +306,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			}
 			set
 			{
-				this._ScrollScale = (ScrollScaleAppearance)value;
+				this._ScrollScale = value;
 
 				
 				UpdateAll(true, true);
@@ -575,7 +575,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			set
 			{
 				
-				_Margin = (AxisMarginAppearance)value;
+				_Margin = value;
 				UpdateAll(true, true);
 			}
 		}
@@ -617,7 +617,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 				// Major.
 				if ( value == null )
 				{
-					value = new GridlinesAppearance((ChartAppearance)this, "MajorGridLines", GridlinesAppearance.GridlinesType.Major);
+					value = new GridlinesAppearance(this, "MajorGridLines", GridlinesAppearance.GridlinesType.Major);
 				}
 				majorGridLines = value;
 				majorGridLines.SetParentAppearance(this);
@@ -659,7 +659,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			{
 				if ( value == null )
 				{
-					value = new StripLineAppearance((ChartAppearance)this, "StripLines");
+					value = new StripLineAppearance(this, "StripLines");
 				}
 				stripLineAppearance = value;
 				stripLineAppearance.SetParentAppearance(this);
@@ -698,7 +698,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			{
 				if ( value == null )
 				{
-					value = new GridlinesAppearance((ChartAppearance)this, "MinorGridLines", GridlinesAppearance.GridlinesType.Minor);
+					value = new GridlinesAppearance(this, "MinorGridLines", GridlinesAppearance.GridlinesType.Minor);
 				}
 				minorGridLines = value;
 				minorGridLines.SetParentAppearance(this);
@@ -913,7 +913,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 				{
 					// This replacement is built without a component, unlike the one created in
 					// CreateApp.
-					value = new AxisLabelAppearance((ChartAppearance)this, "Labels", this.axisNumber );
+					value = new AxisLabelAppearance(this, "Labels", this.axisNumber );
 				}
 				labelAppearance = value;
 
@@ -1069,7 +1069,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 				}
 				else
 				{
-					this.timeAxisAppearance = (TimeAxisAppearance)value;
+					this.timeAxisAppearance = value;
 				}
 			}
 		}

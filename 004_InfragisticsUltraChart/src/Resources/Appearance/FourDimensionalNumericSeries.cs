@@ -202,7 +202,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 
 					// obj_w is read from ValueWColumn and obj_z from ValueZColumn.
 					// W is optional: no DataBind sets ValueWColumn, so an unset W reads as 0.
-					Object obj_w = this.Data.ValueWColumn != null && this.Data.ValueWColumn.Length > 0 ? table.Rows[ i ][ this.Data.ValueWColumn ] : (object)0.0d;
+					Object obj_w = this.Data.ValueWColumn != null && this.Data.ValueWColumn.Length > 0 ? table.Rows[ i ][ this.Data.ValueWColumn ] : 0.0d;
 					Object obj_x = table.Rows[ i ][ this.Data.ValueXColumn ];
 					Object obj_y = table.Rows[ i ][ this.Data.ValueYColumn ];
 					Object obj_z = table.Rows[ i ][ this.Data.ValueZColumn ];
