@@ -248,7 +248,7 @@ namespace Infragistics.UltraChart.Design
 			// Every picture box is created for a type that has an entry in the table. A lookup for
 			// a type without an entry would return null, and unboxing that throws.
 			int index = ((ChartIconInfo)ChartIconInfoTable[ct]).SkinIndex;
-			pb.Image = (Image)ChartImagesSkin.Elements[index + HOVER_IMAGE_OFFSET].Image;
+			pb.Image = ChartImagesSkin.Elements[index + HOVER_IMAGE_OFFSET].Image;
 		}
 
 		private void pictureBoxes_MouseLeave(object sender, System.EventArgs e)
@@ -259,9 +259,9 @@ namespace Infragistics.UltraChart.Design
 			// After hover, this restores the selected image for the current type and the normal
 			// image for all others.
 			if (ctype == ct)
-				pb.Image = (Image)ChartImagesSkin.Elements[index + SELECTED_IMAGE_OFFSET].Image;
+				pb.Image = ChartImagesSkin.Elements[index + SELECTED_IMAGE_OFFSET].Image;
 			else
-				pb.Image = (Image)ChartImagesSkin.Elements[index].Image;
+				pb.Image = ChartImagesSkin.Elements[index].Image;
 		}
 
 		#endregion Event Handlers
@@ -302,9 +302,9 @@ namespace Infragistics.UltraChart.Design
 			// ctype is read only when the box is created, so SetValue must be called before
 			// ResetTabs for the selected image to show.
 			if (currentChartType == ctype)
-				pb.Image = (Image)ChartImagesSkin.Elements[iconInfo.SkinIndex + SELECTED_IMAGE_OFFSET].Image;
+				pb.Image = ChartImagesSkin.Elements[iconInfo.SkinIndex + SELECTED_IMAGE_OFFSET].Image;
 			else
-				pb.Image = (Image)ChartImagesSkin.Elements[iconInfo.SkinIndex].Image;
+				pb.Image = ChartImagesSkin.Elements[iconInfo.SkinIndex].Image;
 			pb.MouseDown += new MouseEventHandler(this.pictureBoxes_MouseDown);
 			pb.MouseEnter += new EventHandler(this.pictureBoxes_MouseEnter);
 			pb.MouseLeave += new EventHandler(this.pictureBoxes_MouseLeave);

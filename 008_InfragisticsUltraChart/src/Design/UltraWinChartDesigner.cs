@@ -71,7 +71,7 @@ namespace Infragistics.UltraChart.Design
                 // The component is assigned again before every show, so the shared wizard always
                 // works on this designer's chart. Show is modeless.
                 Wizard.Component = Component;
-                ((Control)Wizard).Show();
+                Wizard.Show();
             }
         }
         #endregion

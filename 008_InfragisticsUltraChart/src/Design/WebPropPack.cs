@@ -169,7 +169,7 @@ namespace Infragistics.UltraChart.Design
 		/// </summary>
 		object IServiceProvider.GetService(Type serviceType)
 		{
-			return ( (IServiceProvider)this.baseContext ).GetService( serviceType );
+			return this.baseContext.GetService( serviceType );
 		}
 
 		#endregion

@@ -196,7 +196,7 @@ namespace Infragistics.UltraChart.Design
 				{
 					// traverse down, adding indent
 					current_Y = current_Y + _ItemHeight + _VSpacing;
-					paintNode((TreeNode)node.Nodes[i], g, orig_x, current_Y, depth + 1);
+					paintNode(node.Nodes[i], g, orig_x, current_Y, depth + 1);
 				}
 			}
 		}

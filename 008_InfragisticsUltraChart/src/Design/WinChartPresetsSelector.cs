@@ -232,7 +232,7 @@ namespace Infragistics.UltraChart.Design
 
 			// The background image is kept separately and reassigned after the snapshot reloads on
 			// cancel.
-			this.OriginalBackgroundImage = ((System.Windows.Forms.Control)this.chart).BackgroundImage;
+			this.OriginalBackgroundImage = this.chart.BackgroundImage;
 		
 			// have this check the assembly for predefined preset resources:
 			Stream stmRes = this.GetType().Assembly.GetManifestResourceStream("Infragistics.UltraChart.Design.DefaultPresets.UltraChartDefaultPreset.xml");
@@ -457,7 +457,7 @@ namespace Infragistics.UltraChart.Design
 				System.IO.StringReader sr = new System.IO.StringReader(this.origChart.GetStringBuilder().ToString());
 
 				chart.LoadPreset(sr, true);
-				((Control)this.chart).BackgroundImage = OriginalBackgroundImage;
+				this.chart.BackgroundImage = OriginalBackgroundImage;
 			}
 		}
 

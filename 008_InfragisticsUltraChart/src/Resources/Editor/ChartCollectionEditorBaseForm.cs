@@ -131,7 +131,7 @@ namespace Infragistics.UltraChart.Resources.Editor
 				object item = listBox.SelectedItem;
 				if (item != null)
 				{
-					((IList)collection).Remove(item);
+					collection.Remove(item);
 					listBox.Items.Remove(item);
 					RefreshChart();
 				}

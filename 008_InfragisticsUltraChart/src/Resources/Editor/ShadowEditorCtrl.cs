@@ -404,7 +404,7 @@ namespace Infragistics.UltraChart.Resources.Editor
 			e.Graphics.Transform = m;
 
 			e.Graphics.DrawPath( pen, path );
-			e.Graphics.DrawString( text, font, brush, (int) x, y );
+			e.Graphics.DrawString( text, font, brush, x, y );
 			e.Graphics.ResetTransform( );
 
 			// pts[1] is the origin transformed about itself, so it equals origin and this line has
