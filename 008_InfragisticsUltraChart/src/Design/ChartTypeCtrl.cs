@@ -341,7 +341,7 @@ namespace Infragistics.UltraChart.Design
 			UltraTab allTab = _MainTabControl.Tabs.Add("All", "All");
 			allTab.TabPage.AutoScroll = true;
 
-			UltraTab compositeTab = _MainTabControl.Tabs.Add("Composite", "Composite");
+			_MainTabControl.Tabs.Add("Composite", "Composite");
 
 			Hashtable tabs = new Hashtable();
 			tabs.Add(_MainTabControl.Tabs["All"], new Point(0,0));

@@ -22,7 +22,6 @@ namespace Infragistics.UltraChart.Design
 			ctrlChartType.SetValue(val);
 			// Tabs are reset both before showing the drop-down and after it closes.
 			ctrlChartType.ResetTabs();
-			object obj = null;
 			if (context != null && ctrlChartType != null)
 			{
 				// Only a ChartLayerAppearance instance counts as composite; any other instance,
@@ -30,7 +29,7 @@ namespace Infragistics.UltraChart.Design
 				bool isComposite = context.Instance is ChartLayerAppearance;
 				ctrlChartType.SetComposite(isComposite);
 			}
-			obj =  base.EditValue(context, provider, val);
+			object obj =  base.EditValue(context, provider, val);
 			if (ctrlChartType != null)
 				ctrlChartType.ResetTabs();
 
