@@ -192,7 +192,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 					NumericDataPoint item = 
 						new NumericDataPoint();
 
-					// (BR33870) Don't want to bind rows marked for deletion.
+					// Don't want to bind rows marked for deletion.
 					if ( table.Rows[i].RowState != DataRowState.Deleted )
 					{
 						Object obj = table.Rows[ i ][ this.Data.ValueColumn ];
