@@ -1110,9 +1110,9 @@ namespace Infragistics.UltraChart.Resources.Appearance
 				
 				// the axis is an instance of SetLabelAxis when limiting ticks is not required
 				if ( axis is SetLabelAxis )
-					maxTicks = Math.Max( maxTicks, 1 );
+					maxTicks = Math.Max( maxTicks, SMARTAXIS_MIN_TICKS );
 				else
-					maxTicks = Math.Min( SMARTAXIS_MAX_TICKS, Math.Max(1, maxTicks) );
+					maxTicks = Math.Min( SMARTAXIS_MAX_TICKS, Math.Max(SMARTAXIS_MIN_TICKS, maxTicks) );
 				
 				Interval interval = null;
 				if ( axis.Maximum is double )
