@@ -107,12 +107,12 @@ namespace Infragistics.UltraChart.Design
 			if (((e.State & DrawItemState.Selected )) > 0)
 			{
 				render.Draw (listItemBox);
-				offset = 104;
+				offset = ChartTypeCtrl.SELECTED_IMAGE_OFFSET;
 				itemTextBrush = selectedTextBrush;
 			} // offset between normal and dark icons.
 			else if ((e.State & DrawItemState.HotLight) > 0)
 			{
-				offset = 52;
+				offset = ChartTypeCtrl.HOVER_IMAGE_OFFSET;
 				e.Graphics.DrawRectangle (Pens.Red, r);
 			}
 			
