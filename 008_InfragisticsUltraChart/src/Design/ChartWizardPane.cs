@@ -458,16 +458,16 @@ namespace Infragistics.UltraChart.Design
 				real.BackgroundImage = ultraChart1.BackgroundImage;
 
 				//Serialize pes for each series
-				foreach (ISeries ss in real.Series)
+				foreach (ISeries series in real.Series)
 				{
 				   
-					ISeries ss2 = ultraChart1.Series.FromKey(ss.Key);
-					if (ss2 != null)
+					ISeries previewSeries = ultraChart1.Series.FromKey(series.Key);
+					if (previewSeries != null)
 					{
-						ss.PEs.Clear();
+						series.PEs.Clear();
 						// The preview's PE list is cloned, so the component's series do not share
 						// the collection with the preview chart.
-						ss.PEs.AddRange(ss2.PEs.Clone().ToArray());
+						series.PEs.AddRange(previewSeries.PEs.Clone().ToArray());
 					}
 				}
 			}
