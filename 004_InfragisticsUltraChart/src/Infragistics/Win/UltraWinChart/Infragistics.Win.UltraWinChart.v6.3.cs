@@ -295,9 +295,9 @@ namespace Infragistics.Win.UltraWinChart
 			// The point is rounded toward the midpoint of its two neighbours, which lies on the
 			// inner side of a convex outline. For example, p1.X=10.6 with a neighbour midpoint of
 			// 8 floors to 10, staying inside the path rather than on its edge.
-			PointF temp = new PointF((p0.X + p2.X) / 2, (p0.Y + p2.Y) / 2);
+			PointF midpoint = new PointF((p0.X + p2.X) / 2, (p0.Y + p2.Y) / 2);
 
-			if(p1.X > temp.X)
+			if(p1.X > midpoint.X)
 			{
 				p.X =(int) Math.Floor((double)p1.X);
 			}
@@ -305,7 +305,7 @@ namespace Infragistics.Win.UltraWinChart
 			{
 				p.X = (int) Math.Ceiling((double)p1.X);
 			}
-			if(p1.Y > temp.Y)
+			if(p1.Y > midpoint.Y)
 			{
 				p.Y = (int) Math.Floor((double)p1.Y);
 			}
