@@ -18,41 +18,41 @@ namespace Infragistics.Win.UltraWinGrid.Design
 	{
 		private void SetSiblingNodesCheckedState(string nodeWithSiblingsKey, bool siblingsAreChecked)
 		{
-			UltraTreeNode treeNode1 = this.treeFeatures.GetNodeByKey(nodeWithSiblingsKey);
-			if (treeNode1 == null)
+			UltraTreeNode node = this.treeFeatures.GetNodeByKey(nodeWithSiblingsKey);
+			if (node == null)
 			{
 				return;
 			}
 
-			UltraTreeNode treeNode2 = null;
+			UltraTreeNode sibling = null;
 			while (true)
 			{
-				if (treeNode2 == null)
+				if (sibling == null)
 				{
 					// Starting from the first sibling includes nodes before the given one; the
 					// given node itself is skipped below.
-					treeNode2 = treeNode1.GetSibling(NodePosition.First);
-					if (treeNode2 == null)
+					sibling = node.GetSibling(NodePosition.First);
+					if (sibling == null)
 					{
-						treeNode2 = treeNode1.GetSibling(NodePosition.Next);
+						sibling = node.GetSibling(NodePosition.Next);
 					}
 				}
 				else
 				{
-					treeNode2 = treeNode2.GetSibling(Infragistics.Win.UltraWinTree.NodePosition.Next);
+					sibling = sibling.GetSibling(Infragistics.Win.UltraWinTree.NodePosition.Next);
 				}
 
-				if (treeNode2 == null)
+				if (sibling == null)
 				{
 					break;
 				}
 
-				if (treeNode2 != treeNode1)
+				if (sibling != node)
 				{
-					this.SetNodeCheckedState(treeNode2.Key, siblingsAreChecked);
+					this.SetNodeCheckedState(sibling.Key, siblingsAreChecked);
 				}
 
-				if (false == treeNode2.HasSibling(NodePosition.Next))
+				if (false == sibling.HasSibling(NodePosition.Next))
 				{
 					break;
 				}

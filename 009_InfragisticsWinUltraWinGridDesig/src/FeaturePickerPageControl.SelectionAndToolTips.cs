@@ -39,7 +39,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
         }				
 
 		// Backing field of DirtyStateChanged.
-		private EventHandler f;
+		private EventHandler dirtyStateChanged;
 
 		public event EventHandler DirtyStateChanged
 		{
@@ -48,12 +48,12 @@ namespace Infragistics.Win.UltraWinGrid.Design
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			add
 			{
-				this.f += value;
+				this.dirtyStateChanged += value;
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			remove
 			{
-				this.f -= value;
+				this.dirtyStateChanged -= value;
 			}
 		}
 

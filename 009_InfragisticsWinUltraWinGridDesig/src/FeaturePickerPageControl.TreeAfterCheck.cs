@@ -10,8 +10,8 @@ namespace Infragistics.Win.UltraWinGrid.Design
 
         private void OnSettingsDirty( EventArgs e )
         {
-            if ( null != this.f )
-                this.f( this, e );
+            if ( null != this.dirtyStateChanged )
+                this.dirtyStateChanged( this, e );
         }
 
         /// <summary>
