@@ -270,11 +270,9 @@ namespace Infragistics.Win.UltraWinGrid.Design
 
                     case 1: // FEATURENODE_OUTLOOKGROUPBY_SHOWGROUPBYBOX
                     {
-                        bool isHiddenPropertyValue;
-
                         // update the designtime grid
                         this.gridTemp.DisplayLayout.GroupByBox.Hidden =
-                        this.gridPreviewFeatures.DisplayLayout.GroupByBox.Hidden = isHiddenPropertyValue =            
+                        this.gridPreviewFeatures.DisplayLayout.GroupByBox.Hidden =            
                             !Utility.BoolFromCheckState(e.TreeNode.CheckedState);                        
                     }
                     break;
@@ -283,10 +281,8 @@ namespace Infragistics.Win.UltraWinGrid.Design
                     // under container "C".
                     case 2: // FEATURENODE_FIXEDHEADERS_ACTIVE
                     {
-                        bool isUseFixedHeadersPropertyValue;
-
                         this.gridTemp.DisplayLayout.UseFixedHeaders =
-                        this.gridPreviewFeatures.DisplayLayout.UseFixedHeaders = isUseFixedHeadersPropertyValue =
+                        this.gridPreviewFeatures.DisplayLayout.UseFixedHeaders =
                             Utility.BoolFromCheckState(e.TreeNode.CheckedState);
 
                         // enable the fixed headers band nodes
@@ -1077,11 +1073,9 @@ namespace Infragistics.Win.UltraWinGrid.Design
 
                     case 83: // FEATURENODE_EMPTYROWS_SHOWEMPTYROWS
                         {
-                            bool showEmptyRows;
-
                             // update the designtime grid
                             this.gridTemp.DisplayLayout.EmptyRowSettings.ShowEmptyRows =
-                            this.gridPreviewFeatures.DisplayLayout.EmptyRowSettings.ShowEmptyRows = showEmptyRows =
+                            this.gridPreviewFeatures.DisplayLayout.EmptyRowSettings.ShowEmptyRows =
                                 Utility.BoolFromCheckState(e.TreeNode.CheckedState);
                         }
                         break;
@@ -1137,11 +1131,9 @@ namespace Infragistics.Win.UltraWinGrid.Design
 
                     case 89: // FEATURENODE_SHOWADDNEWBOX
                         {
-                            bool isHiddenPropertyValue;
-
                             // update the designtime grid
                             this.gridTemp.DisplayLayout.AddNewBox.Hidden =
-                            this.gridPreviewFeatures.DisplayLayout.AddNewBox.Hidden = isHiddenPropertyValue =
+                            this.gridPreviewFeatures.DisplayLayout.AddNewBox.Hidden =
                                 !Utility.BoolFromCheckState(e.TreeNode.CheckedState);
                         }
                         break;
