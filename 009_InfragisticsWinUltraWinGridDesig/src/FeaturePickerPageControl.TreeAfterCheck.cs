@@ -238,8 +238,7 @@ namespace Infragistics.Win.UltraWinGrid.Design
                 // method. The finally block always clears it.
                 this.ignorePreviewGridPropertyChangedEvent = true;
 
-                // The cast requires every node in treeFeatures to be an UltraTreeNode.
-                String strNodeKey = ((Infragistics.Win.UltraWinTree.UltraTreeNode)e.TreeNode).Key;
+                String strNodeKey = e.TreeNode.Key;
 
                 // A null key, or a key missing from the table, maps to -1. No case matches -1, so
                 // only the container checks after the switch run.

@@ -115,7 +115,7 @@ namespace Infragistics.Win.UltraWinTree.Design
 
 		bool IUIElementDrawFilter.DrawElement( DrawPhase drawPhase, ref UIElementDrawParams drawParams )
 		{
-			ColumnSetLayoutTree tree = ((UIElement)drawParams.ControlElement).Control as ColumnSetLayoutTree;
+			ColumnSetLayoutTree tree = drawParams.ControlElement.Control as ColumnSetLayoutTree;
 
 			switch ( drawPhase )
 			{

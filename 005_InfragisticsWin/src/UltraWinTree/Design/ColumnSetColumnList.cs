@@ -554,7 +554,7 @@ namespace Infragistics.Win.UltraWinTree.Design
 					this.hasDragEnteredTreeBounds = true;
 
 				// Start a general purpose drag
-				selectionManager.OnDragStart( (ISelectableItem)column, dragPoint );
+				selectionManager.OnDragStart( column, dragPoint );
 
 				// Dispose of both temp elements.  They will recreate it on every drag to be
 				// sure that the sizes are exactly correct
