@@ -741,8 +741,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 		private string GetArgValue(int index)
 		{
 			UltraGridRow row = this.functionArgsGrid.Rows[index];
-			string strVal = row.Cells["Value"].Value.ToString().Trim();
-			return strVal;
+			return row.Cells["Value"].Value.ToString().Trim();
 		}
 
 		private bool IgnoreLastArg

@@ -144,8 +144,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			else
 				msg.codepage = CP_WINUNICODE;
 
-			int length = SendMessage(rtf.Handle, EM_GETTEXTLENGTHEX, ref msg, 0);
-			return length;
+			return SendMessage(rtf.Handle, EM_GETTEXTLENGTHEX, ref msg, 0);
 	    }
 
 		//get text
@@ -181,7 +180,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 
 			// The count of characters written is ignored. The string is taken from the builder up
 			// to the null terminator.
-			int numChars = SendMessage(rtf.Handle, EM_GETTEXTEX, ref structure, buffer);
+			SendMessage(rtf.Handle, EM_GETTEXTEX, ref structure, buffer);
 
 			return buffer.ToString();
 	    }
