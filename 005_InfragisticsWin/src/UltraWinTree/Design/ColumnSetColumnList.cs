@@ -537,7 +537,7 @@ namespace Infragistics.Win.UltraWinTree.Design
 					newElement.Rect.Y + (int)((double)(this.itemMouseDownPoint.Y - itemRect.Y) / itemRect.Height * newElement.Rect.Height));
 
 				// Turn off the standard index
-				this.itemDragIndex = -1;
+				this.itemDragIndex = InvalidIndex;
 
 				// Capture the mouse to the event listener control
 				lblDragEventListener.Capture = true;
