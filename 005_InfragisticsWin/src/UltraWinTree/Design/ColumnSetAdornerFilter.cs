@@ -191,7 +191,7 @@ namespace Infragistics.Win.UltraWinTree.Design
 
 			if ( adornerElement != null )
 			{
-				string str = null;
+				string toolTipText = null;
 				// The tooltip text depends on both the handle type and the area's drag
 				// orientation, giving four strings.
 				bool vertical = adornerElement.AdornerAreaElement.DragOrientation == Orientation.Vertical;
@@ -199,16 +199,16 @@ namespace Infragistics.Win.UltraWinTree.Design
 				if ( adornerElement.AdornerType == AdornerType.Span )
 				{
 					if ( vertical )
-						str =  SR.GetString("ColumnSetLayout_VerticalSpanTooltip");
+						toolTipText =  SR.GetString("ColumnSetLayout_VerticalSpanTooltip");
                     else
-                        str =  SR.GetString("ColumnSetLayout_HorizontalSpanTooltip");
+                        toolTipText =  SR.GetString("ColumnSetLayout_HorizontalSpanTooltip");
                 }
                 else if ( vertical )
-                    str =  SR.GetString("ColumnSetLayout_VerticalSizeTooltip");
+                    toolTipText =  SR.GetString("ColumnSetLayout_VerticalSizeTooltip");
                 else
-                    str =  SR.GetString("ColumnSetLayout_HorizontalSizeTooltip");
+                    toolTipText =  SR.GetString("ColumnSetLayout_HorizontalSizeTooltip");
 
-				toolTipInfoDefault.ToolTipText = str;
+				toolTipInfoDefault.ToolTipText = toolTipText;
 			}
 
 			return toolTipInfoDefault;
@@ -245,9 +245,9 @@ namespace Infragistics.Win.UltraWinTree.Design
                 {
                     // The cursor is loaded once on first use and kept until OnDispose releases it;
                     // the stream is only needed while the cursor is built.
-                    Stream str = typeof(Infragistics.Win.UltraWinTree.UltraTree).Module.Assembly.GetManifestResourceStream( typeof(Infragistics.Win.UltraWinTree.UltraTree), "SpanResizeVert.cur" ) ;
-                    this.spanResizeCursorVert = new Cursor( str );
-                    str.Close();
+                    Stream stream = typeof(Infragistics.Win.UltraWinTree.UltraTree).Module.Assembly.GetManifestResourceStream( typeof(Infragistics.Win.UltraWinTree.UltraTree), "SpanResizeVert.cur" ) ;
+                    this.spanResizeCursorVert = new Cursor( stream );
+                    stream.Close();
                 }
 
                 return this.spanResizeCursorVert;
@@ -260,9 +260,9 @@ namespace Infragistics.Win.UltraWinTree.Design
 			{
                 if ( null == this.spanResizeCursorHorz )
                 {
-                    Stream str = typeof(Infragistics.Win.UltraWinTree.UltraTree).Module.Assembly.GetManifestResourceStream( typeof(Infragistics.Win.UltraWinTree.UltraTree), "SpanResizeHorz.cur" ) ;
-                    this.spanResizeCursorHorz = new Cursor( str );
-                    str.Close();
+                    Stream stream = typeof(Infragistics.Win.UltraWinTree.UltraTree).Module.Assembly.GetManifestResourceStream( typeof(Infragistics.Win.UltraWinTree.UltraTree), "SpanResizeHorz.cur" ) ;
+                    this.spanResizeCursorHorz = new Cursor( stream );
+                    stream.Close();
                 }
 
                 return this.spanResizeCursorHorz;

@@ -34,10 +34,10 @@ namespace Infragistics.Win.UltraWinListView.Design
 			// children normally.
 			if ( parent is UltraWinGrid.UltraGridUIElement )
 			{
-				UltraWinGrid.UltraGrid g =  parent.Control as UltraWinGrid.UltraGrid;
+				UltraWinGrid.UltraGrid grid =  parent.Control as UltraWinGrid.UltraGrid;
 				// The grid's Tag is used as a flag; when it holds true the warning is drawn
 				// instead of the grid contents, and a non-bool Tag would throw here.
-				if ( null != g.Tag && (bool)g.Tag )
+				if ( null != grid.Tag && (bool)grid.Tag )
 				{
 					this.ReplaceWithWarningText( parent, this.message );
 					// Returning true stops the default child creation, so the text element added

@@ -434,7 +434,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 				sb.Append(this.function.Name);
 				sb.Append("( ");
 				int maxGridRowIndexToUse = 0;
-				if (this.HasVariableNumerOfArgs == true)
+				if (this.HasVariableNumberOfArgs == true)
 				{
 					// With a variable argument count, trailing empty rows past MinArgs are dropped
 					// from the output.
@@ -488,7 +488,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			}
 		}
 
-		private bool HasVariableNumerOfArgs
+		private bool HasVariableNumberOfArgs
 		{
 			get
 			{
@@ -504,7 +504,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			{
 				// This is true only for a fixed argument count with at least one optional slot
 				// between MinArgs and MaxArgs.
-				return (this.HasVariableNumerOfArgs == false && this.function.MaxArgs > this.function.MinArgs);
+				return (this.HasVariableNumberOfArgs == false && this.function.MaxArgs > this.function.MinArgs);
 			}
 		}
 
@@ -636,7 +636,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			// For a variable argument count, only MinArgs - 1 rows are added here. The next
 			// argument comes from the fixed add row, whose name is set in
 			// InitializeTemplateAddRow.
-			int range = this.HasVariableNumerOfArgs ? this.function.MinArgs - 1 : this.function.MaxArgs;
+			int range = this.HasVariableNumberOfArgs ? this.function.MinArgs - 1 : this.function.MaxArgs;
 			for ( int index = 0; index < range; index++)
 			{
 				UltraDataRow newArgsRow = ultraDataSource1.Rows.Add();
@@ -651,7 +651,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 
 			// The refresh fires InitializeRow for the add row so it gets its indicator appearance,
 			// because the rows above were added before it existed.
-			if ( this.HasVariableNumerOfArgs == true )
+			if ( this.HasVariableNumberOfArgs == true )
 				this.functionArgsGrid.Rows.TemplateAddRow.Refresh(RefreshRow.FireInitializeRow);
 		}
 
@@ -663,7 +663,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			// Variable-argument functions repeat their last argument descriptor. The name may
 			// contain "{0}", which receives the repeat count, e.g. with lastArgIndex 1 and index 3
 			// the count is 2.
-			if ( HasVariableNumerOfArgs && index >= lastArgIndex)
+			if ( HasVariableNumberOfArgs && index >= lastArgIndex)
 				// Last arg name for function having variable number of args
 			{
 				name = this.function.ArgList[lastArgIndex];
@@ -688,7 +688,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			string desc = null;
 			int lastArgIndex = this.function.ArgDescriptors.Length - 1;
 
-			if ( HasVariableNumerOfArgs && index >= lastArgIndex)
+			if ( HasVariableNumberOfArgs && index >= lastArgIndex)
 				// Last arg name for function having variable number of args
 			{
 				desc = this.function.ArgDescriptors[lastArgIndex];
@@ -749,7 +749,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			// Returns true if the function has a variable number of args and the last arg in the list is empty.
 			get
 			{
-				if ( this.HasVariableNumerOfArgs == false )
+				if ( this.HasVariableNumberOfArgs == false )
 					return false;
 
 				int last = this.functionArgsGrid.Rows.Count - 1;
@@ -770,7 +770,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			int last = this.functionArgsGrid.Rows.Count - 1;
 			
 			// Scan for the last valid argument
-			if ( this.HasVariableNumerOfArgs == false )
+			if ( this.HasVariableNumberOfArgs == false )
 				return last;
 
 			// The scan does not go below MinArgs, since required rows always count. If every
@@ -809,7 +809,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 
 			// For a variable argument count, every row up to the last filled one must be
 			// non-empty. Otherwise only the required rows are checked here.
-			if ( this.HasVariableNumerOfArgs == true )
+			if ( this.HasVariableNumberOfArgs == true )
 			{
 				last = this.GetLastValidGridRowIndex();
 			}
@@ -912,7 +912,7 @@ namespace Infragistics.Win.UltraWinCalcManager.FormulaBuilder
 			e.Layout.Bands[0].Columns["Name"].CellActivation = Infragistics.Win.UltraWinGrid.Activation.Disabled;
 
 			// If the function has variable number of arguments make the grid only add on Add row
-			if( this.HasVariableNumerOfArgs == true )
+			if( this.HasVariableNumberOfArgs == true )
 			{
 				// Variable-argument functions get their extra arguments only through the fixed add
 				// row on top.
