@@ -542,7 +542,7 @@ Partial Public Class frmMain
 
     Private Sub PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
 
-        ' Print the content of the RichTextBox. Store the last character printed.
+        ' Print the content of the RichTextBox. Store the next character to print.
         Me._nextCharToPrint = Me.RichTextBox.FormatRange(False, e, Me._nextCharToPrint, Me.RichTextBox.TextLength)
         ' Check for more pages
         If Me._nextCharToPrint < Me.RichTextBox.TextLength Then
