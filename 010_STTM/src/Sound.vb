@@ -6,6 +6,7 @@ Public Class Sound
 
     Private Shared SND_MEMORY As Integer = 1
     Private Shared SND_ASYNC As Integer = 4
+    Private Shared SoundHandle As GCHandle
 
     Public Shared Sub PlayWavResource(ByVal wav As String)
         'get wav from resource, play it
@@ -17,7 +18,11 @@ Public Class Sound
         End If
         Dim AudioBuffer(CInt(TheSound.Length)) As Byte
         TheSound.Read(AudioBuffer, 0, CInt(TheSound.Length))
+        TheSound.Close()
+        Dim NewHandle As GCHandle = GCHandle.Alloc(AudioBuffer, GCHandleType.Pinned)
         PlaySound(AudioBuffer, 0, SND_MEMORY Or SND_ASYNC)
+        If SoundHandle.IsAllocated Then SoundHandle.Free()
+        SoundHandle = NewHandle
     End Sub
 
 End Class
