@@ -5,6 +5,7 @@ Module StartupModule
             Dim f As New frmMain
             f.ShowDialog()
         Catch ex As Exception
+            MsgBox(ex.ToString(), MsgBoxStyle.Critical)
         End Try
     End Sub
 
