@@ -49,6 +49,8 @@ Public Class FormTests
         Using f As New frmAkhand
             f.Show()
             f.AkhandPaatSpeed = 100
+            CType(Field(f, "SpeedBox"), TextBox).Text = "1e5"
+            Assert.Equal(100S, f.AkhandPaatSpeed)
             f.AkhandPaat("1426", "G", STTMSearchEngine.IDTypeEnum.Pannaa)
             Assert.Equal("khu nwnk hir Bju mnw ijh ibiD jl kau mInu ]1]", CType(Field(f, "GurmukhiLine0"), TextBox).Text)
             Assert.Equal("", CType(Field(f, "GurmukhiLine1"), TextBox).Text)
