@@ -118,9 +118,9 @@ Partial Public Class frmMain
     ''' missing or mismatched entry point only shows up when the function is called.
     ''' </summary>
     Private Declare Function SetWindowPos Lib "user32" Alias "SetWindowPos" ( _
-        ByVal Hwnd As Long, ByVal hWndInsertAfter As Long, _
-        ByVal X As Long, ByVal Y As Long, ByVal cx As Long, _
-        ByVal cy As Long, ByVal wFlags As Long) As Long
+        ByVal Hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, _
+        ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, _
+        ByVal cy As Integer, ByVal wFlags As Integer) As Integer
 
     'Form Variables
     Const NoSelection = -1
