@@ -59,6 +59,7 @@ Partial Public Class frmNavigator
         ' Puts the window at the left edge, 40 pixels above the bottom of the primary screen.
         Me.Top = Screen.PrimaryScreen.Bounds.Height - Me.Height - 40
         Me.Left = 0
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub GurmukhiTextEditor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles GurmukhiTextEditor.KeyDown
