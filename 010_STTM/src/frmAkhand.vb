@@ -121,7 +121,7 @@ Public Class frmAkhand
         If IsNumeric(SpeedBox.Text) = True Then
             ' Non-numeric text is ignored, so the speed keeps its last value. Numeric text goes
             ' through the clamp, so 150 becomes 100.
-            Me.AkhandPaatSpeed = CShort(Math.Min(100.0, Math.Max(0.0, CDbl(SpeedBox.Text))))
+            Me.AkhandPaatSpeed = CShort(Math.Min(Short.MaxValue, Math.Max(Short.MinValue, CDbl(SpeedBox.Text))))
         End If
     End Sub
 
