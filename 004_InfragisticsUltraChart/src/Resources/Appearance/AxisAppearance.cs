@@ -481,11 +481,11 @@ namespace Infragistics.UltraChart.Resources.Appearance
 					return;
 				}
 
-				// The type is stored before it is validated, so if validateRangeForLog throws, the
-				// new type remains set without UpdateAll having run.
-				_NumericAxisType = value;
+				// The type is validated before it is stored, so if validateRangeForLog throws, the
+				// axis keeps its old type.
 				if ( this.validForLog( value ) == false )
 					return;
+				_NumericAxisType = value;
                 
 				if( component != null )
 				{
