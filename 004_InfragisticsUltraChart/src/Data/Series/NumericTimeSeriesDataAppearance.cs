@@ -76,7 +76,8 @@ namespace Infragistics.UltraChart.Data.Series
 		]
 		public string TimeValueColumn
 		{
-			// Must name a column whose text DateTime.Parse accepts, or binding throws.
+			// Must name a column of the table, or binding throws. A cell that is not a time gives
+			// an empty point.
 			get{ return this._TimeValueColumn; }
 			set{ this._TimeValueColumn = value; }
 		}

@@ -202,9 +202,12 @@ namespace Infragistics.UltraChart.Resources.Appearance
 					double.TryParse( obj.ToString(), System.Globalization.NumberStyles.Any, null, out value_val );
 
 					item.NumericValue			= value_val;
-					// DateTime.Parse uses the current culture and throws FormatException for "" or
-					// DBNull. One bad time cell therefore stops binding for the whole table.
-					item.TimeValue				= System.DateTime.Parse(table.Rows[i][Data.TimeValueColumn].ToString());
+					// DateTime.TryParse uses the current culture. A time cell that does not parse, such
+					// as "" or DBNull, makes the point empty, as a null value does.
+					System.DateTime time_val;
+					if ( !System.DateTime.TryParse( table.Rows[i][Data.TimeValueColumn].ToString(), out time_val ) )
+						item.Empty = true;
+					item.TimeValue				= time_val;
 					item.DataBound = true;
 					this.Points.Add(item);
 				}
