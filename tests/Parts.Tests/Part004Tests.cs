@@ -52,17 +52,19 @@ namespace Parts.Tests
 			t.Rows.Add("2024-03-01 08:30", 4.0);
 			t.Rows.Add("not a time", 5.0);
 			t.Rows.Add("2024-03-02", DBNull.Value);
+			t.Rows.Add(DBNull.Value, 6.0);
 			t.AcceptChanges();
 			t.Rows[1].Delete();
 
 			NumericTimeSeries s = new NumericTimeSeries();
 			s.DataBind(t, "When", "Value");
 
-			Assert.Equal(2, s.Points.Count);
+			Assert.Equal(3, s.Points.Count);
 			Assert.Equal(new DateTime(2024, 3, 1, 8, 30, 0), s.Points[0].TimeValue);
 			Assert.Equal(4.0, s.Points[0].NumericValue);
 			Assert.True(s.Points[1].Empty);
 			Assert.Equal(new DateTime(2024, 3, 2), s.Points[1].TimeValue);
+			Assert.True(s.Points[2].Empty);
 		}
 
 		[Fact]
@@ -112,6 +114,10 @@ namespace Parts.Tests
 			Assert.Equal(-4.0, axis.Minimum);
 			Assert.Equal(4.0, axis.Maximum);
 			Assert.Equal(1.0, app.TickmarkInterval);
+
+			// a custom range below zero cannot be logarithmic: the axis stays linear
+			Assert.Throws<ArgumentOutOfRangeException>(() => app.NumericAxisType = NumericAxisType.Logarithmic);
+			Assert.Equal(NumericAxisType.Linear, app.NumericAxisType);
 		}
 
 		[Fact]
