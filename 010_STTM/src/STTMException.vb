@@ -19,7 +19,7 @@ Public Class STTMException
 
     Public Sub New(ByVal Message As String, ByVal SourceClassName As String, ByVal SourceMethodName As String, ByVal InnerException As Exception, ByVal ParamArray AdditionalLogInfo() As String)
 
-        MyBase.New(IIf(Message.Length = 0, InnerException.Message, Message), InnerException)
+        MyBase.New(If(Message.Length = 0, InnerException.Message, Message), InnerException)
 
         SetFormatInfo()
 
@@ -31,7 +31,7 @@ Public Class STTMException
     End Sub
 
     Public Sub New(ByVal Message As String, ByVal SourceClassName As String, ByVal SourceMethodName As String, ByVal InnerException As Exception, ByVal ErrID As Guid, ByVal WriteToLogFile As Boolean, ByVal WriteToEventLog As Boolean, ByVal ParamArray AdditionalLogInfo() As String)
-        MyBase.New(IIf(Message.Length = 0, InnerException.Message, Message), InnerException)
+        MyBase.New(If(Message.Length = 0, InnerException.Message, Message), InnerException)
 
         SetFormatInfo()
         m_Type = ExceptionKind.Exception

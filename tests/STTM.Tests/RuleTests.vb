@@ -42,6 +42,9 @@ Public Class RuleTests
     Public Sub DataProviderReportsABadQuery()
         Dim e As STTMException = Assert.Throws(Of STTMException)(Function() Engine.GetDataSet("SELECT NoSuchColumn FROM Shabad"))
         Assert.Contains("NoSuchColumn", e.InnerException.Message)
+        ' a message of its own needs no inner exception
+        Assert.Equal("No data file.", New STTMException("No data file.", "DataProvider", "GetDataSet", Nothing, "SELECT 1").Message)
+        Assert.Equal("No data file.", New STTMException("No data file.", "DataProvider", "GetDataSet", Nothing, Guid.Empty, False, False).Message)
     End Sub
 
     <Fact>
