@@ -232,9 +232,9 @@ namespace Infragistics.UltraChart.Design
 
 				//Get chart preset
 				System.IO.StringWriter writer = new StringWriter();
-				if (_Component is UltraChart)
+				if (_Component is ISupportPresetSerialization)
 				{
-					((UltraChart)_Component).SavePreset(writer,"saved","saved",WinChartHelper.PresetType.All);
+					((ISupportPresetSerialization)_Component).SavePreset(writer,"saved","saved",WinChartHelper.PresetType.All);
 				}
 				StringReader reader = new StringReader(writer.GetStringBuilder().ToString());
 
