@@ -170,6 +170,30 @@ namespace Parts.Tests
 		}
 
 		[Fact]
+		public void Part008_PresetsSelector_TextTypedIntoItsBoxLoadsNothing()
+		{
+			UltraChart chart = new UltraChart();
+			ChartType typed = ChartType.ColumnChart;
+			Exception failure = null;
+			WinChartPresetsSelector selector = new WinChartPresetsSelector();
+			selector.Shown += delegate
+			{
+				try
+				{
+					chart.ChartType = ChartType.PieChart;
+					Field<Infragistics.Win.UltraWinEditors.UltraComboEditor>(selector, "ultraComboEditor1").Text = "my own";
+					typed = chart.ChartType;
+				}
+				catch (Exception e) { failure = e; }
+				selector.Close();
+			};
+			selector.ShowDialog(chart);
+
+			Assert.Null(failure);
+			Assert.Equal(ChartType.PieChart, typed);
+		}
+
+		[Fact]
 		public void Part008_DefaultButton_RefillsTheBehaviorCollection()
 		{
 			AxisLabelLayoutBehaviorCollection behaviors = new UltraChart().Axis.X.Labels.Layout.BehaviorCollection;

@@ -272,6 +272,9 @@ namespace Infragistics.UltraChart.Design
 		#region private void Preset_Selected(object sender, EventArgs e)
 		private void Preset_Selected(object sender, System.EventArgs e)
 		{
+			// Text typed into the box selects no item, so there is nothing to load.
+			if (ultraComboEditor1.SelectedItem == null)
+				return;
 			if (ultraComboEditor1.SelectedItem.DataValue is System.IO.FileInfo)
 			{
                 string sPresetFilePath = ((System.IO.FileInfo)ultraComboEditor1.SelectedItem.DataValue).FullName;
@@ -284,6 +287,8 @@ namespace Infragistics.UltraChart.Design
             {
                 // Load the Chart Preset from an embeded resource Stream.
                 System.IO.Stream oResStream = (System.IO.Stream)ultraComboEditor1.SelectedItem.DataValue;
+                // The one stream serves each pick of the item, so it is read from its start.
+                oResStream.Position = 0;
                 chart.LoadPreset(
                     oResStream,
                     true);
@@ -329,7 +334,8 @@ namespace Infragistics.UltraChart.Design
 		{
 			try
 			{
-				System.IO.FileStream fStr = fi.OpenRead();
+				using (System.IO.FileStream fStr = fi.OpenRead())
+				{
 			
 				System.Xml.NameTable xn = new System.Xml.NameTable();
 				System.Xml.XmlNamespaceManager ns = new System.Xml.XmlNamespaceManager(xn);
@@ -423,6 +429,7 @@ namespace Infragistics.UltraChart.Design
 					}
 
 					return presetInfoPair;
+				}
 				}
 			}
 			catch{}
